@@ -25,7 +25,7 @@ Partial Public Class Form_Main
 
 	End Sub
 
-	Private Sub PB_Images_Click(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+	Private Sub PB_Images_Click(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PB_Cast_Actor.MouseClick, PB_Fanart_1.MouseClick, PB_Fanart_2.MouseClick, PB_Fanart_3.MouseClick, PB_Fanart_4.MouseClick, PB_Fanart_5.MouseClick, PB_Fanart_6.MouseClick, PB_Movie_Backdrop.MouseClick, PB_Movie_Poster.MouseClick, PB_Posters_1.MouseClick, PB_Posters_2.MouseClick, PB_Posters_3.MouseClick, PB_Posters_4.MouseClick, PB_Posters_5.MouseClick, PB_Posters_6.MouseClick, PB_RND_IMG_1.MouseClick, PB_RND_IMG_2.MouseClick, PB_RND_IMG_3.MouseClick, PB_RND_IMG_4.MouseClick
 		Dim bigScreen As Boolean
 		Dim tmp_img_title As String
 		Try

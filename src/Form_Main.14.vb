@@ -154,7 +154,7 @@ Partial Public Class Form_Main
     '****************************************
     '* -> Downloaded pictures
     '****************************************
-    Private Sub PB_SearchBanner_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub PB_SearchBanner_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PB_SearchPoster.MouseClick
         'Click on poster to see full image
         Try
 

@@ -545,6 +545,11 @@ Partial Public Class Form_Main
         my_MsgBox("Free MovieDB is working in offline mode due to a network error." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "To return online click on the red message (above the icons).", MessageBoxIcon.Exclamation, False)
     End Sub
 
+    Public Sub Offline_Mode(ByVal my_Offline As Boolean)
+        PRG_OFFLINE_Mode = my_Offline
+        Label_Offline.Visible = my_Offline
+    End Sub
+
     Private Sub Label_Offline_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_Offline.Click
         Offline_Mode(False)
     End Sub

@@ -99,7 +99,7 @@ Partial Public Class Form_Main : Inherits Form
     ''' <summary>
     ''' Stays Nothing until an image is stored, so any code reading it has to allow for that.
     ''' </summary>
-    Private DAT_ImageMenu_Picture As Image = Nothing
+    Friend DAT_ImageMenu_Picture As PictureBox = Nothing
 
 #End Region
 

@@ -588,6 +588,29 @@ Module Module_MovieDB
         End Try
     End Function
 
+    Public FORM_FullImage As Form = Nothing                 'Full image window
+
+    'show the full image in its own window, sized within the screen
+    Public Sub ShowFull_Image(ByVal my_ImageFile As String, ByVal my_Title As String, ByVal my_FitScreen As Boolean, ByVal my_BigScreen As Boolean, Optional ByVal my_Picture As PictureBox = Nothing)
+        Try
+            If FORM_FullImage IsNot Nothing Then FORM_FullImage.Dispose()
+            Dim my_PB As New PictureBox With {.Dock = DockStyle.Fill, .SizeMode = PictureBoxSizeMode.Zoom, .Image = Read_Image(my_ImageFile, True), .Tag = my_ImageFile}
+            Dim my_Area As Rectangle = Screen.PrimaryScreen.WorkingArea
+            Dim my_Scale As Double = 1
+            If my_FitScreen Then my_Scale = Math.Min(1, Math.Min((my_Area.Width - 20) / my_PB.Image.Width, (my_Area.Height - 40) / my_PB.Image.Height))
+            FORM_FullImage = New Form With {.Text = my_Title, .Icon = Form_Main.Icon, .KeyPreview = True, .ShowInTaskbar = False, .MaximizeBox = False, .MinimizeBox = False,
+                                            .FormBorderStyle = FormBorderStyle.FixedToolWindow, .StartPosition = FormStartPosition.CenterScreen,
+                                            .ClientSize = New Size(CInt(my_PB.Image.Width * my_Scale), CInt(my_PB.Image.Height * my_Scale))}
+            If my_BigScreen Then FORM_FullImage.Tag = "wallpaper"
+            FORM_FullImage.Controls.Add(my_PB)
+            AddHandler my_PB.MouseClick, AddressOf Full_Image_Click
+            AddHandler FORM_FullImage.KeyDown, AddressOf Full_Image_Keypress
+            FORM_FullImage.Show(Form_Main)
+        Catch ex As Exception
+            Update_LOG("ERROR [ShowFull_Image] [" & my_ImageFile & "] [" & ex.Message & "]", False, "", False)
+        End Try
+    End Sub
+
     'user double click a full image - close it
     Private Sub Full_Image_Click(sender As Object, e As MouseEventArgs)
         Try

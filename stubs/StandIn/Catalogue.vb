@@ -1,0 +1,119 @@
+' Stand-in for the outside servers, for local runs and tests: reads the made-up catalogue
+' (catalogue.txt) of movies, people and genres that the stand-in answers from.
+' The file is made of blocks "[kind id]" followed by "key=value" lines; a key may repeat
+' (cast=, crew=, ...) and "key.de=" gives the text of key in another language.
+
+''' <summary>One block of the catalogue: a movie, a person or a genre.</summary>
+Public Class Entry
+    Public Kind As String
+    Public Id As Integer
+    Public Fields As New List(Of KeyValuePair(Of String, String))
+
+    ''' <summary>The first value of the key, or "" when there is none.</summary>
+    Public Function Value(my_Key As String) As String
+        For Each my_Field In Fields
+            If my_Field.Key = my_Key Then Return my_Field.Value
+        Next
+        Return ""
+    End Function
+
+    ''' <summary>Every value of a repeated key, in file order.</summary>
+    Public Function Values(my_Key As String) As List(Of String)
+        Return Fields.Where(Function(f) f.Key = my_Key).Select(Function(f) f.Value).ToList
+    End Function
+
+    ''' <summary>The text in the language ("de", "it"...), falling back to the English one.</summary>
+    Public Function Text(my_Key As String, my_Language As String) As String
+        Dim my_Text As String = If(my_Language = "en", "", Value(my_Key & "." & my_Language))
+        Return If(my_Text <> "", my_Text, Value(my_Key))
+    End Function
+
+    ''' <summary>A "a|b|c" value split into its parts.</summary>
+    Public Shared Function Parts(my_Value As String) As String()
+        Return my_Value.Split("|"c).Select(Function(s) s.Trim).ToArray
+    End Function
+End Class
+
+''' <summary>What an image file name stands for, so that it can be drawn.</summary>
+Public Class ImageInfo
+    Public Kind As String           ' poster, backdrop or profile
+    Public Owner As Entry           ' the movie or the person
+    Public Number As Integer        ' 1-based place in the movie's list
+    Public Count As Integer
+    Public Language As String       ' poster language, "" for none
+End Class
+
+Public Module Catalogue
+
+    Public Movies As New Dictionary(Of Integer, Entry)
+    Public People As New Dictionary(Of Integer, Entry)
+    Public Genres As New Dictionary(Of Integer, Entry)
+    Public Images As New Dictionary(Of String, ImageInfo)(StringComparer.OrdinalIgnoreCase)
+
+    Public Sub Load(my_File As String)
+        Dim my_Entry As Entry = Nothing
+        Dim my_Number As Integer = 0
+        For Each my_Raw In File.ReadAllLines(my_File, Encoding.UTF8)
+            my_Number += 1
+            Dim my_Line As String = my_Raw.Trim
+            If my_Line = "" OrElse my_Line.StartsWith("#") Then Continue For
+            If my_Line.StartsWith("[") AndAlso my_Line.EndsWith("]") Then
+                Dim my_Head As String() = my_Line.Trim("["c, "]"c).Split(" "c)
+                my_Entry = New Entry With {.Kind = my_Head(0), .Id = CInt(my_Head(1))}
+                Select Case my_Entry.Kind
+                    Case "movie" : Movies.Add(my_Entry.Id, my_Entry)
+                    Case "person" : People.Add(my_Entry.Id, my_Entry)
+                    Case "genre" : Genres.Add(my_Entry.Id, my_Entry)
+                    Case Else : Throw New Exception("line " & my_Number & ": unknown block " & my_Entry.Kind)
+                End Select
+            ElseIf my_Entry IsNot Nothing AndAlso my_Line.Contains("=") Then
+                Dim my_Eq As Integer = my_Line.IndexOf("="c)
+                my_Entry.Fields.Add(New KeyValuePair(Of String, String)(my_Line.Substring(0, my_Eq).Trim, my_Line.Substring(my_Eq + 1).Trim))
+            Else
+                Throw New Exception("line " & my_Number & ": not understood")
+            End If
+        Next
+        For Each my_Movie In Movies.Values
+            Dim my_Posters = PosterLanguages(my_Movie)
+            For i As Integer = 1 To my_Posters.Length
+                Images.Add(PosterFile(my_Movie, i).TrimStart("/"c), New ImageInfo With {.Kind = "poster", .Owner = my_Movie, .Number = i, .Count = my_Posters.Length, .Language = my_Posters(i - 1)})
+            Next
+            Dim my_Backdrops As Integer = CInt(my_Movie.Value("backdrops"))
+            For i As Integer = 1 To my_Backdrops
+                Images.Add(BackdropFile(my_Movie, i).TrimStart("/"c), New ImageInfo With {.Kind = "backdrop", .Owner = my_Movie, .Number = i, .Count = my_Backdrops, .Language = ""})
+            Next
+        Next
+        For Each my_Person In People.Values
+            If my_Person.Value("profile") <> "" Then
+                Images.Add(my_Person.Value("profile").TrimStart("/"c), New ImageInfo With {.Kind = "profile", .Owner = my_Person, .Number = 1, .Count = 1, .Language = ""})
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The language of each poster, from "posters=en de it -": one word a poster, "-" for a
+    ''' poster without text language.
+    ''' </summary>
+    Public Function PosterLanguages(my_Movie As Entry) As String()
+        Return my_Movie.Value("posters").Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) If(s = "-", "", s)).ToArray
+    End Function
+
+    ''' <summary>Poster and backdrop file names are made from the movie id and their number.</summary>
+    Public Function PosterFile(my_Movie As Entry, my_Number As Integer) As String
+        Return "/m" & my_Movie.Id & "-poster-" & my_Number & ".jpg"
+    End Function
+
+    Public Function BackdropFile(my_Movie As Entry, my_Number As Integer) As String
+        Return "/m" & my_Movie.Id & "-backdrop-" & my_Number & ".jpg"
+    End Function
+
+    ''' <summary>The words of a text, lower case, for the title search.</summary>
+    Public Function Words(my_Text As String) As String()
+        Dim my_Clean As New StringBuilder
+        For Each c As Char In my_Text.ToLowerInvariant
+            my_Clean.Append(If(Char.IsLetterOrDigit(c), c, " "c))
+        Next
+        Return my_Clean.ToString.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
+
+End Module
