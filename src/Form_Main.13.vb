@@ -244,7 +244,10 @@ Partial Public Class Form_Main
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub PB_UpdateAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PB_UpdateAll.Click, Label_UpdateAll.Click
-
+        For Each my_Row As DataRow In DBXML_Movies.RS_Data
+            If my_Row("id") <> "[INTERNAL_USE]" Then Download_Movie(my_Row("id"), False)
+        Next
+        Refresh_MovieDB_Tree("", True)
     End Sub
 
     ''' <summary>

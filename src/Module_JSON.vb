@@ -26,7 +26,7 @@ Module Module_JSON
             ' falls through to the outer Catch, which also shows a message box.
             Try
                 Dim serializer = New System.Web.Script.Serialization.JavaScriptSerializer()
-                Dim json = serializer.Deserialize(Of Object)(Source_JSON)
+                Dim json = serializer.DeserializeObject(Source_JSON)
                 Return json
             Catch ex As Exception
                 Update_LOG("ERROR [WEB_Get_JSON] [" & Replace(my_URL, PRG_APIKEY, "<APIKEY>") & "] [" & Replace(ex.Message, PRG_APIKEY, "<APIKEY>") & "]", False, "", False)
@@ -66,7 +66,7 @@ Module Module_JSON
             Source_JSON = System.Text.UTF8Encoding.UTF8.GetString(my_WebClient.DownloadData(my_URL))
 
             Dim serializer = New System.Web.Script.Serialization.JavaScriptSerializer()
-            my_Json = serializer.Deserialize(Of Object)(Source_JSON)
+            my_Json = serializer.DeserializeObject(Source_JSON)
             ' The file is written only after the reply parses, so a saved file always holds
             ' readable JSON.
             If my_Json Is Nothing Then Return False
@@ -96,7 +96,7 @@ Module Module_JSON
             objReader = New StreamReader(my_File_JSON, System.Text.UTF8Encoding.UTF8)
 
             Dim serializer = New System.Web.Script.Serialization.JavaScriptSerializer()
-            Dim json = serializer.Deserialize(Of Object)(objReader.ReadToEnd())
+            Dim json = serializer.DeserializeObject(objReader.ReadToEnd())
             objReader.Close()
             Return json
         Catch ex As Exception

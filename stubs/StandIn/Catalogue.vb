@@ -11,10 +11,7 @@ Public Class Entry
 
     ''' <summary>The first value of the key, or "" when there is none.</summary>
     Public Function Value(my_Key As String) As String
-        For Each my_Field In Fields
-            If my_Field.Key = my_Key Then Return my_Field.Value
-        Next
-        Return ""
+        Return If(Values(my_Key).FirstOrDefault, "")
     End Function
 
     ''' <summary>Every value of a repeated key, in file order.</summary>
@@ -73,21 +70,23 @@ Public Module Catalogue
                 Throw New Exception("line " & my_Number & ": not understood")
             End If
         Next
-        For Each my_Movie In Movies.Values
-            Dim my_Posters = PosterLanguages(my_Movie)
+        ' every image file name that the catalogue knows, to be drawn on request
+        For Each m In Movies.Values
+            Dim my_Posters As String() = PosterLanguages(m)
             For i As Integer = 1 To my_Posters.Length
-                Images.Add(PosterFile(my_Movie, i).TrimStart("/"c), New ImageInfo With {.Kind = "poster", .Owner = my_Movie, .Number = i, .Count = my_Posters.Length, .Language = my_Posters(i - 1)})
+                AddImage(PosterFile(m, i), "poster", m, i, my_Posters.Length, my_Posters(i - 1))
             Next
-            Dim my_Backdrops As Integer = CInt(my_Movie.Value("backdrops"))
-            For i As Integer = 1 To my_Backdrops
-                Images.Add(BackdropFile(my_Movie, i).TrimStart("/"c), New ImageInfo With {.Kind = "backdrop", .Owner = my_Movie, .Number = i, .Count = my_Backdrops, .Language = ""})
+            For i As Integer = 1 To CInt(m.Value("backdrops"))
+                AddImage(BackdropFile(m, i), "backdrop", m, i, CInt(m.Value("backdrops")), "")
             Next
         Next
-        For Each my_Person In People.Values
-            If my_Person.Value("profile") <> "" Then
-                Images.Add(my_Person.Value("profile").TrimStart("/"c), New ImageInfo With {.Kind = "profile", .Owner = my_Person, .Number = 1, .Count = 1, .Language = ""})
-            End If
+        For Each p In People.Values.Where(Function(e) e.Value("profile") <> "")
+            AddImage(p.Value("profile"), "profile", p, 1, 1, "")
         Next
+    End Sub
+
+    Private Sub AddImage(my_File As String, my_Kind As String, my_Owner As Entry, my_Number As Integer, my_Count As Integer, my_Language As String)
+        Images.Add(my_File.TrimStart("/"c), New ImageInfo With {.Kind = my_Kind, .Owner = my_Owner, .Number = my_Number, .Count = my_Count, .Language = my_Language})
     End Sub
 
     ''' <summary>
@@ -109,11 +108,7 @@ Public Module Catalogue
 
     ''' <summary>The words of a text, lower case, for the title search.</summary>
     Public Function Words(my_Text As String) As String()
-        Dim my_Clean As New StringBuilder
-        For Each c As Char In my_Text.ToLowerInvariant
-            my_Clean.Append(If(Char.IsLetterOrDigit(c), c, " "c))
-        Next
-        Return my_Clean.ToString.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+        Return New String(my_Text.ToLowerInvariant.Select(Function(c) If(Char.IsLetterOrDigit(c), c, " "c)).ToArray).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
     End Function
 
 End Module

@@ -15,6 +15,15 @@ Public Module Painter
 
     ''' <summary>The image as bytes of the given format, at the given size.</summary>
     Public Function Draw(my_Info As ImageInfo, my_Size As Size, my_Format As ImageFormat) As Byte()
+        ' Mono's GDI+ can hang when two threads draw text at once, so one image is drawn at a time.
+        SyncLock DrawLock
+            Return Paint(my_Info, my_Size, my_Format)
+        End SyncLock
+    End Function
+
+    Private ReadOnly DrawLock As New Object
+
+    Private Function Paint(my_Info As ImageInfo, my_Size As Size, my_Format As ImageFormat) As Byte()
         Dim w As Integer = Math.Max(16, Math.Min(my_Size.Width, 2000))
         Dim h As Integer = Math.Max(16, Math.Min(my_Size.Height, 2000))
         Dim my_Seed As Integer = (my_Info.Owner.Id * 97 + my_Info.Number * 71 + If(my_Info.Kind = "backdrop", 180, 0)) Mod 360

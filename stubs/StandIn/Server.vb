@@ -1,29 +1,24 @@
 ' Stand-in for the outside servers that Free MovieDB talks to, for local runs and tests: an HTTP
 ' proxy on 127.0.0.1 that answers every request itself, by host and path, from the made-up
-' catalogue in catalogue.txt. Nothing is forwarded anywhere.
-' Start: mono StandIn.exe [port] [catalogue file]   (port 8877 and the catalogue beside the exe
-' by default). The program reaches it through its proxy setting 127.0.0.1:port.
+' catalogue (catalogue.txt). Nothing is forwarded anywhere.
+' Start: mono StandIn.exe [port] [catalogue file]; port 8877 and the catalogue beside the exe by default.
 
-''' <summary>One request as the proxy got it: "GET http://host/path?query HTTP/1.1".</summary>
+''' <summary>A request as the proxy gets it: "GET http://host/path?query HTTP/1.1".</summary>
 Public Class Request
-    Public Method As String = ""
-    Public Host As String = ""
+    Public Method, Host As String
     Public Path As String = "/"
     Public Query As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
 
-    ''' <summary>A query parameter, or "" when it is missing.</summary>
+    ''' <summary>A query parameter, "" when missing.</summary>
     Public Function Param(my_Name As String) As String
-        Dim my_Value As String = Nothing
-        If Query.TryGetValue(my_Name, my_Value) Then Return my_Value
-        Return ""
+        Return If(Query.ContainsKey(my_Name), Query(my_Name), "")
     End Function
 End Class
 
-''' <summary>An answer: status line, content type and body.</summary>
 Public Class Reply
     Public Status As String = "200 OK"
     Public ContentType As String = "text/plain; charset=utf-8"
-    Public Body As Byte() = New Byte() {}
+    Public Body As Byte()
 
     Public Shared Function Text(my_Text As String, Optional my_Status As String = "200 OK") As Reply
         Return New Reply With {.Status = my_Status, .Body = Encoding.UTF8.GetBytes(my_Text & vbLf)}
@@ -34,9 +29,8 @@ Public Class Reply
     End Function
 
     Public Shared Function Json(my_Value As Object) As Reply
-        Dim my_Serializer As New JavaScriptSerializer With {.MaxJsonLength = Integer.MaxValue}
         Return New Reply With {.ContentType = "application/json; charset=utf-8",
-                               .Body = Encoding.UTF8.GetBytes(my_Serializer.Serialize(my_Value))}
+                               .Body = Encoding.UTF8.GetBytes(New JavaScriptSerializer With {.MaxJsonLength = Integer.MaxValue}.Serialize(my_Value))}
     End Function
 End Class
 
@@ -48,40 +42,42 @@ Public Module Server
             Console.Error.WriteLine("usage: StandIn.exe [port] [catalogue file]")
             Return 2
         End If
-        Dim my_File As String = If(my_Args.Length > 1, my_Args(1),
-                                   IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "catalogue.txt"))
+        Dim my_File As String = If(my_Args.Length > 1, my_Args(1), IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "catalogue.txt"))
         Try
             Catalogue.Load(my_File)
         Catch ex As Exception
             Console.Error.WriteLine("cannot read the catalogue " & my_File & ": " & ex.Message)
             Return 1
         End Try
-
         Dim my_Listener As New TcpListener(IPAddress.Loopback, my_Port)
         my_Listener.Start()
-        Console.WriteLine("stand-in proxy on 127.0.0.1:" & my_Port & " - " & Catalogue.Movies.Count & " movies, " &
-                          Catalogue.People.Count & " people from " & my_File)
+        Console.WriteLine("stand-in proxy on 127.0.0.1:" & my_Port & ", " & Movies.Count & " movies and " & People.Count & " people from " & my_File)
         Do
             Dim my_Client As TcpClient = my_Listener.AcceptTcpClient()
-            Dim my_Thread As New Thread(Sub() Serve(my_Client))
-            my_Thread.IsBackground = True
+            Dim my_Thread As New Thread(Sub() Serve(my_Client)) With {.IsBackground = True}
             my_Thread.Start()
         Loop
     End Function
 
-    ''' <summary>Reads one request from the client, answers it and closes the connection.</summary>
+    ''' <summary>Reads one request, answers it, logs one line and closes the connection.</summary>
     Private Sub Serve(my_Client As TcpClient)
         Dim my_Line As String = ""
         Try
             my_Client.ReceiveTimeout = 10000
             my_Client.SendTimeout = 10000
             Dim my_Stream As NetworkStream = my_Client.GetStream()
-            Dim my_Head As String = ReadHead(my_Stream)
-            Dim my_Request As Request = Nothing
-            Dim my_Reply As Reply
-            my_Line = my_Head.Split(ChrW(13), ChrW(10))(0)
+            ' the request line and headers end with an empty line
+            Dim my_Head As New StringBuilder
+            Do
+                Dim b As Integer = my_Stream.ReadByte()
+                If b < 0 Then Exit Do
+                my_Head.Append(ChrW(b))
+            Loop Until my_Head.Length > 65536 OrElse my_Head.ToString.EndsWith(vbLf & vbLf) OrElse my_Head.ToString.EndsWith(vbLf & vbCr & vbLf)
+            Dim my_Lines As String() = my_Head.ToString.Replace(vbCr, "").Split(ChrW(10))
+            my_Line = my_Lines(0)
             If my_Line = "" Then Exit Sub
-            my_Request = ParseRequest(my_Head)
+            Dim my_Request As Request = ParseRequest(my_Lines)
+            Dim my_Reply As Reply
             If my_Request Is Nothing Then
                 my_Reply = Reply.Text("Bad request", "400 Bad Request")
             ElseIf my_Request.Method <> "GET" And my_Request.Method <> "HEAD" Then
@@ -89,20 +85,14 @@ Public Module Server
             Else
                 my_Reply = Answer(my_Request)
             End If
-            Dim my_Out As New StringBuilder
-            my_Out.Append("HTTP/1.1 " & my_Reply.Status & vbCrLf)
-            my_Out.Append("Content-Type: " & my_Reply.ContentType & vbCrLf)
-            my_Out.Append("Content-Length: " & my_Reply.Body.Length & vbCrLf)
-            my_Out.Append("Connection: close" & vbCrLf & vbCrLf)
-            Dim my_Bytes As Byte() = Encoding.ASCII.GetBytes(my_Out.ToString)
-            my_Stream.Write(my_Bytes, 0, my_Bytes.Length)
-            If my_Request Is Nothing OrElse my_Request.Method <> "HEAD" Then
-                my_Stream.Write(my_Reply.Body, 0, my_Reply.Body.Length)
-            End If
+            Dim my_Out As Byte() = Encoding.ASCII.GetBytes("HTTP/1.1 " & my_Reply.Status & vbCrLf & "Content-Type: " & my_Reply.ContentType & vbCrLf &
+                                                           "Content-Length: " & my_Reply.Body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+            my_Stream.Write(my_Out, 0, my_Out.Length)
+            If my_Request Is Nothing OrElse my_Request.Method <> "HEAD" Then my_Stream.Write(my_Reply.Body, 0, my_Reply.Body.Length)
             my_Stream.Flush()
-            Console.WriteLine(Now.ToString("HH:mm:ss") & " " & my_Line & " -> " & my_Reply.Status.Split(" "c)(0) &
-                              " " & my_Reply.ContentType.Split(";"c)(0) & " " & my_Reply.Body.Length & " bytes")
             my_Client.Client.Shutdown(SocketShutdown.Send)
+            Console.WriteLine(Now.ToString("HH:mm:ss") & " " & my_Line & " -> " & my_Reply.Status.Split(" "c)(0) & " " &
+                              my_Reply.ContentType.Split(";"c)(0) & " " & my_Reply.Body.Length & " bytes")
         Catch ex As Exception
             Console.WriteLine(Now.ToString("HH:mm:ss") & " " & my_Line & " -> error: " & ex.Message)
         Finally
@@ -110,55 +100,34 @@ Public Module Server
         End Try
     End Sub
 
-    ''' <summary>The request line and headers, up to the empty line.</summary>
-    Private Function ReadHead(my_Stream As NetworkStream) As String
-        Dim my_Head As New List(Of Byte)
-        Dim my_Byte As Integer
-        Do
-            my_Byte = my_Stream.ReadByte()
-            If my_Byte < 0 Then Exit Do
-            my_Head.Add(CByte(my_Byte))
-            Dim n As Integer = my_Head.Count
-            If n >= 4 AndAlso my_Head(n - 4) = 13 AndAlso my_Head(n - 3) = 10 AndAlso my_Head(n - 2) = 13 AndAlso my_Head(n - 1) = 10 Then Exit Do
-            If n >= 2 AndAlso my_Head(n - 2) = 10 AndAlso my_Head(n - 1) = 10 Then Exit Do
-        Loop While my_Head.Count < 65536
-        Return Encoding.ASCII.GetString(my_Head.ToArray)
-    End Function
-
     ''' <summary>
-    ''' Splits "GET http://host[:port]/path?query HTTP/1.1" into host, path and query. A plain
-    ''' "GET /path" takes the host from the Host header instead. Nothing when it cannot be read.
+    ''' Host, path and query of "GET http://host[:port]/path?query HTTP/1.1"; for a plain
+    ''' "GET /path" the host comes from the Host header. Nothing when it cannot be read.
     ''' </summary>
-    Public Function ParseRequest(my_Head As String) As Request
-        Dim my_Lines As String() = my_Head.Replace(vbCr, "").Split(ChrW(10))
+    Public Function ParseRequest(my_Lines As String()) As Request
         Dim my_Parts As String() = my_Lines(0).Split(" "c)
         If my_Parts.Length < 3 Then Return Nothing
-        Dim my_Request As New Request With {.Method = my_Parts(0).ToUpperInvariant}
-        Dim my_Target As String = my_Parts(1)
-        Dim my_Rest As String
-        If my_Target.StartsWith("http://", StringComparison.OrdinalIgnoreCase) Then
-            my_Target = my_Target.Substring(7)
-            Dim my_Slash As Integer = my_Target.IndexOfAny(New Char() {"/"c, "?"c})
-            If my_Slash < 0 Then my_Slash = my_Target.Length
-            my_Request.Host = my_Target.Substring(0, my_Slash)
-            my_Rest = my_Target.Substring(my_Slash)
-        ElseIf my_Target.StartsWith("/") Then
-            For Each my_Header In my_Lines.Skip(1)
+        Dim my_Request As New Request With {.Method = my_Parts(0).ToUpperInvariant, .Host = ""}
+        Dim my_Rest As String = my_Parts(1)
+        If my_Rest.StartsWith("http://", StringComparison.OrdinalIgnoreCase) Then
+            my_Rest = my_Rest.Substring(7)
+            Dim my_Slash As Integer = my_Rest.IndexOfAny("/?".ToCharArray)
+            If my_Slash < 0 Then my_Slash = my_Rest.Length
+            my_Request.Host = my_Rest.Substring(0, my_Slash)
+            my_Rest = my_Rest.Substring(my_Slash)
+        ElseIf my_Rest.StartsWith("/") Then
+            For Each my_Header In my_Lines
                 If my_Header.StartsWith("Host:", StringComparison.OrdinalIgnoreCase) Then my_Request.Host = my_Header.Substring(5).Trim
             Next
-            my_Rest = my_Target
         Else
             Return Nothing
         End If
-        If my_Request.Host.Contains(":") Then my_Request.Host = my_Request.Host.Substring(0, my_Request.Host.IndexOf(":"c))
-        my_Request.Host = my_Request.Host.ToLowerInvariant
+        my_Request.Host = my_Request.Host.Split(":"c)(0).ToLowerInvariant
         Dim my_Mark As Integer = my_Rest.IndexOf("?"c)
         If my_Mark >= 0 Then
-            For Each my_Pair In my_Rest.Substring(my_Mark + 1).Split("&"c)
-                If my_Pair = "" Then Continue For
-                Dim my_Eq As Integer = my_Pair.IndexOf("="c)
-                Dim my_Key As String = Unescape(If(my_Eq < 0, my_Pair, my_Pair.Substring(0, my_Eq)))
-                my_Request.Query(my_Key) = If(my_Eq < 0, "", Unescape(my_Pair.Substring(my_Eq + 1)))
+            For Each my_Pair In my_Rest.Substring(my_Mark + 1).Split(New Char() {"&"c}, StringSplitOptions.RemoveEmptyEntries)
+                Dim my_KV As String() = (my_Pair & "=").Split("="c)
+                my_Request.Query(Unescape(my_KV(0))) = Unescape(my_KV(1))
             Next
             my_Rest = my_Rest.Substring(0, my_Mark)
         End If
@@ -171,8 +140,8 @@ Public Module Server
     End Function
 
     ''' <summary>
-    ''' One handler per host. Hosts of other outside servers (IMDb, YouTube, TrailerAddict, the
-    ''' program's data files) get their own Case here.
+    ''' One handler per host. The other outside servers of the program (IMDb, YouTube,
+    ''' TrailerAddict, its data files) get their own Case here.
     ''' </summary>
     Public Function Answer(my_Request As Request) As Reply
         Try
