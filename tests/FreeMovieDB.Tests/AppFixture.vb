@@ -3,8 +3,9 @@ Imports System.Reflection
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Starts the program once, as My.Application does, on a fresh data folder beside the test
-''' host; a timer answers the dialogs the start shows (the first-run language notice).
+''' Starts the stand-in servers of stubs/ and the program once, as My.Application does, on a
+''' fresh data folder beside the test host, its proxy settings pointed at the stand-in; a timer
+''' answers the dialogs that the program shows.
 ''' </summary>
 Public Class AppFixture
     Implements IDisposable
@@ -12,6 +13,9 @@ Public Class AppFixture
     Public ReadOnly Main As Form_Main
     Public ReadOnly DataPath As String
     Public ReadOnly Dialogs As New List(Of String)
+    Public ReadOnly StandIn As Process
+    Public ReadOnly StandInPort As Integer
+    Public ReadOnly StartTitle As String
     Private ReadOnly Closer As New Timer With {.Interval = 300}
 
     Public Sub New()
@@ -22,11 +26,21 @@ Public Class AppFixture
         For Each my_File As String In {"config.ini", "log.txt"}
             If File.Exists(DataPath & my_File) Then File.Delete(DataPath & my_File)
         Next
+        Dim my_Listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        my_Listener.Start()
+        StandInPort = CType(my_Listener.LocalEndpoint, Net.IPEndPoint).Port
+        my_Listener.Stop()
+        Dim my_StandIn As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/StandIn/bin/Debug/net48/StandIn.exe"))
+        StandIn = Process.Start(New ProcessStartInfo("mono", """" & my_StandIn & """ " & StandInPort) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        StandIn.StandardOutput.ReadLine()
+        Threading.Tasks.Task.Run(Function() StandIn.StandardOutput.ReadToEnd())
+        File.WriteAllLines(DataPath & "config.ini", {"proxy=Y", "proxyAddress=127.0.0.1", "proxyPort=" & StandInPort})
         AddHandler Closer.Tick, Sub() CloseDialogs()
         Closer.Start()
         Main = Free_MovieDB.My.MyProject.Forms.Form_Main
         Main.Show()
         Application.DoEvents()
+        StartTitle = Main.Text
     End Sub
 
     Public Sub CloseDialogs()
@@ -38,12 +52,33 @@ Public Class AppFixture
         Next
     End Sub
 
+    Public Sub Click(ByVal my_Handler As String)
+        CallPrivate(my_Handler, Main, EventArgs.Empty)
+        Application.DoEvents()
+    End Sub
+
+    ' Searches the title, checks the row of the id and adds it to the category, as a user does.
+    Public Sub AddMovie(ByVal my_Title As String, ByVal my_ID As String, ByVal my_Category As String)
+        Main.TB_SearchMovie.Text = my_Title
+        Click("PB_GetData_Click")
+        Main.ListView_SearchMovie.Items.Cast(Of ListViewItem).First(Function(i) i.Text = my_ID).Checked = True
+        Main.CB_Category.Text = my_Category
+        Click("Button_Add_Movie_Click")
+    End Sub
+
+    ' Selects the movie's node in the tree, as a click does.
+    Public Sub SelectMovie(ByVal my_ID As String)
+        Main.TreeView_TV.SelectedNode = Main.TreeView_TV.Nodes.Find(my_ID, True).First
+        Application.DoEvents()
+    End Sub
+
     Public Function CallPrivate(ByVal my_Name As String, ParamArray my_Args() As Object) As Object
         Return GetType(Form_Main).GetMethod(my_Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(Main, my_Args)
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Closer.Stop()
+        If Not StandIn.HasExited Then StandIn.Kill()
     End Sub
 
 End Class
