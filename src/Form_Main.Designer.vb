@@ -524,7 +524,7 @@ Partial Class Form_Main
         '
         Me.Label18.Location = New System.Drawing.Point(4, 51)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(40, 13)
+        Me.Label18.Size = New System.Drawing.Size(40, 16)
         Me.Label18.Text = "Filter:"
         '
         'TB_Filter
@@ -565,8 +565,10 @@ Partial Class Form_Main
         'TabPage_ML_Tree
         '
         Me.TabPage_ML_Tree.Controls.Add(Me.TreeView_TV)
+        Me.TabPage_ML_Tree.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_ML_Tree.Name = "TabPage_ML_Tree"
         Me.TabPage_ML_Tree.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_ML_Tree.Size = New System.Drawing.Size(262, 520)
         Me.TabPage_ML_Tree.Text = "Movies"
         Me.TabPage_ML_Tree.UseVisualStyleBackColor = True
         '
@@ -575,7 +577,9 @@ Partial Class Form_Main
         Me.TreeView_TV.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TreeView_TV.HideSelection = False
         Me.TreeView_TV.ImageList = Me.IMG_List
+        Me.TreeView_TV.Location = New System.Drawing.Point(0, 0)
         Me.TreeView_TV.Name = "TreeView_TV"
+        Me.TreeView_TV.Size = New System.Drawing.Size(262, 520)
         '
         'TabPage_ML_Library
         '
@@ -583,8 +587,10 @@ Partial Class Form_Main
         Me.TabPage_ML_Library.Controls.Add(Me.Panel_Library)
         Me.TabPage_ML_Library.Controls.Add(Me.PictureBox1)
         Me.TabPage_ML_Library.Controls.Add(Me.Label11)
+        Me.TabPage_ML_Library.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_ML_Library.Name = "TabPage_ML_Library"
         Me.TabPage_ML_Library.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_ML_Library.Size = New System.Drawing.Size(262, 520)
         Me.TabPage_ML_Library.Text = "Library"
         Me.TabPage_ML_Library.UseVisualStyleBackColor = True
         '
@@ -626,8 +632,10 @@ Partial Class Form_Main
         'TabPage_ML_News_People
         '
         Me.TabPage_ML_News_People.Controls.Add(Me.TabControl_NEWS_People)
+        Me.TabPage_ML_News_People.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_ML_News_People.Name = "TabPage_ML_News_People"
         Me.TabPage_ML_News_People.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_ML_News_People.Size = New System.Drawing.Size(262, 520)
         Me.TabPage_ML_News_People.Text = "People"
         Me.TabPage_ML_News_People.UseVisualStyleBackColor = True
         '
@@ -635,13 +643,17 @@ Partial Class Form_Main
         '
         Me.TabControl_NEWS_People.Controls.Add(Me.TabPage_NEWS_PeopleBorn)
         Me.TabControl_NEWS_People.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TabControl_NEWS_People.Location = New System.Drawing.Point(0, 0)
         Me.TabControl_NEWS_People.Name = "TabControl_NEWS_People"
+        Me.TabControl_NEWS_People.Size = New System.Drawing.Size(262, 520)
         '
         'TabPage_NEWS_PeopleBorn
         '
         Me.TabPage_NEWS_PeopleBorn.Controls.Add(Me.Panel_News_People)
+        Me.TabPage_NEWS_PeopleBorn.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_NEWS_PeopleBorn.Name = "TabPage_NEWS_PeopleBorn"
         Me.TabPage_NEWS_PeopleBorn.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_NEWS_PeopleBorn.Size = New System.Drawing.Size(254, 494)
         Me.TabPage_NEWS_PeopleBorn.Text = "Born today"
         Me.TabPage_NEWS_PeopleBorn.UseVisualStyleBackColor = True
         '
@@ -650,18 +662,24 @@ Partial Class Form_Main
         Me.Panel_News_People.Controls.Add(Me.WB_News_People_Born)
         Me.Panel_News_People.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Panel_News_People.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel_News_People.Location = New System.Drawing.Point(0, 0)
         Me.Panel_News_People.Name = "Panel_News_People"
+        Me.Panel_News_People.Size = New System.Drawing.Size(254, 494)
         '
         'WB_News_People_Born
         '
         Me.WB_News_People_Born.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WB_News_People_Born.Location = New System.Drawing.Point(0, 0)
         Me.WB_News_People_Born.Name = "WB_News_People_Born"
+        Me.WB_News_People_Born.Size = New System.Drawing.Size(252, 492)
         '
         'TabPage_ML_News_Movies
         '
         Me.TabPage_ML_News_Movies.Controls.Add(Me.TabControl_NEWS_Movies)
+        Me.TabPage_ML_News_Movies.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_ML_News_Movies.Name = "TabPage_ML_News_Movies"
         Me.TabPage_ML_News_Movies.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_ML_News_Movies.Size = New System.Drawing.Size(262, 520)
         Me.TabPage_ML_News_Movies.Text = "News"
         Me.TabPage_ML_News_Movies.UseVisualStyleBackColor = True
         '
@@ -671,13 +689,17 @@ Partial Class Form_Main
         Me.TabControl_NEWS_Movies.Controls.Add(Me.TabPage_NEWS_Movies_ComingSoon)
         Me.TabControl_NEWS_Movies.Controls.Add(Me.TabPage_NEWS_Movies_Theaters)
         Me.TabControl_NEWS_Movies.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TabControl_NEWS_Movies.Location = New System.Drawing.Point(0, 0)
         Me.TabControl_NEWS_Movies.Name = "TabControl_NEWS_Movies"
+        Me.TabControl_NEWS_Movies.Size = New System.Drawing.Size(262, 520)
         '
         'TabPage_NEWS_Movies_BoxOffice
         '
         Me.TabPage_NEWS_Movies_BoxOffice.Controls.Add(Me.Panel3)
+        Me.TabPage_NEWS_Movies_BoxOffice.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_NEWS_Movies_BoxOffice.Name = "TabPage_NEWS_Movies_BoxOffice"
         Me.TabPage_NEWS_Movies_BoxOffice.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_NEWS_Movies_BoxOffice.Size = New System.Drawing.Size(254, 494)
         Me.TabPage_NEWS_Movies_BoxOffice.Text = "Box office"
         Me.TabPage_NEWS_Movies_BoxOffice.UseVisualStyleBackColor = True
         '
@@ -686,18 +708,24 @@ Partial Class Form_Main
         Me.Panel3.Controls.Add(Me.WB_NEWS_Movies_BoxOffice)
         Me.Panel3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Panel3.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel3.Location = New System.Drawing.Point(0, 0)
         Me.Panel3.Name = "Panel3"
+        Me.Panel3.Size = New System.Drawing.Size(254, 494)
         '
         'WB_NEWS_Movies_BoxOffice
         '
         Me.WB_NEWS_Movies_BoxOffice.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WB_NEWS_Movies_BoxOffice.Location = New System.Drawing.Point(0, 0)
         Me.WB_NEWS_Movies_BoxOffice.Name = "WB_NEWS_Movies_BoxOffice"
+        Me.WB_NEWS_Movies_BoxOffice.Size = New System.Drawing.Size(252, 492)
         '
         'TabPage_NEWS_Movies_ComingSoon
         '
         Me.TabPage_NEWS_Movies_ComingSoon.Controls.Add(Me.Panel4)
+        Me.TabPage_NEWS_Movies_ComingSoon.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_NEWS_Movies_ComingSoon.Name = "TabPage_NEWS_Movies_ComingSoon"
         Me.TabPage_NEWS_Movies_ComingSoon.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_NEWS_Movies_ComingSoon.Size = New System.Drawing.Size(254, 494)
         Me.TabPage_NEWS_Movies_ComingSoon.Text = "Coming soon"
         Me.TabPage_NEWS_Movies_ComingSoon.UseVisualStyleBackColor = True
         '
@@ -706,18 +734,24 @@ Partial Class Form_Main
         Me.Panel4.Controls.Add(Me.WB_NEWS_Movies_ComingSoon)
         Me.Panel4.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Panel4.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel4.Location = New System.Drawing.Point(0, 0)
         Me.Panel4.Name = "Panel4"
+        Me.Panel4.Size = New System.Drawing.Size(254, 494)
         '
         'WB_NEWS_Movies_ComingSoon
         '
         Me.WB_NEWS_Movies_ComingSoon.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WB_NEWS_Movies_ComingSoon.Location = New System.Drawing.Point(0, 0)
         Me.WB_NEWS_Movies_ComingSoon.Name = "WB_NEWS_Movies_ComingSoon"
+        Me.WB_NEWS_Movies_ComingSoon.Size = New System.Drawing.Size(252, 492)
         '
         'TabPage_NEWS_Movies_Theaters
         '
         Me.TabPage_NEWS_Movies_Theaters.Controls.Add(Me.Panel2)
+        Me.TabPage_NEWS_Movies_Theaters.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_NEWS_Movies_Theaters.Name = "TabPage_NEWS_Movies_Theaters"
         Me.TabPage_NEWS_Movies_Theaters.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_NEWS_Movies_Theaters.Size = New System.Drawing.Size(254, 494)
         Me.TabPage_NEWS_Movies_Theaters.Text = "In theaters"
         Me.TabPage_NEWS_Movies_Theaters.UseVisualStyleBackColor = True
         '
@@ -726,12 +760,16 @@ Partial Class Form_Main
         Me.Panel2.Controls.Add(Me.WB_NEWS_Movies_Theaters)
         Me.Panel2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Panel2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel2.Location = New System.Drawing.Point(0, 0)
         Me.Panel2.Name = "Panel2"
+        Me.Panel2.Size = New System.Drawing.Size(254, 494)
         '
         'WB_NEWS_Movies_Theaters
         '
         Me.WB_NEWS_Movies_Theaters.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WB_NEWS_Movies_Theaters.Location = New System.Drawing.Point(0, 0)
         Me.WB_NEWS_Movies_Theaters.Name = "WB_NEWS_Movies_Theaters"
+        Me.WB_NEWS_Movies_Theaters.Size = New System.Drawing.Size(252, 492)
         '
         'PB_RND_IMG_1
         '
@@ -817,8 +855,10 @@ Partial Class Form_Main
         Me.TabPage_AddSeries.Controls.Add(Me.CB_Category)
         Me.TabPage_AddSeries.Controls.Add(Me.Button_Remove_Category)
         Me.TabPage_AddSeries.Controls.Add(Me.Button_Add_Movie)
+        Me.TabPage_AddSeries.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_AddSeries.Name = "TabPage_AddSeries"
         Me.TabPage_AddSeries.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_AddSeries.Size = New System.Drawing.Size(542, 512)
         Me.TabPage_AddSeries.Text = "Add movie"
         Me.TabPage_AddSeries.UseVisualStyleBackColor = True
         '
@@ -826,7 +866,7 @@ Partial Class Form_Main
         '
         Me.Label13.Location = New System.Drawing.Point(4, 8)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(70, 13)
+        Me.Label13.Size = New System.Drawing.Size(70, 16)
         Me.Label13.Text = "Movie title:"
         '
         'TB_SearchMovie
@@ -915,7 +955,7 @@ Partial Class Form_Main
         Me.Label1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Label1.Location = New System.Drawing.Point(4, 484)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(56, 13)
+        Me.Label1.Size = New System.Drawing.Size(56, 16)
         Me.Label1.Text = "Category:"
         '
         'CB_Category
@@ -946,8 +986,10 @@ Partial Class Form_Main
         'TabPage_Series
         '
         Me.TabPage_Series.Controls.Add(Me.TabControl_MovieInfo)
+        Me.TabPage_Series.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Series.Name = "TabPage_Series"
         Me.TabPage_Series.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_Series.Size = New System.Drawing.Size(542, 512)
         Me.TabPage_Series.Text = "Movie"
         Me.TabPage_Series.UseVisualStyleBackColor = True
         '
@@ -958,7 +1000,9 @@ Partial Class Form_Main
         Me.TabControl_MovieInfo.Controls.Add(Me.TabPage_MovieTrivia)
         Me.TabControl_MovieInfo.Controls.Add(Me.TabPage_MovieGoofs)
         Me.TabControl_MovieInfo.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TabControl_MovieInfo.Location = New System.Drawing.Point(0, 0)
         Me.TabControl_MovieInfo.Name = "TabControl_MovieInfo"
+        Me.TabControl_MovieInfo.Size = New System.Drawing.Size(542, 512)
         '
         'TabPage_MovieInfo
         '
@@ -1016,8 +1060,10 @@ Partial Class Form_Main
         Me.TabPage_MovieInfo.Controls.Add(Me.TB_Movie_Overview)
         Me.TabPage_MovieInfo.Controls.Add(Me.PBAR_Screen)
         Me.TabPage_MovieInfo.Controls.Add(Me.PB_Movie_Backdrop)
+        Me.TabPage_MovieInfo.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_MovieInfo.Name = "TabPage_MovieInfo"
         Me.TabPage_MovieInfo.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_MovieInfo.Size = New System.Drawing.Size(534, 486)
         Me.TabPage_MovieInfo.Text = "Info"
         Me.TabPage_MovieInfo.UseVisualStyleBackColor = True
         '
@@ -1210,13 +1256,13 @@ Partial Class Form_Main
         Me.TB_Movie_Votes.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.TB_Movie_Votes.Location = New System.Drawing.Point(322, 53)
         Me.TB_Movie_Votes.Name = "TB_Movie_Votes"
-        Me.TB_Movie_Votes.Size = New System.Drawing.Size(208, 14)
+        Me.TB_Movie_Votes.Size = New System.Drawing.Size(208, 16)
         '
         'Label10
         '
         Me.Label10.Location = New System.Drawing.Point(148, 77)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(66, 13)
+        Me.Label10.Size = New System.Drawing.Size(66, 16)
         Me.Label10.Text = "Genre:"
         '
         'TB_Movie_Genre
@@ -1231,7 +1277,7 @@ Partial Class Form_Main
         '
         Me.Label7.Location = New System.Drawing.Point(148, 101)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(66, 13)
+        Me.Label7.Size = New System.Drawing.Size(66, 16)
         Me.Label7.Text = "Director:"
         '
         'TB_Movie_Director
@@ -1246,7 +1292,7 @@ Partial Class Form_Main
         '
         Me.Label6.Location = New System.Drawing.Point(148, 125)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(66, 13)
+        Me.Label6.Size = New System.Drawing.Size(66, 16)
         Me.Label6.Text = "Writer:"
         '
         'TB_Movie_Writer
@@ -1261,7 +1307,7 @@ Partial Class Form_Main
         '
         Me.Label2.Location = New System.Drawing.Point(148, 149)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(66, 13)
+        Me.Label2.Size = New System.Drawing.Size(66, 16)
         Me.Label2.Text = "Studio:"
         '
         'TB_Movie_Studio
@@ -1276,7 +1322,7 @@ Partial Class Form_Main
         '
         Me.Label3.Location = New System.Drawing.Point(148, 173)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(66, 13)
+        Me.Label3.Size = New System.Drawing.Size(66, 16)
         Me.Label3.Text = "Country:"
         '
         'TB_Movie_Country
@@ -1291,7 +1337,7 @@ Partial Class Form_Main
         '
         Me.Label15.Location = New System.Drawing.Point(148, 197)
         Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(66, 13)
+        Me.Label15.Size = New System.Drawing.Size(66, 16)
         Me.Label15.Text = "Language:"
         '
         'TB_Movie_Language
@@ -1306,7 +1352,7 @@ Partial Class Form_Main
         '
         Me.Label4.Location = New System.Drawing.Point(148, 221)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(66, 13)
+        Me.Label4.Size = New System.Drawing.Size(66, 16)
         Me.Label4.Text = "Runtime:"
         '
         'TB_Movie_Runtime
@@ -1320,7 +1366,7 @@ Partial Class Form_Main
         '
         Me.Label9.Location = New System.Drawing.Point(292, 221)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(50, 13)
+        Me.Label9.Size = New System.Drawing.Size(50, 16)
         Me.Label9.Text = "Rated:"
         '
         'TB_Movie_PG
@@ -1335,20 +1381,20 @@ Partial Class Form_Main
         '
         Me.Label5.Location = New System.Drawing.Point(148, 245)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(66, 13)
+        Me.Label5.Size = New System.Drawing.Size(66, 16)
         Me.Label5.Text = "Budget:"
         '
         'Label_Budget
         '
         Me.Label_Budget.Location = New System.Drawing.Point(216, 245)
         Me.Label_Budget.Name = "Label_Budget"
-        Me.Label_Budget.Size = New System.Drawing.Size(110, 13)
+        Me.Label_Budget.Size = New System.Drawing.Size(110, 16)
         '
         'Label14
         '
         Me.Label14.Location = New System.Drawing.Point(330, 245)
         Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(60, 13)
+        Me.Label14.Size = New System.Drawing.Size(60, 16)
         Me.Label14.Text = "Revenue:"
         '
         'Label_Revenue
@@ -1356,7 +1402,7 @@ Partial Class Form_Main
         Me.Label_Revenue.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Label_Revenue.Location = New System.Drawing.Point(392, 245)
         Me.Label_Revenue.Name = "Label_Revenue"
-        Me.Label_Revenue.Size = New System.Drawing.Size(138, 13)
+        Me.Label_Revenue.Size = New System.Drawing.Size(138, 16)
         '
         'CK_Watched
         '
@@ -1378,7 +1424,7 @@ Partial Class Form_Main
         '
         Me.Label8.Location = New System.Drawing.Point(4, 269)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(60, 13)
+        Me.Label8.Size = New System.Drawing.Size(60, 16)
         Me.Label8.Text = "Location:"
         '
         'CB_Movie_Location
@@ -1448,41 +1494,53 @@ Partial Class Form_Main
         'TabPage_MovieQuotes
         '
         Me.TabPage_MovieQuotes.Controls.Add(Me.WB_Movie_Quotes)
+        Me.TabPage_MovieQuotes.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_MovieQuotes.Name = "TabPage_MovieQuotes"
         Me.TabPage_MovieQuotes.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_MovieQuotes.Size = New System.Drawing.Size(534, 486)
         Me.TabPage_MovieQuotes.Text = "Quotes"
         Me.TabPage_MovieQuotes.UseVisualStyleBackColor = True
         '
         'WB_Movie_Quotes
         '
         Me.WB_Movie_Quotes.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WB_Movie_Quotes.Location = New System.Drawing.Point(0, 0)
         Me.WB_Movie_Quotes.Name = "WB_Movie_Quotes"
+        Me.WB_Movie_Quotes.Size = New System.Drawing.Size(534, 486)
         '
         'TabPage_MovieTrivia
         '
         Me.TabPage_MovieTrivia.Controls.Add(Me.WB_Movie_Trivia)
+        Me.TabPage_MovieTrivia.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_MovieTrivia.Name = "TabPage_MovieTrivia"
         Me.TabPage_MovieTrivia.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_MovieTrivia.Size = New System.Drawing.Size(534, 486)
         Me.TabPage_MovieTrivia.Text = "Trivia"
         Me.TabPage_MovieTrivia.UseVisualStyleBackColor = True
         '
         'WB_Movie_Trivia
         '
         Me.WB_Movie_Trivia.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WB_Movie_Trivia.Location = New System.Drawing.Point(0, 0)
         Me.WB_Movie_Trivia.Name = "WB_Movie_Trivia"
+        Me.WB_Movie_Trivia.Size = New System.Drawing.Size(534, 486)
         '
         'TabPage_MovieGoofs
         '
         Me.TabPage_MovieGoofs.Controls.Add(Me.WB_Movie_Goofs)
+        Me.TabPage_MovieGoofs.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_MovieGoofs.Name = "TabPage_MovieGoofs"
         Me.TabPage_MovieGoofs.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_MovieGoofs.Size = New System.Drawing.Size(534, 486)
         Me.TabPage_MovieGoofs.Text = "Goofs"
         Me.TabPage_MovieGoofs.UseVisualStyleBackColor = True
         '
         'WB_Movie_Goofs
         '
         Me.WB_Movie_Goofs.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WB_Movie_Goofs.Location = New System.Drawing.Point(0, 0)
         Me.WB_Movie_Goofs.Name = "WB_Movie_Goofs"
+        Me.WB_Movie_Goofs.Size = New System.Drawing.Size(534, 486)
         '
         'TabPage_Cast
         '
@@ -1492,8 +1550,10 @@ Partial Class Form_Main
         Me.TabPage_Cast.Controls.Add(Me.PBAR_Cast)
         Me.TabPage_Cast.Controls.Add(Me.PB_Cast_Actor)
         Me.TabPage_Cast.Controls.Add(Me.TabControl_Cast)
+        Me.TabPage_Cast.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Cast.Name = "TabPage_Cast"
         Me.TabPage_Cast.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_Cast.Size = New System.Drawing.Size(542, 512)
         Me.TabPage_Cast.Text = "Cast"
         Me.TabPage_Cast.UseVisualStyleBackColor = True
         '
@@ -1535,7 +1595,7 @@ Partial Class Form_Main
         Me.Label_Actor_Update.ForeColor = System.Drawing.Color.DimGray
         Me.Label_Actor_Update.Location = New System.Drawing.Point(4, 190)
         Me.Label_Actor_Update.Name = "Label_Actor_Update"
-        Me.Label_Actor_Update.Size = New System.Drawing.Size(396, 14)
+        Me.Label_Actor_Update.Size = New System.Drawing.Size(396, 16)
         '
         'PBAR_Cast
         '
@@ -1585,8 +1645,10 @@ Partial Class Form_Main
         Me.TabPage_Biography.Controls.Add(Me.Label23)
         Me.TabPage_Biography.Controls.Add(Me.TB_Actor_Nickname)
         Me.TabPage_Biography.Controls.Add(Me.Panel_Cast_Biography)
+        Me.TabPage_Biography.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Biography.Name = "TabPage_Biography"
         Me.TabPage_Biography.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_Biography.Size = New System.Drawing.Size(526, 274)
         Me.TabPage_Biography.Text = "Biography"
         Me.TabPage_Biography.UseVisualStyleBackColor = True
         '
@@ -1594,7 +1656,7 @@ Partial Class Form_Main
         '
         Me.Label16.Location = New System.Drawing.Point(4, 7)
         Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(66, 13)
+        Me.Label16.Size = New System.Drawing.Size(66, 16)
         Me.Label16.Text = "Birthday:"
         '
         'TB_Actor_Birthday
@@ -1608,7 +1670,7 @@ Partial Class Form_Main
         '
         Me.Label29.Location = New System.Drawing.Point(170, 7)
         Me.Label29.Name = "Label29"
-        Me.Label29.Size = New System.Drawing.Size(32, 13)
+        Me.Label29.Size = New System.Drawing.Size(32, 16)
         Me.Label29.Text = "Age:"
         '
         'TB_Actor_Age
@@ -1622,7 +1684,7 @@ Partial Class Form_Main
         '
         Me.Label28.Location = New System.Drawing.Point(252, 7)
         Me.Label28.Name = "Label28"
-        Me.Label28.Size = New System.Drawing.Size(46, 13)
+        Me.Label28.Size = New System.Drawing.Size(46, 16)
         Me.Label28.Text = "Height:"
         '
         'TB_Actor_Height
@@ -1637,7 +1699,7 @@ Partial Class Form_Main
         '
         Me.Label17.Location = New System.Drawing.Point(4, 31)
         Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(66, 13)
+        Me.Label17.Size = New System.Drawing.Size(66, 16)
         Me.Label17.Text = "Birthplace:"
         '
         'TB_Actor_Birthplace
@@ -1652,7 +1714,7 @@ Partial Class Form_Main
         '
         Me.Label22.Location = New System.Drawing.Point(4, 55)
         Me.Label22.Name = "Label22"
-        Me.Label22.Size = New System.Drawing.Size(66, 13)
+        Me.Label22.Size = New System.Drawing.Size(66, 16)
         Me.Label22.Text = "Birth name:"
         '
         'TB_Actor_Birthname
@@ -1666,7 +1728,7 @@ Partial Class Form_Main
         '
         Me.Label23.Location = New System.Drawing.Point(268, 55)
         Me.Label23.Name = "Label23"
-        Me.Label23.Size = New System.Drawing.Size(60, 13)
+        Me.Label23.Size = New System.Drawing.Size(60, 16)
         Me.Label23.Text = "Nickname:"
         '
         'TB_Actor_Nickname
@@ -1689,13 +1751,17 @@ Partial Class Form_Main
         'WB_Cast_Biography
         '
         Me.WB_Cast_Biography.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WB_Cast_Biography.Location = New System.Drawing.Point(0, 0)
         Me.WB_Cast_Biography.Name = "WB_Cast_Biography"
+        Me.WB_Cast_Biography.Size = New System.Drawing.Size(512, 190)
         '
         'TabPage_Filmography
         '
         Me.TabPage_Filmography.Controls.Add(Me.ListView_Filmography)
+        Me.TabPage_Filmography.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Filmography.Name = "TabPage_Filmography"
         Me.TabPage_Filmography.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_Filmography.Size = New System.Drawing.Size(526, 274)
         Me.TabPage_Filmography.Text = "Filmography"
         Me.TabPage_Filmography.UseVisualStyleBackColor = True
         '
@@ -1705,8 +1771,10 @@ Partial Class Form_Main
         Me.ListView_Filmography.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ListView_Filmography.FullRowSelect = True
         Me.ListView_Filmography.HideSelection = False
+        Me.ListView_Filmography.Location = New System.Drawing.Point(0, 0)
         Me.ListView_Filmography.MultiSelect = False
         Me.ListView_Filmography.Name = "ListView_Filmography"
+        Me.ListView_Filmography.Size = New System.Drawing.Size(526, 274)
         Me.ListView_Filmography.View = System.Windows.Forms.View.Details
         '
         'ColumnHeader3
@@ -1733,8 +1801,10 @@ Partial Class Form_Main
         '
         Me.TabPage_Filmography_posters.Controls.Add(Me.Panel_Actor_Posters)
         Me.TabPage_Filmography_posters.Controls.Add(Me.Label_Cast_Images_Posters)
+        Me.TabPage_Filmography_posters.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Filmography_posters.Name = "TabPage_Filmography_posters"
         Me.TabPage_Filmography_posters.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_Filmography_posters.Size = New System.Drawing.Size(526, 274)
         Me.TabPage_Filmography_posters.Text = "Posters"
         Me.TabPage_Filmography_posters.UseVisualStyleBackColor = True
         '
@@ -1742,11 +1812,14 @@ Partial Class Form_Main
         '
         Me.Panel_Actor_Posters.AutoScroll = True
         Me.Panel_Actor_Posters.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel_Actor_Posters.Location = New System.Drawing.Point(0, 18)
         Me.Panel_Actor_Posters.Name = "Panel_Actor_Posters"
+        Me.Panel_Actor_Posters.Size = New System.Drawing.Size(526, 256)
         '
         'Label_Cast_Images_Posters
         '
         Me.Label_Cast_Images_Posters.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Label_Cast_Images_Posters.Location = New System.Drawing.Point(0, 0)
         Me.Label_Cast_Images_Posters.Name = "Label_Cast_Images_Posters"
         Me.Label_Cast_Images_Posters.Size = New System.Drawing.Size(526, 18)
         Me.Label_Cast_Images_Posters.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -1756,8 +1829,10 @@ Partial Class Form_Main
         '
         Me.TabPage_Images.Controls.Add(Me.Panel_IMDb_Cast_Images)
         Me.TabPage_Images.Controls.Add(Me.Panel_IMDb_Cast_Download)
+        Me.TabPage_Images.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Images.Name = "TabPage_Images"
         Me.TabPage_Images.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_Images.Size = New System.Drawing.Size(526, 274)
         Me.TabPage_Images.Text = "IMDb images"
         Me.TabPage_Images.UseVisualStyleBackColor = True
         '
@@ -1765,7 +1840,9 @@ Partial Class Form_Main
         '
         Me.Panel_IMDb_Cast_Images.AutoScroll = True
         Me.Panel_IMDb_Cast_Images.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel_IMDb_Cast_Images.Location = New System.Drawing.Point(0, 0)
         Me.Panel_IMDb_Cast_Images.Name = "Panel_IMDb_Cast_Images"
+        Me.Panel_IMDb_Cast_Images.Size = New System.Drawing.Size(526, 244)
         '
         'Panel_IMDb_Cast_Download
         '
@@ -1773,6 +1850,7 @@ Partial Class Form_Main
         Me.Panel_IMDb_Cast_Download.Controls.Add(Me.PBAR_IMDb_Cast)
         Me.Panel_IMDb_Cast_Download.Controls.Add(Me.Button_IMDB_Cast_Stop)
         Me.Panel_IMDb_Cast_Download.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Panel_IMDb_Cast_Download.Location = New System.Drawing.Point(0, 244)
         Me.Panel_IMDb_Cast_Download.Name = "Panel_IMDb_Cast_Download"
         Me.Panel_IMDb_Cast_Download.Size = New System.Drawing.Size(526, 30)
         Me.Panel_IMDb_Cast_Download.Visible = False
@@ -1782,7 +1860,7 @@ Partial Class Form_Main
         Me.Label_IMDb_Cast_Images.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Label_IMDb_Cast_Images.Location = New System.Drawing.Point(4, 8)
         Me.Label_IMDb_Cast_Images.Name = "Label_IMDb_Cast_Images"
-        Me.Label_IMDb_Cast_Images.Size = New System.Drawing.Size(290, 14)
+        Me.Label_IMDb_Cast_Images.Size = New System.Drawing.Size(290, 16)
         '
         'PBAR_IMDb_Cast
         '
@@ -1804,8 +1882,10 @@ Partial Class Form_Main
         'TabPage_Cast_Trivia
         '
         Me.TabPage_Cast_Trivia.Controls.Add(Me.Panel_Cast_Trivia)
+        Me.TabPage_Cast_Trivia.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Cast_Trivia.Name = "TabPage_Cast_Trivia"
         Me.TabPage_Cast_Trivia.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_Cast_Trivia.Size = New System.Drawing.Size(526, 274)
         Me.TabPage_Cast_Trivia.Text = "Trivia"
         Me.TabPage_Cast_Trivia.UseVisualStyleBackColor = True
         '
@@ -1814,18 +1894,24 @@ Partial Class Form_Main
         Me.Panel_Cast_Trivia.Controls.Add(Me.WB_Cast_Trivia)
         Me.Panel_Cast_Trivia.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Panel_Cast_Trivia.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel_Cast_Trivia.Location = New System.Drawing.Point(0, 0)
         Me.Panel_Cast_Trivia.Name = "Panel_Cast_Trivia"
+        Me.Panel_Cast_Trivia.Size = New System.Drawing.Size(526, 274)
         '
         'WB_Cast_Trivia
         '
         Me.WB_Cast_Trivia.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WB_Cast_Trivia.Location = New System.Drawing.Point(0, 0)
         Me.WB_Cast_Trivia.Name = "WB_Cast_Trivia"
+        Me.WB_Cast_Trivia.Size = New System.Drawing.Size(524, 272)
         '
         'TabPage_Cast_Quotes
         '
         Me.TabPage_Cast_Quotes.Controls.Add(Me.Panel_Cast_Quotes)
+        Me.TabPage_Cast_Quotes.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Cast_Quotes.Name = "TabPage_Cast_Quotes"
         Me.TabPage_Cast_Quotes.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_Cast_Quotes.Size = New System.Drawing.Size(526, 274)
         Me.TabPage_Cast_Quotes.Text = "Quotes"
         Me.TabPage_Cast_Quotes.UseVisualStyleBackColor = True
         '
@@ -1834,12 +1920,16 @@ Partial Class Form_Main
         Me.Panel_Cast_Quotes.Controls.Add(Me.WB_Cast_Quotes)
         Me.Panel_Cast_Quotes.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Panel_Cast_Quotes.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel_Cast_Quotes.Location = New System.Drawing.Point(0, 0)
         Me.Panel_Cast_Quotes.Name = "Panel_Cast_Quotes"
+        Me.Panel_Cast_Quotes.Size = New System.Drawing.Size(526, 274)
         '
         'WB_Cast_Quotes
         '
         Me.WB_Cast_Quotes.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WB_Cast_Quotes.Location = New System.Drawing.Point(0, 0)
         Me.WB_Cast_Quotes.Name = "WB_Cast_Quotes"
+        Me.WB_Cast_Quotes.Size = New System.Drawing.Size(524, 272)
         '
         'TabPage_Cast_Various
         '
@@ -1854,8 +1944,10 @@ Partial Class Form_Main
         Me.TabPage_Cast_Various.Controls.Add(Me.TextBox4)
         Me.TabPage_Cast_Various.Controls.Add(Me.Panel1)
         Me.TabPage_Cast_Various.Controls.Add(Me.WebBrowser1)
+        Me.TabPage_Cast_Various.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Cast_Various.Name = "TabPage_Cast_Various"
         Me.TabPage_Cast_Various.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_Cast_Various.Size = New System.Drawing.Size(526, 274)
         Me.TabPage_Cast_Various.Text = "Various"
         Me.TabPage_Cast_Various.UseVisualStyleBackColor = True
         '
@@ -1864,18 +1956,22 @@ Partial Class Form_Main
         Me.Panel_Cast_Various.Controls.Add(Me.WB_Cast_Various)
         Me.Panel_Cast_Various.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Panel_Cast_Various.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel_Cast_Various.Location = New System.Drawing.Point(0, 0)
         Me.Panel_Cast_Various.Name = "Panel_Cast_Various"
+        Me.Panel_Cast_Various.Size = New System.Drawing.Size(526, 274)
         '
         'WB_Cast_Various
         '
         Me.WB_Cast_Various.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WB_Cast_Various.Location = New System.Drawing.Point(0, 0)
         Me.WB_Cast_Various.Name = "WB_Cast_Various"
+        Me.WB_Cast_Various.Size = New System.Drawing.Size(524, 272)
         '
         'Label24
         '
         Me.Label24.Location = New System.Drawing.Point(4, 7)
         Me.Label24.Name = "Label24"
-        Me.Label24.Size = New System.Drawing.Size(66, 13)
+        Me.Label24.Size = New System.Drawing.Size(66, 16)
         Me.Label24.Visible = False
         '
         'TextBox1
@@ -1889,7 +1985,7 @@ Partial Class Form_Main
         '
         Me.Label25.Location = New System.Drawing.Point(4, 31)
         Me.Label25.Name = "Label25"
-        Me.Label25.Size = New System.Drawing.Size(66, 13)
+        Me.Label25.Size = New System.Drawing.Size(66, 16)
         Me.Label25.Visible = False
         '
         'TextBox2
@@ -1903,7 +1999,7 @@ Partial Class Form_Main
         '
         Me.Label26.Location = New System.Drawing.Point(4, 55)
         Me.Label26.Name = "Label26"
-        Me.Label26.Size = New System.Drawing.Size(66, 13)
+        Me.Label26.Size = New System.Drawing.Size(66, 16)
         Me.Label26.Visible = False
         '
         'TextBox3
@@ -1917,7 +2013,7 @@ Partial Class Form_Main
         '
         Me.Label27.Location = New System.Drawing.Point(4, 79)
         Me.Label27.Name = "Label27"
-        Me.Label27.Size = New System.Drawing.Size(66, 13)
+        Me.Label27.Size = New System.Drawing.Size(66, 16)
         Me.Label27.Visible = False
         '
         'TextBox4
@@ -1938,7 +2034,9 @@ Partial Class Form_Main
         'WebBrowser2
         '
         Me.WebBrowser2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WebBrowser2.Location = New System.Drawing.Point(0, 0)
         Me.WebBrowser2.Name = "WebBrowser2"
+        Me.WebBrowser2.Size = New System.Drawing.Size(200, 100)
         '
         'WebBrowser1
         '
@@ -1968,8 +2066,10 @@ Partial Class Form_Main
         Me.TabPage_Posters.Controls.Add(Me.Label_Posters_Page)
         Me.TabPage_Posters.Controls.Add(Me.Label_Posters_Next)
         Me.TabPage_Posters.Controls.Add(Me.PB_Posters_Next)
+        Me.TabPage_Posters.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Posters.Name = "TabPage_Posters"
         Me.TabPage_Posters.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_Posters.Size = New System.Drawing.Size(542, 512)
         Me.TabPage_Posters.Text = "Posters"
         Me.TabPage_Posters.UseVisualStyleBackColor = True
         '
@@ -2113,7 +2213,7 @@ Partial Class Form_Main
         Me.Label_Posters_Prev.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Label_Posters_Prev.Location = New System.Drawing.Point(122, 459)
         Me.Label_Posters_Prev.Name = "Label_Posters_Prev"
-        Me.Label_Posters_Prev.Size = New System.Drawing.Size(90, 14)
+        Me.Label_Posters_Prev.Size = New System.Drawing.Size(90, 16)
         Me.Label_Posters_Prev.Text = "Previous page"
         Me.Label_Posters_Prev.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -2121,7 +2221,7 @@ Partial Class Form_Main
         '
         Me.Label_Posters_Page.Location = New System.Drawing.Point(216, 459)
         Me.Label_Posters_Page.Name = "Label_Posters_Page"
-        Me.Label_Posters_Page.Size = New System.Drawing.Size(110, 14)
+        Me.Label_Posters_Page.Size = New System.Drawing.Size(110, 16)
         Me.Label_Posters_Page.Text = "Page 0/0"
         Me.Label_Posters_Page.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -2130,7 +2230,7 @@ Partial Class Form_Main
         Me.Label_Posters_Next.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Label_Posters_Next.Location = New System.Drawing.Point(330, 459)
         Me.Label_Posters_Next.Name = "Label_Posters_Next"
-        Me.Label_Posters_Next.Size = New System.Drawing.Size(90, 14)
+        Me.Label_Posters_Next.Size = New System.Drawing.Size(90, 16)
         Me.Label_Posters_Next.Text = "Next page"
         Me.Label_Posters_Next.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -2163,8 +2263,10 @@ Partial Class Form_Main
         Me.TabPage_Fanart.Controls.Add(Me.Label_Fanart_Page)
         Me.TabPage_Fanart.Controls.Add(Me.Label_Fanart_Next)
         Me.TabPage_Fanart.Controls.Add(Me.PB_Fanart_Next)
+        Me.TabPage_Fanart.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Fanart.Name = "TabPage_Fanart"
         Me.TabPage_Fanart.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_Fanart.Size = New System.Drawing.Size(542, 512)
         Me.TabPage_Fanart.Text = "Fanart"
         Me.TabPage_Fanart.UseVisualStyleBackColor = True
         '
@@ -2299,7 +2401,7 @@ Partial Class Form_Main
         Me.Label_Fanart_Prev.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Label_Fanart_Prev.Location = New System.Drawing.Point(122, 459)
         Me.Label_Fanart_Prev.Name = "Label_Fanart_Prev"
-        Me.Label_Fanart_Prev.Size = New System.Drawing.Size(90, 14)
+        Me.Label_Fanart_Prev.Size = New System.Drawing.Size(90, 16)
         Me.Label_Fanart_Prev.Text = "Previous page"
         Me.Label_Fanart_Prev.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -2307,7 +2409,7 @@ Partial Class Form_Main
         '
         Me.Label_Fanart_Page.Location = New System.Drawing.Point(216, 459)
         Me.Label_Fanart_Page.Name = "Label_Fanart_Page"
-        Me.Label_Fanart_Page.Size = New System.Drawing.Size(110, 14)
+        Me.Label_Fanart_Page.Size = New System.Drawing.Size(110, 16)
         Me.Label_Fanart_Page.Text = "Page 0/0"
         Me.Label_Fanart_Page.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -2316,7 +2418,7 @@ Partial Class Form_Main
         Me.Label_Fanart_Next.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Label_Fanart_Next.Location = New System.Drawing.Point(330, 459)
         Me.Label_Fanart_Next.Name = "Label_Fanart_Next"
-        Me.Label_Fanart_Next.Size = New System.Drawing.Size(90, 14)
+        Me.Label_Fanart_Next.Size = New System.Drawing.Size(90, 16)
         Me.Label_Fanart_Next.Text = "Next page"
         Me.Label_Fanart_Next.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -2333,8 +2435,10 @@ Partial Class Form_Main
         '
         Me.TabPage_IMDB_Images.Controls.Add(Me.Panel_IMDB_Movie_Images)
         Me.TabPage_IMDB_Images.Controls.Add(Me.Panel_IMDb_Movie_Download)
+        Me.TabPage_IMDB_Images.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_IMDB_Images.Name = "TabPage_IMDB_Images"
         Me.TabPage_IMDB_Images.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_IMDB_Images.Size = New System.Drawing.Size(542, 512)
         Me.TabPage_IMDB_Images.Text = "IMDb images"
         Me.TabPage_IMDB_Images.UseVisualStyleBackColor = True
         '
@@ -2342,7 +2446,9 @@ Partial Class Form_Main
         '
         Me.Panel_IMDB_Movie_Images.AutoScroll = True
         Me.Panel_IMDB_Movie_Images.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel_IMDB_Movie_Images.Location = New System.Drawing.Point(0, 0)
         Me.Panel_IMDB_Movie_Images.Name = "Panel_IMDB_Movie_Images"
+        Me.Panel_IMDB_Movie_Images.Size = New System.Drawing.Size(542, 482)
         '
         'Panel_IMDb_Movie_Download
         '
@@ -2350,6 +2456,7 @@ Partial Class Form_Main
         Me.Panel_IMDb_Movie_Download.Controls.Add(Me.PBAR_IMDb_Movie)
         Me.Panel_IMDb_Movie_Download.Controls.Add(Me.Button_IMDB_Stop)
         Me.Panel_IMDb_Movie_Download.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Panel_IMDb_Movie_Download.Location = New System.Drawing.Point(0, 482)
         Me.Panel_IMDb_Movie_Download.Name = "Panel_IMDb_Movie_Download"
         Me.Panel_IMDb_Movie_Download.Size = New System.Drawing.Size(542, 30)
         Me.Panel_IMDb_Movie_Download.Visible = False
@@ -2359,7 +2466,7 @@ Partial Class Form_Main
         Me.Label_IMDb_Movie_Images.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Label_IMDb_Movie_Images.Location = New System.Drawing.Point(4, 8)
         Me.Label_IMDb_Movie_Images.Name = "Label_IMDb_Movie_Images"
-        Me.Label_IMDb_Movie_Images.Size = New System.Drawing.Size(300, 14)
+        Me.Label_IMDb_Movie_Images.Size = New System.Drawing.Size(300, 16)
         '
         'PBAR_IMDb_Movie
         '
@@ -2388,8 +2495,10 @@ Partial Class Form_Main
         Me.TabPage_Video.Controls.Add(Me.Label_Video_Line)
         Me.TabPage_Video.Controls.Add(Me.Button_Find_YouTube_Video)
         Me.TabPage_Video.Controls.Add(Me.Button_Find_YouTube_Bloopers)
+        Me.TabPage_Video.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Video.Name = "TabPage_Video"
         Me.TabPage_Video.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_Video.Size = New System.Drawing.Size(542, 512)
         Me.TabPage_Video.Text = "Video"
         Me.TabPage_Video.UseVisualStyleBackColor = True
         '
@@ -2467,7 +2576,7 @@ Partial Class Form_Main
         Me.Label_Video_URL.ForeColor = System.Drawing.Color.Blue
         Me.Label_Video_URL.Location = New System.Drawing.Point(4, 354)
         Me.Label_Video_URL.Name = "Label_Video_URL"
-        Me.Label_Video_URL.Size = New System.Drawing.Size(534, 13)
+        Me.Label_Video_URL.Size = New System.Drawing.Size(534, 16)
         Me.Label_Video_URL.Text = "Youtube URL: ----"
         Me.Label_Video_URL.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -2508,8 +2617,10 @@ Partial Class Form_Main
         Me.TabPage_Clips.Controls.Add(Me.Label_Clips)
         Me.TabPage_Clips.Controls.Add(Me.WebBrowser_Clips)
         Me.TabPage_Clips.Controls.Add(Me.ListView_Clips)
+        Me.TabPage_Clips.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Clips.Name = "TabPage_Clips"
         Me.TabPage_Clips.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_Clips.Size = New System.Drawing.Size(542, 512)
         Me.TabPage_Clips.Text = "Clips"
         Me.TabPage_Clips.UseVisualStyleBackColor = True
         '
@@ -2563,8 +2674,10 @@ Partial Class Form_Main
         Me.TabPage_Bloopers.Controls.Add(Me.ListView_Bloopers)
         Me.TabPage_Bloopers.Controls.Add(Me.Label_Line_Bloopers)
         Me.TabPage_Bloopers.Controls.Add(Me.Label_Bloopers_Disclaimer)
+        Me.TabPage_Bloopers.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Bloopers.Name = "TabPage_Bloopers"
         Me.TabPage_Bloopers.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage_Bloopers.Size = New System.Drawing.Size(542, 512)
         Me.TabPage_Bloopers.Text = "Bloopers"
         Me.TabPage_Bloopers.UseVisualStyleBackColor = True
         '
@@ -2578,7 +2691,7 @@ Partial Class Form_Main
         '
         Me.Label20.Location = New System.Drawing.Point(397, 4)
         Me.Label20.Name = "Label20"
-        Me.Label20.Size = New System.Drawing.Size(141, 14)
+        Me.Label20.Size = New System.Drawing.Size(141, 16)
         Me.Label20.Text = "Random videos:"
         '
         'PB_Bloopers_1
@@ -2654,7 +2767,7 @@ Partial Class Form_Main
         '
         Me.Label12.Location = New System.Drawing.Point(4, 263)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(46, 13)
+        Me.Label12.Size = New System.Drawing.Size(46, 16)
         Me.Label12.Text = "Search:"
         '
         'TB_Bloopers_Search
@@ -2678,7 +2791,7 @@ Partial Class Form_Main
         Me.Label_Bloopers_Indexed.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Label_Bloopers_Indexed.Location = New System.Drawing.Point(282, 263)
         Me.Label_Bloopers_Indexed.Name = "Label_Bloopers_Indexed"
-        Me.Label_Bloopers_Indexed.Size = New System.Drawing.Size(256, 14)
+        Me.Label_Bloopers_Indexed.Size = New System.Drawing.Size(256, 16)
         Me.Label_Bloopers_Indexed.Text = "Total video indexed: 0"
         Me.Label_Bloopers_Indexed.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -3051,8 +3164,7 @@ Partial Class Form_Main
         '
         'Form_Main
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.Color.Lavender
         Me.ClientSize = New System.Drawing.Size(914, 646)
         Me.Controls.Add(Me.Panel_Wait)

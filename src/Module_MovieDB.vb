@@ -551,7 +551,7 @@ Module Module_MovieDB
 
                 'save the image
                 my_ImageParam.Param(0) = New Drawing.Imaging.EncoderParameter(Drawing.Imaging.Encoder.Quality, 85L)
-                my_OutputImage.Save(Path.GetDirectoryName(my_ImageFile) & "\" & my_ImagePrefix & Path.GetFileName(my_ImageFile), my_ImageEncInfo, my_ImageParam)
+                my_OutputImage.Save(Path.Combine(Path.GetDirectoryName(my_ImageFile), my_ImagePrefix & Path.GetFileName(my_ImageFile)), my_ImageEncInfo, my_ImageParam)
 
                 'free resources
                 my_LoadedImage.Dispose()
@@ -571,7 +571,7 @@ Module Module_MovieDB
 
                 'save the image
                 my_ImageParam.Param(0) = New Drawing.Imaging.EncoderParameter(Drawing.Imaging.Encoder.Quality, 85L)
-                my_OutputImage.Save(Path.GetDirectoryName(my_ImageFile) & "\" & my_ImagePrefix & Path.GetFileName(my_ImageFile), my_ImageEncInfo, my_ImageParam)
+                my_OutputImage.Save(Path.Combine(Path.GetDirectoryName(my_ImageFile), my_ImagePrefix & Path.GetFileName(my_ImageFile)), my_ImageEncInfo, my_ImageParam)
 
                 'free resources
                 my_LoadedImage.Dispose()

@@ -73,8 +73,18 @@ Public Class AppFixture
     End Sub
 
     Public Function CallPrivate(ByVal my_Name As String, ParamArray my_Args() As Object) As Object
-        Return GetType(Form_Main).GetMethod(my_Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(Main, my_Args)
+        Return CallOn(Main, my_Name, my_Args)
     End Function
+
+    Public Function CallOn(ByVal my_Target As Object, ByVal my_Name As String, ParamArray my_Args() As Object) As Object
+        Return my_Target.GetType.GetMethod(my_Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(my_Target, my_Args)
+    End Function
+
+    ' Right-clicks the movie's node, as a user does before using the movie menu.
+    Public Sub RightClickMovie(ByVal my_ID As String)
+        Dim my_Node As TreeNode = Main.TreeView_TV.Nodes.Find(my_ID, True).First
+        CallPrivate("TreeView_TV_NodeMouseClick", Main.TreeView_TV, New TreeNodeMouseClickEventArgs(my_Node, MouseButtons.Right, 1, 0, 0))
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Closer.Stop()

@@ -53,4 +53,133 @@ Public Class JobTests
         Assert.NotEmpty(App.Main.ListView_Cast.Items)
     End Sub
 
+    <Fact>
+    Public Sub PostersAndFanart_PageThroughTheImages()
+        App.AddMovie("orbit small things", "508", "Science Fiction")
+        App.SelectMovie("508")
+        App.Main.TabControl_Tv.SelectedTab = App.Main.TabPage_Posters
+        Application.DoEvents()
+        Assert.Equal("Page 1/2", App.Main.Label_Posters_Page.Text)
+        Assert.NotNull(App.Main.PB_Posters_1.Image)
+        App.Click("PB_Posters_Next_Click")
+        Assert.Equal("Page 2/2", App.Main.Label_Posters_Page.Text)
+        App.Click("PB_Posters_Next_Click")
+        Assert.Equal("Page 2/2", App.Main.Label_Posters_Page.Text)
+        App.Click("PB_Posters_Prev_Click")
+        App.Click("PB_Posters_Prev_Click")
+        Assert.Equal("Page 1/2", App.Main.Label_Posters_Page.Text)
+
+        App.Main.TabControl_Tv.SelectedTab = App.Main.TabPage_Fanart
+        Application.DoEvents()
+        Assert.Equal("Page 1/2", App.Main.Label_Fanart_Page.Text)
+        Assert.NotNull(App.Main.PB_Fanart_1.Image)
+        App.Click("PB_Fanart_Next_Click")
+        Assert.Equal("Page 2/2", App.Main.Label_Fanart_Page.Text)
+        App.Main.TabControl_Tv.SelectedTab = App.Main.TabPage_AddSeries
+    End Sub
+
+    <Fact>
+    Public Sub WatchedAndLocation_AreSaved()
+        App.AddMovie("night train orvella", "506", "Thriller")
+        App.SelectMovie("506")
+        App.Main.CK_Watched.Checked = True
+        App.Click("CK_Watched_Click")
+        App.Main.CB_Movie_Location.Text = "Shelf 3"
+        App.Click("PB_Location_Click")
+        Dim my_Read As New Class_XMLDB(DBFILE_Movies)
+        my_Read.DB_Open("", "")
+        my_Read.RS_Search("id='506'")
+        Assert.Equal("Y", my_Read.RS_SearchResult(0)("watched"))
+        Assert.Equal("Shelf 3", my_Read.RS_SearchResult(0)("location"))
+        Assert.Equal("Watched", App.Main.TreeView_TV.Nodes.Find("506", True).First.ImageKey)
+        Assert.Contains("Shelf 3", App.Main.CB_Movie_Location.Items.Cast(Of Object).Select(Function(i) i.ToString))
+    End Sub
+
+    <Fact>
+    Public Sub Filter_HighlightsMatchesOrSaysNotFound()
+        App.AddMovie("last night train", "507", "Thriller")
+        App.Main.TB_Filter.Text = "LAST night"
+        App.Click("PB_Search_Movie_Click")
+        Assert.Equal(Drawing.Color.Gold, App.Main.TreeView_TV.Nodes.Find("507", True).First.BackColor)
+        App.Dialogs.Clear()
+        App.Main.TB_Filter.Text = "no such title"
+        App.Click("PB_Search_Movie_Click")
+        Assert.Contains(App.Dialogs, Function(d) d.Contains("Movie not found"))
+        App.Click("PB_Search_Clear_Click")
+        Assert.Equal("", App.Main.TB_Filter.Text)
+    End Sub
+
+    <Fact>
+    Public Sub MovieMenu_ChangesCategoryUpdatesAndDeletes()
+        App.AddMovie("tinsmith velmar", "505", "Drama")
+        App.RightClickMovie("505")
+        App.Main.TSCB_Movie.SelectedIndex = App.Main.TSCB_Movie.Items.IndexOf("Comedy")
+        Application.DoEvents()
+        Assert.Equal("Comedy", App.Main.TreeView_TV.Nodes.Find("505", True).First.Parent.Name)
+
+        File.Delete(DB_PATH_Movies & "505.json")
+        App.RightClickMovie("505")
+        App.Click("TSM_Upd_Series_Click")
+        Assert.True(File.Exists(DB_PATH_Movies & "505.json"))
+        Assert.Equal("Comedy", App.Main.TreeView_TV.Nodes.Find("505", True).First.Parent.Name)
+
+        App.Dialogs.Clear()
+        App.RightClickMovie("505")
+        App.Click("TSM_Del_Movie_Click")
+        Assert.Contains(App.Dialogs, Function(d) d.Contains("Delete [The Tinsmith of Velmar]"))
+        Assert.False(DBXML_Movies.RS_Search("id='505'"))
+        Assert.Empty(App.Main.TreeView_TV.Nodes.Find("505", True))
+    End Sub
+
+    <Fact>
+    Public Sub RemoveCategory_AsksAndRemovesIt()
+        App.Dialogs.Clear()
+        App.Main.CB_Category.Text = ""
+        App.Click("Button_Remove_Category_Click")
+        Assert.Contains(App.Dialogs, Function(d) d.Contains("Select a category to remove"))
+        App.Main.CB_Category.Text = "Mystery"
+        App.Click("Button_Remove_Category_Click")
+        Dim my_Categories As New Class_XMLDB(DB_PATH & "Categories.xml")
+        my_Categories.DB_Open("", "")
+        Assert.False(my_Categories.RS_Search("category='Mystery'"))
+        Assert.True(my_Categories.RS_Search("category='Horror'"))
+    End Sub
+
+    <Fact>
+    Public Sub CompactDB_RemovesImagesOfMoviesNoLongerInTheDB()
+        App.AddMovie("lantern winter", "503", "Drama")
+        App.SelectMovie("503")
+        Dim my_Orphan As String = DB_PATH_Images_Poster & "999999"
+        Directory.CreateDirectory(my_Orphan)
+        File.WriteAllText(my_Orphan & Path.DirectorySeparatorChar & "x.jpg", "x")
+        App.Dialogs.Clear()
+        App.Click("PB_CompactDB_Click")
+        Assert.False(Directory.Exists(my_Orphan))
+        Assert.NotEmpty(Directory.GetFiles(DB_PATH_Images_Poster & "503"))
+        Assert.Contains(App.Dialogs, Function(d) d.Contains("Removed 1 images"))
+    End Sub
+
+    <Fact>
+    Public Sub Export_WritesTheLibraryInEachFormat()
+        App.AddMovie("lantern keeper returns", "502", "Adventure")
+        Dim my_Export As Form_Export = Free_MovieDB.My.MyProject.Forms.Form_Export
+        my_Export.Show()
+        For Each my_Format As String In {"TXT", "CSV", "XML"}
+            Dim my_File As String = Path.Combine(Path.GetTempPath(), "fmdb-export." & my_Format.ToLower)
+            If File.Exists(my_File) Then File.Delete(my_File)
+            my_Export.RadioButton_TXT.Checked = my_Format = "TXT"
+            my_Export.RadioButton_CSV.Checked = my_Format = "CSV"
+            my_Export.RadioButton_XML.Checked = my_Format = "XML"
+            my_Export.TB_File.Text = my_File
+            App.CallOn(my_Export, "Button_Export_Click", my_Export, EventArgs.Empty)
+            Assert.Contains("The Lantern Keeper Returns", File.ReadAllText(my_File))
+        Next
+        Assert.Equal("XML", Config_Read("exportFormat").ToUpper)
+        App.Dialogs.Clear()
+        my_Export.TB_File.Text = ""
+        App.CallOn(my_Export, "Button_Export_Click", my_Export, EventArgs.Empty)
+        Assert.Contains(App.Dialogs, Function(d) d.Contains("Select a file"))
+        my_Export.Close()
+    End Sub
+
 End Class
