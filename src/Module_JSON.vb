@@ -79,7 +79,6 @@ Module Module_JSON
 
             Return True
         Catch ex As Exception
-            WEB_Error_404 = True
             If ex.Message.Contains("404") Then WEB_Error_404 = True
 
             Update_LOG("ERROR [WEB_Download_JSON] [" & Replace(my_URL, PRG_APIKEY, "<APIKEY>") & "] [" & Replace(ex.Message, PRG_APIKEY, "<APIKEY>") & "]", False, "", False)

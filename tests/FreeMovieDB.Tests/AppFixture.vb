@@ -16,6 +16,7 @@ Public Class AppFixture
     Public ReadOnly StandIn As Process
     Public ReadOnly StandInPort As Integer
     Public ReadOnly StartTitle As String
+    Public AcceptFolder As Boolean = False
     Private ReadOnly Closer As New Timer With {.Interval = 300}
 
     Public Sub New()
@@ -45,12 +46,18 @@ Public Class AppFixture
 
     Public Sub CloseDialogs()
         For Each my_Form As Form In Application.OpenForms.Cast(Of Form).ToArray
-            If my_Form IsNot Main AndAlso my_Form.Modal Then
+            If AcceptFolder AndAlso IsFolderDialog(my_Form) Then
+                my_Form.DialogResult = DialogResult.OK
+            ElseIf my_Form IsNot Main AndAlso my_Form.Modal Then
                 Dialogs.Add(String.Join(" ", my_Form.GetType.GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) f.GetValue(my_Form))))
                 my_Form.Close()
             End If
         Next
     End Sub
+
+    Private Function IsFolderDialog(ByVal my_Control As Control) As Boolean
+        Return my_Control.GetType.FullName.Contains("FolderBrowser") OrElse my_Control.Controls.Cast(Of Control).Any(Function(c) IsFolderDialog(c))
+    End Function
 
     Public Sub Click(ByVal my_Handler As String)
         CallPrivate(my_Handler, Main, EventArgs.Empty)

@@ -182,4 +182,136 @@ Public Class JobTests
         my_Export.Close()
     End Sub
 
+    <Fact>
+    Public Sub ScanFolder_SearchesMovieFilesShorteningTheirNames()
+        Dim my_Dir As String = Path.Combine(Path.GetTempPath(), "fmdb-scan")
+        If Directory.Exists(my_Dir) Then Directory.Delete(my_Dir, True)
+        Directory.CreateDirectory(my_Dir)
+        File.WriteAllText(Path.Combine(my_Dir, "Orbit.of.Small.Things.2019.720p.mkv"), "")
+        File.WriteAllText(Path.Combine(my_Dir, "notes.txt"), "")
+        App.Main.FolderBrowserDialog_Movie.SelectedPath = my_Dir
+        App.AcceptFolder = True
+        Try
+            App.Click("Button_ScanDir_Click")
+        Finally
+            App.AcceptFolder = False
+        End Try
+        Assert.Equal({"508"}, App.Main.ListView_SearchMovie.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+    End Sub
+
+    <Fact>
+    Public Sub Actor_ShowsTMDbDataFilmographyAndItsMenu()
+        App.AddMovie("lantern keeper brask", "501", "Action")
+        App.AddMovie("lantern keeper returns", "502", "Adventure")
+        App.SelectMovie("501")
+        App.Main.TabControl_Tv.SelectedTab = App.Main.TabPage_Cast
+        App.Main.ListView_Cast.Items(0).Selected = True
+        Application.DoEvents()
+        Dim my_ActorID As String = App.Main.ListView_Cast.Items(0).Name
+        Assert.True(File.Exists(DB_PATH_Actors & "actor-" & my_ActorID & ".json"))
+        Assert.NotNull(App.Main.PB_Cast_Actor.Image)
+        Dim my_Titles = App.Main.ListView_Filmography.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToList
+        Assert.Contains("The Lantern Keeper Returns", my_Titles)
+
+        Dim my_Other As ListViewItem = App.Main.ListView_Filmography.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "The Lantern Keeper Returns")
+        App.Main.TabControl_Cast.SelectedTab = App.Main.TabPage_Filmography
+        Application.DoEvents()
+        App.Main.ListView_Filmography.SelectedItems.Clear()
+        my_Other.Selected = True
+        App.CallPrivate("ListView_Filmography_MouseClick", App.Main.ListView_Filmography, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+        Assert.True(App.Main.TSM_Show_Movie.Available)
+        App.Main.CMS_Filmography.Close()
+        App.CallPrivate("TSM_Show_Search_Movie_Click", App.Main.TSM_Show_Movie, EventArgs.Empty)
+        Assert.Equal("The Lantern Keeper Returns", App.Main.TB_Movie_Title.Text)
+        App.Main.TabControl_Tv.SelectedTab = App.Main.TabPage_AddSeries
+    End Sub
+
+    <Fact>
+    Public Sub Library_ShowsPostersByCategoryAndOpensTheMovie()
+        App.AddMovie("lantern winter", "503", "Drama")
+        App.CallPrivate("Refresh_MovieDB_Tree", "", False)
+        App.Main.TabControl_MovieList.SelectedTab = App.Main.TabPage_ML_Library
+        App.CallPrivate("Refresh_Library")
+        Application.DoEvents()
+        Dim my_Poster As PictureBox = App.Main.Panel_Library.Controls.OfType(Of PictureBox).First(Function(p) p.Tag.ToString.StartsWith("503\"))
+        Assert.Equal("503\Drama\A Lantern in Winter", my_Poster.Tag)
+        Assert.NotNull(my_Poster.Image)
+        App.CallPrivate("Library_View_Select", my_Poster, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Assert.Equal("A Lantern in Winter", App.Main.TB_Movie_Title.Text)
+        App.Main.TabControl_MovieList.SelectedTab = App.Main.TabPage_ML_Tree
+    End Sub
+
+    <Fact>
+    Public Sub RotatingFanart_ShowsBackdropsOfTheLibrary()
+        App.AddMovie("lantern keeper brask", "501", "Action")
+        App.SelectMovie("501")
+        App.Click("PB_Rotate_Fanart_Click")
+        Assert.NotNull(App.Main.PB_RND_IMG_1.Image)
+        Assert.Contains("wallpapers", App.Main.PB_RND_IMG_1.Tag.ToString)
+    End Sub
+
+    <Fact>
+    Public Sub FailedDownload_GoesOfflineUntilTheRedLabelIsClicked()
+        App.AddMovie("winter glass", "504", "Drama")
+        Dim my_Port As Integer = WEB_Proxy_Config.ProxyPort
+        WEB_Proxy_Config.ProxyPort = 9
+        Try
+            App.RightClickMovie("504")
+            App.Click("TSM_Upd_Series_Click")
+        Finally
+            WEB_Proxy_Config.ProxyPort = my_Port
+        End Try
+        Assert.True(PRG_OFFLINE_Mode)
+        Assert.True(App.Main.Label_Offline.Visible)
+        Assert.True(File.Exists(DB_PATH_Movies & "504.json.bak"))
+        App.Click("Label_Offline_Click")
+        Assert.False(PRG_OFFLINE_Mode)
+        Assert.False(App.Main.Label_Offline.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateAll_DownloadsEveryMovieAgain()
+        App.AddMovie("night train orvella", "506", "Thriller")
+        File.Delete(DB_PATH_Movies & "506.json")
+        App.Click("PB_UpdateAll_Click")
+        Assert.True(File.Exists(DB_PATH_Movies & "506.json"))
+        Assert.NotEmpty(App.Main.TreeView_TV.Nodes.Find("506", True))
+    End Sub
+
+    <Fact>
+    Public Sub MovieInfoMenu_NamesBothIds()
+        App.AddMovie("lantern keeper brask", "501", "Action")
+        App.SelectMovie("501")
+        Assert.Same(App.Main.CMS_Info, App.Main.TB_Movie_Title.ContextMenuStrip)
+        Assert.Equal("TheMovieDB.org id: 501 - IMDb.com id: tt9990501", App.Main.TSM_Info.Text)
+    End Sub
+
+    <Fact>
+    Public Sub DownloadMovie_RestoresTheLastCopyWhenTheServerNoLongerKnowsIt()
+        File.WriteAllText(DB_PATH_Movies & "777.json", "{""id"":777,""title"":""Kept""}")
+        Assert.True(App.Main.Download_Movie("777"))
+        Assert.Contains("Kept", File.ReadAllText(DB_PATH_Movies & "777.json"))
+        Assert.False(File.Exists(DB_PATH_Movies & "777.json.bak"))
+        Assert.False(PRG_OFFLINE_Mode)
+        File.Delete(DB_PATH_Movies & "777.json")
+    End Sub
+
+    <Fact>
+    Public Sub AddSeriesToDB_KeepsWatchedAndLocationAndTreeGroupsByCategory()
+        App.AddMovie("tinsmith velmar", "505", "Drama")
+        DBXML_Movies.RS_Search("id='505'")
+        DBXML_Movies.RS_SearchResult(0)("watched") = "Y"
+        DBXML_Movies.RS_SearchResult(0)("location") = "Box 1"
+        Assert.True(App.CallPrivate("Add_SeriesToDB", "505", "", "Family"))
+        DBXML_Movies.RS_Search("id='505'")
+        Assert.Equal("Y", DBXML_Movies.RS_SearchResult(0)("watched"))
+        Assert.Equal("Box 1", DBXML_Movies.RS_SearchResult(0)("location"))
+        Assert.Equal("The Tinsmith of Velmar", DBXML_Movies.RS_SearchResult(0)("title"))
+        App.CallPrivate("Refresh_MovieDB_Tree", "", False)
+        Dim my_Node As TreeNode = App.Main.TreeView_TV.Nodes.Find("505", True).First
+        Assert.Equal("Family", my_Node.Parent.Name)
+        Assert.Equal("Watched", my_Node.ImageKey)
+        Assert.Equal(App.Main.TreeView_TV.Nodes.Count, App.Main.TreeView_TV.Nodes.Cast(Of TreeNode).Select(Function(n) n.Name).Distinct.Count)
+    End Sub
+
 End Class
