@@ -47,7 +47,7 @@ Module Module_MyFunctions
     Private LOG_Lock As New Object
 
     Public Sub Init_PRG_Data(ByVal my_ExePath As String)
-        DAT_Path = Path.GetDirectoryName(my_ExePath) & "\"
+        DAT_Path = Path.GetDirectoryName(my_ExePath) & Path.DirectorySeparatorChar
         Dim my_Args() As String = Environment.GetCommandLineArgs()
         DAT_Command = my_Args.Length > 1
         For Each my_Arg As String In my_Args

@@ -1,0 +1,63 @@
+<Collection("App")>
+Public Class ImageTests
+
+    Private ReadOnly App As AppFixture
+
+    Public Sub New(ByVal my_Fixture As AppFixture)
+        App = my_Fixture
+    End Sub
+
+    Private Function ShowBackdrop() As String
+        App.AddMovie("lantern keeper brask", "501", "Action")
+        App.SelectMovie("501")
+        Return App.Main.PB_Movie_Backdrop.Tag.ToString
+    End Function
+
+    <Fact>
+    Public Sub FullImage_OpensOnClickAndClosesOnEscOrLeftClick()
+        Dim my_File As String = ShowBackdrop()
+        App.CallPrivate("PB_Images_Click", App.Main.PB_Movie_Backdrop, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Dim my_Window As Form = FORM_FullImage
+        Assert.True(my_Window.Visible)
+        Assert.Equal("wallpaper", my_Window.Tag)
+        Assert.Contains(Path.GetFileName(my_File), my_Window.Text)
+        Dim my_Picture As PictureBox = my_Window.Controls.OfType(Of PictureBox).Single
+        Assert.Equal(New Drawing.Size(1280, 720), my_Picture.Image.Size)
+        App.CallOn(my_Window, "OnKeyDown", New KeyEventArgs(Keys.Escape))
+        Assert.True(my_Window.IsDisposed)
+
+        ShowFull_Image(my_File, "poster", True, False)
+        Assert.Null(FORM_FullImage.Tag)
+        my_Picture = FORM_FullImage.Controls.OfType(Of PictureBox).Single
+        App.CallOn(my_Picture, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Assert.True(FORM_FullImage.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub CopyItems_PutTheImageAndItsPathOnTheClipboard()
+        Dim my_File As String = ShowBackdrop()
+        App.Main.DAT_ImageMenu_Picture = App.Main.PB_Movie_Backdrop
+        App.Click("TSM_Copy_Img_File_Click")
+        Assert.Equal(my_File, Clipboard.GetText())
+        App.Click("TSM_Copy_Img_Click")
+        Assert.True(Clipboard.ContainsImage())
+        Clipboard.SetText("x")
+        App.Click("TSM_Copy_ImgTmb_Click")
+        Assert.True(Clipboard.ContainsImage())
+    End Sub
+
+    <Fact>
+    Public Sub Wallpaper_IsWrittenAtScreenSizeThoughTheDesktopCannotBeSet()
+        Dim my_File As String = ShowBackdrop()
+        Dim my_Bitmap As String = DAT_Path & "moviedbWallpaper_" & Convert_To_Hex(Environment.UserName) & ".bmp"
+        For Each my_Crop As Boolean In {False, True}
+            If File.Exists(my_Bitmap) Then File.Delete(my_Bitmap)
+            Assert.False(Set_Wallpaper(my_File, "moviedbWallpaper.bmp", my_Crop))
+            Using my_Image As Drawing.Image = Drawing.Image.FromStream(New MemoryStream(File.ReadAllBytes(my_Bitmap)))
+                Assert.Equal(Screen.PrimaryScreen.Bounds.Size, my_Image.Size)
+            End Using
+        Next
+        Assert.Contains("SystemParametersInfo", File.ReadAllText(DAT_Path & "log.txt"))
+    End Sub
+
+End Class
