@@ -113,6 +113,17 @@ Module Module_Internet
         End If
         PRG_Donate = (my_Answer.Trim = "REGISTERED")
         PRG_Donate_Last_State = If(PRG_Donate, "Y", "N")
+
+        'one-time donation prompt: the caller waits while it is open
+        If Not PRG_Donate AndAlso Config_Read("bundleQuestion", "", True) <> "Y" Then
+            Config_Save("bundleQuestion", "Y", "", False, True)
+            DAT_Bundle_Question_Wait = True
+            Form_Bundle_Q.Show()
+            Do While DAT_Bundle_Question_Wait
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Loop
+        End If
     End Sub
 
     'Compare the MD5 of the running EXE with the one published for this version

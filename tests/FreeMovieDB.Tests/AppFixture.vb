@@ -48,8 +48,8 @@ Public Class AppFixture
         For Each my_Form As Form In Application.OpenForms.Cast(Of Form).ToArray
             If AcceptFolder AndAlso IsFolderDialog(my_Form) Then
                 my_Form.DialogResult = DialogResult.OK
-            ElseIf my_Form IsNot Main AndAlso my_Form.Modal Then
-                Dialogs.Add(String.Join(" ", my_Form.GetType.GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) f.GetValue(my_Form))))
+            ElseIf my_Form IsNot Main AndAlso (my_Form.Modal Or TypeOf my_Form Is Form_Bundle_Q) Then
+                Dialogs.Add(my_Form.GetType.Name & " " & String.Join(" ", my_Form.GetType.GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) f.GetValue(my_Form))))
                 my_Form.Close()
             End If
         Next
