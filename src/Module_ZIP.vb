@@ -32,7 +32,7 @@ Module Module_ZIP
             Dim baseDir As String = System.IO.Path.GetFullPath(ExtractDir)
             ' The trailing backslash keeps a sibling such as "C:\out2" from passing the prefix
             ' test for "C:\out".
-            If Not baseDir.EndsWith("\") Then baseDir = baseDir + "\"
+            If Not baseDir.EndsWith(Path.DirectorySeparatorChar) Then baseDir = baseDir + Path.DirectorySeparatorChar
 
             While (Not ZipEntry Is Nothing)
                 ' GetFullPath resolves ".." and rooted names, so the prefix test sees where the

@@ -1,9 +1,9 @@
 ' Stand-in for the outside servers, for local runs and tests: reads the made-up catalogue
-' (catalogue.txt) of movies, people and genres that the stand-in answers from.
+' (catalogue.txt) of movies, people, genres and the program's site that the stand-in answers from.
 ' The file is made of blocks "[kind id]" followed by "key=value" lines; a key may repeat
 ' (cast=, crew=, ...) and "key.de=" gives the text of key in another language.
 
-''' <summary>One block of the catalogue: a movie, a person or a genre.</summary>
+''' <summary>One block of the catalogue: a movie, a person, a genre or the site.</summary>
 Public Class Entry
     Public Kind As String
     Public Id As Integer
@@ -38,6 +38,7 @@ Public Class ImageInfo
     Public Number As Integer        ' 1-based place in the movie's list
     Public Count As Integer
     Public Language As String       ' poster language, "" for none
+    Public Title, Caption As String ' drawn instead of the owner's title and the kind's caption
 End Class
 
 Public Module Catalogue
@@ -45,6 +46,7 @@ Public Module Catalogue
     Public Movies As New Dictionary(Of Integer, Entry)
     Public People As New Dictionary(Of Integer, Entry)
     Public Genres As New Dictionary(Of Integer, Entry)
+    Public Site As New Entry With {.Kind = "site"}
     Public Images As New Dictionary(Of String, ImageInfo)(StringComparer.OrdinalIgnoreCase)
 
     Public Sub Load(my_File As String)
@@ -61,6 +63,7 @@ Public Module Catalogue
                     Case "movie" : Movies.Add(my_Entry.Id, my_Entry)
                     Case "person" : People.Add(my_Entry.Id, my_Entry)
                     Case "genre" : Genres.Add(my_Entry.Id, my_Entry)
+                    Case "site" : Site = my_Entry
                     Case Else : Throw New Exception("line " & my_Number & ": unknown block " & my_Entry.Kind)
                 End Select
             ElseIf my_Entry IsNot Nothing AndAlso my_Line.Contains("=") Then
@@ -104,6 +107,28 @@ Public Module Catalogue
 
     Public Function BackdropFile(my_Movie As Entry, my_Number As Integer) As String
         Return "/m" & my_Movie.Id & "-backdrop-" & my_Number & ".jpg"
+    End Function
+
+    ''' <summary>The movie or person with that IMDb id (tt... or nm...), else Nothing.</summary>
+    Public Function ByImdb(my_Id As String) As Entry
+        Return Movies.Values.Concat(People.Values).FirstOrDefault(Function(e) e.Value("imdb_id") <> "" AndAlso
+                                                                      String.Equals(e.Value("imdb_id"), my_Id, StringComparison.OrdinalIgnoreCase))
+    End Function
+
+    ''' <summary>Text made safe inside HTML or XML.</summary>
+    Public Function Esc(my_Text As String) As String
+        Return my_Text.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;")
+    End Function
+
+    Public Function Year(my_Movie As Entry) As String
+        Return Left(my_Movie.Value("release_date"), 4)
+    End Function
+
+    ''' <summary>"1958-04-11" as "April 11, 1958"; "" stays "".</summary>
+    Public Function LongDate(my_Date As String) As String
+        Dim d As Date
+        If Not Date.TryParseExact(my_Date, "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, d) Then Return my_Date
+        Return d.ToString("MMMM d, yyyy", Globalization.CultureInfo.InvariantCulture)
     End Function
 
     ''' <summary>The words of a text, lower case, for the title search.</summary>

@@ -1,5 +1,6 @@
 ' Stand-in for the outside servers, for local runs and tests: draws the images that the stand-in
-' serves (posters, backdrops, actor photos) with the movie title or the person's name on them.
+' serves (posters, backdrops, actor photos, video thumbnails) with the movie title, the person's
+' name or the video's title on them.
 
 Public Module Painter
 
@@ -41,6 +42,9 @@ Public Module Painter
                 my_Title = my_Info.Owner.Value("name")
                 my_Caption = "profile"
         End Select
+
+        If my_Info.Title <> "" Then my_Title = my_Info.Title
+        If my_Info.Caption <> "" Then my_Caption = my_Info.Caption
 
         Using my_Bitmap As New Bitmap(w, h), g As Graphics = Graphics.FromImage(my_Bitmap)
             g.SmoothingMode = SmoothingMode.AntiAlias

@@ -28,6 +28,10 @@ Public Class Reply
         Return Text("Not found: " & my_What, "404 Not Found")
     End Function
 
+    Public Shared Function Html(my_Page As String) As Reply
+        Return New Reply With {.ContentType = "text/html; charset=utf-8", .Body = Encoding.UTF8.GetBytes(my_Page)}
+    End Function
+
     Public Shared Function Json(my_Value As Object) As Reply
         Return New Reply With {.ContentType = "application/json; charset=utf-8",
                                .Body = Encoding.UTF8.GetBytes(New JavaScriptSerializer With {.MaxJsonLength = Integer.MaxValue}.Serialize(my_Value))}
@@ -85,8 +89,11 @@ Public Module Server
             Else
                 my_Reply = Answer(my_Request)
             End If
+            ' Mono's web client, going through a proxy, reads Proxy-Connection rather than Connection:
+            ' without it, it would send its next request on this closed connection and fail.
             Dim my_Out As Byte() = Encoding.ASCII.GetBytes("HTTP/1.1 " & my_Reply.Status & vbCrLf & "Content-Type: " & my_Reply.ContentType & vbCrLf &
-                                                           "Content-Length: " & my_Reply.Body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+                                                           "Content-Length: " & my_Reply.Body.Length & vbCrLf & "Connection: close" & vbCrLf &
+                                                           "Proxy-Connection: close" & vbCrLf & vbCrLf)
             my_Stream.Write(my_Out, 0, my_Out.Length)
             If my_Request Is Nothing OrElse my_Request.Method <> "HEAD" Then my_Stream.Write(my_Reply.Body, 0, my_Reply.Body.Length)
             my_Stream.Flush()
@@ -139,10 +146,7 @@ Public Module Server
         Return Uri.UnescapeDataString(my_Text.Replace("+", " "))
     End Function
 
-    ''' <summary>
-    ''' One handler per host. The other outside servers of the program (IMDb, YouTube,
-    ''' TrailerAddict, its data files) get their own Case here.
-    ''' </summary>
+    ''' <summary>One handler per host.</summary>
     Public Function Answer(my_Request As Request) As Reply
         Try
             Select Case my_Request.Host
@@ -150,6 +154,18 @@ Public Module Server
                     Return TMDb.Api(my_Request)
                 Case "image.tmdb.org", "d3gtl9l2a4fn1j.cloudfront.net"
                     Return TMDb.Image(my_Request)
+                Case "www.imdb.com"
+                    Return IMDb.Page(my_Request)
+                Case "ia.media-imdb.com"
+                    Return IMDb.Image(my_Request)
+                Case "www.youtube.com"
+                    Return Videos.YouTube(my_Request)
+                Case "i.ytimg.com", "i1.ytimg.com", "i2.ytimg.com", "i3.ytimg.com", "i4.ytimg.com"
+                    Return Videos.Thumbnail(my_Request)
+                Case "api.traileraddict.com"
+                    Return Videos.TrailerAddict(my_Request)
+                Case "downloads.example", "www.freemoviedb.example", "www.google-analytics.com"
+                    Return HomeSite.Answer(my_Request)
                 Case Else
                     Return Reply.NotFound("unknown host " & my_Request.Host)
             End Select
