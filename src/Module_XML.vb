@@ -31,7 +31,7 @@ Module Module_XML
             Dim my_Result As String = ""
             ' A missing attribute or a Nothing node throws and comes back as "", the same as an
             ' empty attribute.
-            my_Result = my_XMLnode.Attributes.Item(my_Attribute).InnerText
+            my_Result = my_XMLnode.Attributes.ItemOf(my_Attribute).InnerText
             Return my_Result
         Catch ex As Exception
             Return ""
@@ -63,7 +63,7 @@ Module Module_XML
                 Else
                     ' One matching node without the attribute makes the whole result "", even if
                     ' earlier nodes matched.
-                    my_Result = my_Result + my_SubNode.Attributes.Item(my_Attribute).InnerText + my_Separator
+                    my_Result = my_Result + my_SubNode.Attributes.ItemOf(my_Attribute).InnerText + my_Separator
                 End If
                 If my_OnlyFirst Then Exit For
             Next
