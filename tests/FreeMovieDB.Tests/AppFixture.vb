@@ -16,6 +16,7 @@ Public Class AppFixture
     Public ReadOnly StandIn As Process
     Public ReadOnly StandInPort As Integer
     Public ReadOnly StartTitle As String
+    Public ReadOnly StartDialogs As List(Of String)
     Public AcceptFolder As Boolean = False
     Private ReadOnly Closer As New Timer With {.Interval = 300}
 
@@ -42,6 +43,7 @@ Public Class AppFixture
         Main.Show()
         Application.DoEvents()
         StartTitle = Main.Text
+        StartDialogs = Dialogs.ToList
     End Sub
 
     Public Sub CloseDialogs()

@@ -113,4 +113,33 @@ Public Class ScrapeTests
         App.Main.TabControl_MovieList.SelectedTab = App.Main.TabPage_ML_Tree
     End Sub
 
+    <Fact>
+    Public Sub Parser_ReadsServedRulesOrFallsBackAndCacheVersionDrivesDownload()
+        Dim my_URL As String = DB_URL_MovieDB_Data
+        Try
+            TVDB_IMDb_Parser = Nothing
+            TVDB_YouTube_Parser = Nothing
+            DB_URL_MovieDB_Data = my_URL.Replace(".txt", "-missing.txt")
+            Initialize_MovieDB_Parser()
+            Assert.False(TVDB_IMDb_Parser.IMDb_Parser_Initialized)
+            Assert.Equal("http://www.imdb.com/title/%IMDBID%/fullcredits", TVDB_IMDb_Parser.IMDb_Cast_queryurl)
+            Assert.StartsWith("http://www.youtube.com/results?search_query=%SEARCH%", TVDB_YouTube_Parser.YT_queryurl)
+        Finally
+            DB_URL_MovieDB_Data = my_URL
+            TVDB_IMDb_Parser = Nothing
+            TVDB_YouTube_Parser = Nothing
+            Initialize_MovieDB_Parser()
+        End Try
+        Assert.True(TVDB_IMDb_Parser.IMDb_Parser_Initialized)
+        Assert.Equal(Of Object)(True, TVDB_IMDb_Parser.IMDb_Cast_Data_data.Count > 1)
+
+        Dim my_File As String = DB_PATH_IMDB & "data-tt9990502.xml"
+        File.WriteAllText(my_File, "<imdbdata><info><lastupdate>" & my_Get_Date(Date.MinValue) & "</lastupdate><version>" & DBXML_Version & "</version></info></imdbdata>")
+        App.CallPrivate("Download_IMDb_Data", "tt9990502", False)
+        Assert.Equal(0, Nodes(my_File, "imdbdata/quotesdata/quotes"))
+        File.WriteAllText(my_File, "<imdbdata><info><lastupdate>" & my_Get_Date(Date.MinValue) & "</lastupdate><version>0</version></info></imdbdata>")
+        App.CallPrivate("Download_IMDb_Data", "tt9990502", False)
+        Assert.NotEqual(0, Nodes(my_File, "imdbdata/quotesdata/quotes"))
+    End Sub
+
 End Class

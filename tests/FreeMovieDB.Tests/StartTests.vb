@@ -19,7 +19,7 @@ Public Class StartTests
         Assert.True(my_Categories.RS_Search("category='Drama'"))
         Assert.Single(Directory.GetFiles(App.DataPath & "BackupDB", "*.zip"))
         Assert.Contains("(0 movies / DB size [", App.StartTitle)
-        Assert.Contains(App.Dialogs, Function(d) d.Contains("multiple movies languages"))
+        Assert.Contains(App.StartDialogs, Function(d) d.Contains("multiple movies languages"))
         Assert.Equal("en", Config_Read("seriesLanguage"))
     End Sub
 
