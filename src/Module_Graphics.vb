@@ -1,5 +1,3 @@
-Imports System.IO
-
 Module Module_Graphics
 
     'Load an image without keeping its file locked

@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Net
-
 Module Module_Internet
 
     Public Structure STR_Proxy_Config
@@ -23,15 +20,15 @@ Module Module_Internet
             WEB_Proxy_Config.ProxyPort = Val(Config_Read("proxyPort", "8080", True))
         End If
         If WEB_Proxy_Config.ProxyAddress <> "" Then
-            WebRequest.DefaultWebProxy = New WebProxy(WEB_Proxy_Config.ProxyAddress, WEB_Proxy_Config.ProxyPort)
+            Net.WebRequest.DefaultWebProxy = New Net.WebProxy(WEB_Proxy_Config.ProxyAddress, WEB_Proxy_Config.ProxyPort)
         Else
-            WebRequest.DefaultWebProxy = Nothing
+            Net.WebRequest.DefaultWebProxy = Nothing
         End If
     End Sub
 
-    Public Function WEB_SetProxy(ByVal my_WebClient As WebClient) As Boolean
+    Public Function WEB_SetProxy(ByVal my_WebClient As Net.WebClient) As Boolean
         Try
-            If WEB_Proxy_Config.ProxyAddress <> "" Then my_WebClient.Proxy = New WebProxy(WEB_Proxy_Config.ProxyAddress, WEB_Proxy_Config.ProxyPort)
+            If WEB_Proxy_Config.ProxyAddress <> "" Then my_WebClient.Proxy = New Net.WebProxy(WEB_Proxy_Config.ProxyAddress, WEB_Proxy_Config.ProxyPort)
             Return True
         Catch ex As Exception
             WEB_Error_Proxy = True
@@ -45,16 +42,16 @@ Module Module_Internet
         WEB_Error_Proxy = False
         WEB_Error_MSG = ""
         Try
-            Using my_WebClient As New WebClient()
+            Using my_WebClient As New Net.WebClient()
                 If Not WEB_SetProxy(my_WebClient) Then Return Nothing
                 Return my_WebClient.DownloadData(my_URL)
             End Using
         Catch ex As Exception
             WEB_Error_MSG = Replace(ex.Message, PRG_APIKEY, "<APIKEY>")
             WEB_Error_404 = WEB_Error_MSG.Contains("404")
-            If TypeOf ex Is WebException Then
-                Dim my_Status As WebExceptionStatus = CType(ex, WebException).Status
-                WEB_Error_Proxy = WEB_Error_MSG.Contains("407") Or my_Status = WebExceptionStatus.NameResolutionFailure Or my_Status = WebExceptionStatus.ProxyNameResolutionFailure
+            If TypeOf ex Is Net.WebException Then
+                Dim my_Status As Net.WebExceptionStatus = CType(ex, Net.WebException).Status
+                WEB_Error_Proxy = WEB_Error_MSG.Contains("407") Or my_Status = Net.WebExceptionStatus.NameResolutionFailure Or my_Status = Net.WebExceptionStatus.ProxyNameResolutionFailure
             End If
             Update_LOG("ERROR [WEB_Download] [" & Replace(my_URL, PRG_APIKEY, "<APIKEY>") & "] [" & WEB_Error_MSG & "]", False, "", False)
             Return Nothing

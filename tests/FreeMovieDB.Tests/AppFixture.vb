@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -51,7 +49,7 @@ Public Class AppFixture
             If AcceptFolder AndAlso IsFolderDialog(my_Form) Then
                 my_Form.DialogResult = DialogResult.OK
             ElseIf my_Form IsNot Main AndAlso (my_Form.Modal Or TypeOf my_Form Is Form_Bundle_Q) Then
-                Dialogs.Add(my_Form.GetType.Name & " " & String.Join(" ", my_Form.GetType.GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) f.GetValue(my_Form))))
+                Dialogs.Add(my_Form.GetType.Name & " " & String.Join(" ", my_Form.GetType.GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) f.GetValue(my_Form))))
                 my_Form.Close()
             End If
         Next
@@ -86,7 +84,7 @@ Public Class AppFixture
     End Function
 
     Public Function CallOn(ByVal my_Target As Object, ByVal my_Name As String, ParamArray my_Args() As Object) As Object
-        Return my_Target.GetType.GetMethod(my_Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(my_Target, my_Args)
+        Return my_Target.GetType.GetMethod(my_Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(my_Target, my_Args)
     End Function
 
     ' Right-clicks the movie's node, as a user does before using the movie menu.
