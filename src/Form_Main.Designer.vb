@@ -137,7 +137,6 @@ Partial Class Form_Main
         Me.ListView_Cast = New System.Windows.Forms.ListView()
         Me.ColumnHeader1 = New System.Windows.Forms.ColumnHeader()
         Me.ColumnHeader2 = New System.Windows.Forms.ColumnHeader()
-        Me.Label_Actor_Update = New System.Windows.Forms.Label()
         Me.PBAR_Cast = New System.Windows.Forms.ProgressBar()
         Me.PB_Cast_Actor = New System.Windows.Forms.PictureBox()
         Me.TabControl_Cast = New System.Windows.Forms.TabControl()
@@ -191,6 +190,7 @@ Partial Class Form_Main
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.WebBrowser2 = New System.Windows.Forms.WebBrowser()
         Me.WebBrowser1 = New System.Windows.Forms.WebBrowser()
+        Me.Label_Actor_Update = New System.Windows.Forms.Label()
         Me.TabPage_Posters = New System.Windows.Forms.TabPage()
         Me.PB_DWL_Posters = New System.Windows.Forms.PictureBox()
         Me.PB_NOT_Seasons = New System.Windows.Forms.PictureBox()
@@ -268,10 +268,10 @@ Partial Class Form_Main
         Me.Label12 = New System.Windows.Forms.Label()
         Me.TB_Bloopers_Search = New System.Windows.Forms.TextBox()
         Me.PB_Bloopers_Search = New System.Windows.Forms.PictureBox()
-        Me.Label_Bloopers_Indexed = New System.Windows.Forms.Label()
         Me.ListView_Bloopers = New System.Windows.Forms.ListView()
         Me.ColumnHeader_Bloopers = New System.Windows.Forms.ColumnHeader()
         Me.Label_Line_Bloopers = New System.Windows.Forms.Label()
+        Me.Label_Bloopers_Indexed = New System.Windows.Forms.Label()
         Me.Label_Bloopers_Disclaimer = New System.Windows.Forms.Label()
         Me.PB_Add_Movie = New System.Windows.Forms.PictureBox()
         Me.Label19 = New System.Windows.Forms.Label()
@@ -488,12 +488,11 @@ Partial Class Form_Main
         Me.Label_Offline.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Label_Offline.BackColor = System.Drawing.Color.Red
         Me.Label_Offline.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label_Offline.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label_Offline.ForeColor = System.Drawing.Color.White
-        Me.Label_Offline.Location = New System.Drawing.Point(832, 4)
+        Me.Label_Offline.Location = New System.Drawing.Point(832, 1)
         Me.Label_Offline.Name = "Label_Offline"
-        Me.Label_Offline.Size = New System.Drawing.Size(78, 36)
-        Me.Label_Offline.Text = "OFFLINE (click to go online)"
+        Me.Label_Offline.Size = New System.Drawing.Size(78, 42)
+        Me.Label_Offline.Text = "OFFLINE - click to go online"
         Me.Label_Offline.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.Label_Offline.Visible = False
         '
@@ -1097,7 +1096,7 @@ Partial Class Form_Main
         'PB_Location_C
         '
         Me.PB_Location_C.Image = New System.Drawing.Bitmap(22, 22)
-        Me.PB_Location_C.Location = New System.Drawing.Point(296, 266)
+        Me.PB_Location_C.Location = New System.Drawing.Point(296, 290)
         Me.PB_Location_C.Name = "PB_Location_C"
         Me.PB_Location_C.Size = New System.Drawing.Size(22, 22)
         Me.PB_Location_C.TabStop = False
@@ -1106,7 +1105,7 @@ Partial Class Form_Main
         'PB_Location_M
         '
         Me.PB_Location_M.Image = New System.Drawing.Bitmap(22, 22)
-        Me.PB_Location_M.Location = New System.Drawing.Point(320, 266)
+        Me.PB_Location_M.Location = New System.Drawing.Point(320, 290)
         Me.PB_Location_M.Name = "PB_Location_M"
         Me.PB_Location_M.Size = New System.Drawing.Size(22, 22)
         Me.PB_Location_M.TabStop = False
@@ -1139,9 +1138,9 @@ Partial Class Form_Main
         '
         'PBAR_Season
         '
-        Me.PBAR_Season.Location = New System.Drawing.Point(6, 197)
+        Me.PBAR_Season.Location = New System.Drawing.Point(6, 213)
         Me.PBAR_Season.Name = "PBAR_Season"
-        Me.PBAR_Season.Size = New System.Drawing.Size(134, 10)
+        Me.PBAR_Season.Size = New System.Drawing.Size(146, 10)
         Me.PBAR_Season.Visible = False
         '
         'PB_Movie_Poster
@@ -1150,7 +1149,7 @@ Partial Class Form_Main
         Me.PB_Movie_Poster.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PB_Movie_Poster.Location = New System.Drawing.Point(4, 4)
         Me.PB_Movie_Poster.Name = "PB_Movie_Poster"
-        Me.PB_Movie_Poster.Size = New System.Drawing.Size(138, 207)
+        Me.PB_Movie_Poster.Size = New System.Drawing.Size(150, 225)
         Me.PB_Movie_Poster.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.PB_Movie_Poster.TabStop = False
         '
@@ -1158,10 +1157,10 @@ Partial Class Form_Main
         '
         Me.TB_Movie_Title.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.TB_Movie_Title.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TB_Movie_Title.Location = New System.Drawing.Point(148, 4)
+        Me.TB_Movie_Title.Location = New System.Drawing.Point(160, 4)
         Me.TB_Movie_Title.Name = "TB_Movie_Title"
         Me.TB_Movie_Title.ReadOnly = True
-        Me.TB_Movie_Title.Size = New System.Drawing.Size(290, 24)
+        Me.TB_Movie_Title.Size = New System.Drawing.Size(278, 24)
         '
         'TB_Movie_Released
         '
@@ -1177,76 +1176,76 @@ Partial Class Form_Main
         Me.TB_Movie_Tagline.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.TB_Movie_Tagline.AutoEllipsis = True
         Me.TB_Movie_Tagline.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TB_Movie_Tagline.Location = New System.Drawing.Point(148, 32)
+        Me.TB_Movie_Tagline.Location = New System.Drawing.Point(160, 32)
         Me.TB_Movie_Tagline.Name = "TB_Movie_Tagline"
-        Me.TB_Movie_Tagline.Size = New System.Drawing.Size(382, 16)
+        Me.TB_Movie_Tagline.Size = New System.Drawing.Size(370, 16)
         '
         'PB_Star_1
         '
-        Me.PB_Star_1.Location = New System.Drawing.Point(148, 52)
+        Me.PB_Star_1.Location = New System.Drawing.Point(160, 52)
         Me.PB_Star_1.Name = "PB_Star_1"
         Me.PB_Star_1.Size = New System.Drawing.Size(16, 16)
         Me.PB_Star_1.TabStop = False
         '
         'PB_Star_2
         '
-        Me.PB_Star_2.Location = New System.Drawing.Point(165, 52)
+        Me.PB_Star_2.Location = New System.Drawing.Point(177, 52)
         Me.PB_Star_2.Name = "PB_Star_2"
         Me.PB_Star_2.Size = New System.Drawing.Size(16, 16)
         Me.PB_Star_2.TabStop = False
         '
         'PB_Star_3
         '
-        Me.PB_Star_3.Location = New System.Drawing.Point(182, 52)
+        Me.PB_Star_3.Location = New System.Drawing.Point(194, 52)
         Me.PB_Star_3.Name = "PB_Star_3"
         Me.PB_Star_3.Size = New System.Drawing.Size(16, 16)
         Me.PB_Star_3.TabStop = False
         '
         'PB_Star_4
         '
-        Me.PB_Star_4.Location = New System.Drawing.Point(199, 52)
+        Me.PB_Star_4.Location = New System.Drawing.Point(211, 52)
         Me.PB_Star_4.Name = "PB_Star_4"
         Me.PB_Star_4.Size = New System.Drawing.Size(16, 16)
         Me.PB_Star_4.TabStop = False
         '
         'PB_Star_5
         '
-        Me.PB_Star_5.Location = New System.Drawing.Point(216, 52)
+        Me.PB_Star_5.Location = New System.Drawing.Point(228, 52)
         Me.PB_Star_5.Name = "PB_Star_5"
         Me.PB_Star_5.Size = New System.Drawing.Size(16, 16)
         Me.PB_Star_5.TabStop = False
         '
         'PB_Star_6
         '
-        Me.PB_Star_6.Location = New System.Drawing.Point(233, 52)
+        Me.PB_Star_6.Location = New System.Drawing.Point(245, 52)
         Me.PB_Star_6.Name = "PB_Star_6"
         Me.PB_Star_6.Size = New System.Drawing.Size(16, 16)
         Me.PB_Star_6.TabStop = False
         '
         'PB_Star_7
         '
-        Me.PB_Star_7.Location = New System.Drawing.Point(250, 52)
+        Me.PB_Star_7.Location = New System.Drawing.Point(262, 52)
         Me.PB_Star_7.Name = "PB_Star_7"
         Me.PB_Star_7.Size = New System.Drawing.Size(16, 16)
         Me.PB_Star_7.TabStop = False
         '
         'PB_Star_8
         '
-        Me.PB_Star_8.Location = New System.Drawing.Point(267, 52)
+        Me.PB_Star_8.Location = New System.Drawing.Point(279, 52)
         Me.PB_Star_8.Name = "PB_Star_8"
         Me.PB_Star_8.Size = New System.Drawing.Size(16, 16)
         Me.PB_Star_8.TabStop = False
         '
         'PB_Star_9
         '
-        Me.PB_Star_9.Location = New System.Drawing.Point(284, 52)
+        Me.PB_Star_9.Location = New System.Drawing.Point(296, 52)
         Me.PB_Star_9.Name = "PB_Star_9"
         Me.PB_Star_9.Size = New System.Drawing.Size(16, 16)
         Me.PB_Star_9.TabStop = False
         '
         'PB_Star_10
         '
-        Me.PB_Star_10.Location = New System.Drawing.Point(301, 52)
+        Me.PB_Star_10.Location = New System.Drawing.Point(313, 52)
         Me.PB_Star_10.Name = "PB_Star_10"
         Me.PB_Star_10.Size = New System.Drawing.Size(16, 16)
         Me.PB_Star_10.TabStop = False
@@ -1254,13 +1253,13 @@ Partial Class Form_Main
         'TB_Movie_Votes
         '
         Me.TB_Movie_Votes.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TB_Movie_Votes.Location = New System.Drawing.Point(322, 53)
+        Me.TB_Movie_Votes.Location = New System.Drawing.Point(334, 53)
         Me.TB_Movie_Votes.Name = "TB_Movie_Votes"
-        Me.TB_Movie_Votes.Size = New System.Drawing.Size(208, 16)
+        Me.TB_Movie_Votes.Size = New System.Drawing.Size(196, 16)
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(148, 77)
+        Me.Label10.Location = New System.Drawing.Point(160, 77)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(66, 16)
         Me.Label10.Text = "Genre:"
@@ -1268,14 +1267,14 @@ Partial Class Form_Main
         'TB_Movie_Genre
         '
         Me.TB_Movie_Genre.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TB_Movie_Genre.Location = New System.Drawing.Point(216, 74)
+        Me.TB_Movie_Genre.Location = New System.Drawing.Point(228, 74)
         Me.TB_Movie_Genre.Name = "TB_Movie_Genre"
         Me.TB_Movie_Genre.ReadOnly = True
-        Me.TB_Movie_Genre.Size = New System.Drawing.Size(314, 20)
+        Me.TB_Movie_Genre.Size = New System.Drawing.Size(302, 20)
         '
         'Label7
         '
-        Me.Label7.Location = New System.Drawing.Point(148, 101)
+        Me.Label7.Location = New System.Drawing.Point(160, 101)
         Me.Label7.Name = "Label7"
         Me.Label7.Size = New System.Drawing.Size(66, 16)
         Me.Label7.Text = "Director:"
@@ -1283,14 +1282,14 @@ Partial Class Form_Main
         'TB_Movie_Director
         '
         Me.TB_Movie_Director.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TB_Movie_Director.Location = New System.Drawing.Point(216, 98)
+        Me.TB_Movie_Director.Location = New System.Drawing.Point(228, 98)
         Me.TB_Movie_Director.Name = "TB_Movie_Director"
         Me.TB_Movie_Director.ReadOnly = True
-        Me.TB_Movie_Director.Size = New System.Drawing.Size(314, 20)
+        Me.TB_Movie_Director.Size = New System.Drawing.Size(302, 20)
         '
         'Label6
         '
-        Me.Label6.Location = New System.Drawing.Point(148, 125)
+        Me.Label6.Location = New System.Drawing.Point(160, 125)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(66, 16)
         Me.Label6.Text = "Writer:"
@@ -1298,14 +1297,14 @@ Partial Class Form_Main
         'TB_Movie_Writer
         '
         Me.TB_Movie_Writer.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TB_Movie_Writer.Location = New System.Drawing.Point(216, 122)
+        Me.TB_Movie_Writer.Location = New System.Drawing.Point(228, 122)
         Me.TB_Movie_Writer.Name = "TB_Movie_Writer"
         Me.TB_Movie_Writer.ReadOnly = True
-        Me.TB_Movie_Writer.Size = New System.Drawing.Size(314, 20)
+        Me.TB_Movie_Writer.Size = New System.Drawing.Size(302, 20)
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(148, 149)
+        Me.Label2.Location = New System.Drawing.Point(160, 149)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(66, 16)
         Me.Label2.Text = "Studio:"
@@ -1313,14 +1312,14 @@ Partial Class Form_Main
         'TB_Movie_Studio
         '
         Me.TB_Movie_Studio.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TB_Movie_Studio.Location = New System.Drawing.Point(216, 146)
+        Me.TB_Movie_Studio.Location = New System.Drawing.Point(228, 146)
         Me.TB_Movie_Studio.Name = "TB_Movie_Studio"
         Me.TB_Movie_Studio.ReadOnly = True
-        Me.TB_Movie_Studio.Size = New System.Drawing.Size(314, 20)
+        Me.TB_Movie_Studio.Size = New System.Drawing.Size(302, 20)
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(148, 173)
+        Me.Label3.Location = New System.Drawing.Point(160, 173)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(66, 16)
         Me.Label3.Text = "Country:"
@@ -1328,14 +1327,14 @@ Partial Class Form_Main
         'TB_Movie_Country
         '
         Me.TB_Movie_Country.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TB_Movie_Country.Location = New System.Drawing.Point(216, 170)
+        Me.TB_Movie_Country.Location = New System.Drawing.Point(228, 170)
         Me.TB_Movie_Country.Name = "TB_Movie_Country"
         Me.TB_Movie_Country.ReadOnly = True
-        Me.TB_Movie_Country.Size = New System.Drawing.Size(314, 20)
+        Me.TB_Movie_Country.Size = New System.Drawing.Size(302, 20)
         '
         'Label15
         '
-        Me.Label15.Location = New System.Drawing.Point(148, 197)
+        Me.Label15.Location = New System.Drawing.Point(160, 197)
         Me.Label15.Name = "Label15"
         Me.Label15.Size = New System.Drawing.Size(66, 16)
         Me.Label15.Text = "Language:"
@@ -1343,28 +1342,28 @@ Partial Class Form_Main
         'TB_Movie_Language
         '
         Me.TB_Movie_Language.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TB_Movie_Language.Location = New System.Drawing.Point(216, 194)
+        Me.TB_Movie_Language.Location = New System.Drawing.Point(228, 194)
         Me.TB_Movie_Language.Name = "TB_Movie_Language"
         Me.TB_Movie_Language.ReadOnly = True
-        Me.TB_Movie_Language.Size = New System.Drawing.Size(314, 20)
+        Me.TB_Movie_Language.Size = New System.Drawing.Size(302, 20)
         '
         'Label4
         '
-        Me.Label4.Location = New System.Drawing.Point(148, 221)
+        Me.Label4.Location = New System.Drawing.Point(160, 221)
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(66, 16)
         Me.Label4.Text = "Runtime:"
         '
         'TB_Movie_Runtime
         '
-        Me.TB_Movie_Runtime.Location = New System.Drawing.Point(216, 218)
+        Me.TB_Movie_Runtime.Location = New System.Drawing.Point(228, 218)
         Me.TB_Movie_Runtime.Name = "TB_Movie_Runtime"
         Me.TB_Movie_Runtime.ReadOnly = True
         Me.TB_Movie_Runtime.Size = New System.Drawing.Size(70, 20)
         '
         'Label9
         '
-        Me.Label9.Location = New System.Drawing.Point(292, 221)
+        Me.Label9.Location = New System.Drawing.Point(304, 221)
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(50, 16)
         Me.Label9.Text = "Rated:"
@@ -1372,27 +1371,27 @@ Partial Class Form_Main
         'TB_Movie_PG
         '
         Me.TB_Movie_PG.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TB_Movie_PG.Location = New System.Drawing.Point(344, 218)
+        Me.TB_Movie_PG.Location = New System.Drawing.Point(356, 218)
         Me.TB_Movie_PG.Name = "TB_Movie_PG"
         Me.TB_Movie_PG.ReadOnly = True
-        Me.TB_Movie_PG.Size = New System.Drawing.Size(186, 20)
+        Me.TB_Movie_PG.Size = New System.Drawing.Size(174, 20)
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(148, 245)
+        Me.Label5.Location = New System.Drawing.Point(160, 245)
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(66, 16)
         Me.Label5.Text = "Budget:"
         '
         'Label_Budget
         '
-        Me.Label_Budget.Location = New System.Drawing.Point(216, 245)
+        Me.Label_Budget.Location = New System.Drawing.Point(228, 245)
         Me.Label_Budget.Name = "Label_Budget"
         Me.Label_Budget.Size = New System.Drawing.Size(110, 16)
         '
         'Label14
         '
-        Me.Label14.Location = New System.Drawing.Point(330, 245)
+        Me.Label14.Location = New System.Drawing.Point(342, 245)
         Me.Label14.Name = "Label14"
         Me.Label14.Size = New System.Drawing.Size(60, 16)
         Me.Label14.Text = "Revenue:"
@@ -1400,29 +1399,29 @@ Partial Class Form_Main
         'Label_Revenue
         '
         Me.Label_Revenue.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Label_Revenue.Location = New System.Drawing.Point(392, 245)
+        Me.Label_Revenue.Location = New System.Drawing.Point(404, 245)
         Me.Label_Revenue.Name = "Label_Revenue"
-        Me.Label_Revenue.Size = New System.Drawing.Size(138, 16)
+        Me.Label_Revenue.Size = New System.Drawing.Size(126, 16)
         '
         'CK_Watched
         '
         Me.CK_Watched.Enabled = False
-        Me.CK_Watched.Location = New System.Drawing.Point(4, 216)
+        Me.CK_Watched.Location = New System.Drawing.Point(4, 234)
         Me.CK_Watched.Name = "CK_Watched"
-        Me.CK_Watched.Size = New System.Drawing.Size(138, 17)
+        Me.CK_Watched.Size = New System.Drawing.Size(150, 17)
         Me.CK_Watched.Text = "Watched"
         Me.CK_Watched.UseVisualStyleBackColor = True
         '
         'Label_Movie_Update
         '
         Me.Label_Movie_Update.ForeColor = System.Drawing.Color.DimGray
-        Me.Label_Movie_Update.Location = New System.Drawing.Point(4, 236)
+        Me.Label_Movie_Update.Location = New System.Drawing.Point(4, 254)
         Me.Label_Movie_Update.Name = "Label_Movie_Update"
-        Me.Label_Movie_Update.Size = New System.Drawing.Size(138, 26)
+        Me.Label_Movie_Update.Size = New System.Drawing.Size(150, 30)
         '
         'Label8
         '
-        Me.Label8.Location = New System.Drawing.Point(4, 269)
+        Me.Label8.Location = New System.Drawing.Point(4, 293)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(60, 16)
         Me.Label8.Text = "Location:"
@@ -1430,7 +1429,7 @@ Partial Class Form_Main
         'CB_Movie_Location
         '
         Me.CB_Movie_Location.Enabled = False
-        Me.CB_Movie_Location.Location = New System.Drawing.Point(66, 266)
+        Me.CB_Movie_Location.Location = New System.Drawing.Point(66, 290)
         Me.CB_Movie_Location.Name = "CB_Movie_Location"
         Me.CB_Movie_Location.Size = New System.Drawing.Size(200, 21)
         '
@@ -1439,7 +1438,7 @@ Partial Class Form_Main
         Me.PB_Location.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Location.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PB_Location.Enabled = False
-        Me.PB_Location.Location = New System.Drawing.Point(270, 266)
+        Me.PB_Location.Location = New System.Drawing.Point(270, 290)
         Me.PB_Location.Name = "PB_Location"
         Me.PB_Location.Size = New System.Drawing.Size(22, 22)
         Me.PB_Location.TabStop = False
@@ -1448,7 +1447,7 @@ Partial Class Form_Main
         '
         Me.Label_Data_Line.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Label_Data_Line.BackColor = System.Drawing.Color.DarkGray
-        Me.Label_Data_Line.Location = New System.Drawing.Point(4, 294)
+        Me.Label_Data_Line.Location = New System.Drawing.Point(4, 318)
         Me.Label_Data_Line.Name = "Label_Data_Line"
         Me.Label_Data_Line.Size = New System.Drawing.Size(526, 1)
         '
@@ -1456,7 +1455,7 @@ Partial Class Form_Main
         '
         Me.Label_EpOverview.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Label_EpOverview.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label_EpOverview.Location = New System.Drawing.Point(4, 300)
+        Me.Label_EpOverview.Location = New System.Drawing.Point(4, 327)
         Me.Label_EpOverview.Name = "Label_EpOverview"
         Me.Label_EpOverview.Size = New System.Drawing.Size(320, 16)
         Me.Label_EpOverview.Text = "Overview"
@@ -1465,17 +1464,17 @@ Partial Class Form_Main
         'TB_Movie_Overview
         '
         Me.TB_Movie_Overview.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TB_Movie_Overview.Location = New System.Drawing.Point(4, 318)
+        Me.TB_Movie_Overview.Location = New System.Drawing.Point(4, 345)
         Me.TB_Movie_Overview.Multiline = True
         Me.TB_Movie_Overview.Name = "TB_Movie_Overview"
         Me.TB_Movie_Overview.ReadOnly = True
         Me.TB_Movie_Overview.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
-        Me.TB_Movie_Overview.Size = New System.Drawing.Size(320, 164)
+        Me.TB_Movie_Overview.Size = New System.Drawing.Size(320, 137)
         '
         'PBAR_Screen
         '
         Me.PBAR_Screen.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.PBAR_Screen.Location = New System.Drawing.Point(333, 401)
+        Me.PBAR_Screen.Location = New System.Drawing.Point(333, 428)
         Me.PBAR_Screen.Name = "PBAR_Screen"
         Me.PBAR_Screen.Size = New System.Drawing.Size(194, 10)
         Me.PBAR_Screen.Visible = False
@@ -1485,7 +1484,7 @@ Partial Class Form_Main
         Me.PB_Movie_Backdrop.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PB_Movie_Backdrop.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Movie_Backdrop.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Movie_Backdrop.Location = New System.Drawing.Point(330, 300)
+        Me.PB_Movie_Backdrop.Location = New System.Drawing.Point(330, 327)
         Me.PB_Movie_Backdrop.Name = "PB_Movie_Backdrop"
         Me.PB_Movie_Backdrop.Size = New System.Drawing.Size(200, 113)
         Me.PB_Movie_Backdrop.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -1546,10 +1545,10 @@ Partial Class Form_Main
         '
         Me.TabPage_Cast.Controls.Add(Me.PB_Blank_Actor)
         Me.TabPage_Cast.Controls.Add(Me.ListView_Cast)
-        Me.TabPage_Cast.Controls.Add(Me.Label_Actor_Update)
         Me.TabPage_Cast.Controls.Add(Me.PBAR_Cast)
         Me.TabPage_Cast.Controls.Add(Me.PB_Cast_Actor)
         Me.TabPage_Cast.Controls.Add(Me.TabControl_Cast)
+        Me.TabPage_Cast.Controls.Add(Me.Label_Actor_Update)
         Me.TabPage_Cast.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Cast.Name = "TabPage_Cast"
         Me.TabPage_Cast.Padding = New System.Windows.Forms.Padding(3)
@@ -1560,10 +1559,10 @@ Partial Class Form_Main
         'PB_Blank_Actor
         '
         Me.PB_Blank_Actor.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.PB_Blank_Actor.Image = New System.Drawing.Bitmap(134, 200)
-        Me.PB_Blank_Actor.Location = New System.Drawing.Point(404, 4)
+        Me.PB_Blank_Actor.Image = New System.Drawing.Bitmap(110, 165)
+        Me.PB_Blank_Actor.Location = New System.Drawing.Point(428, 4)
         Me.PB_Blank_Actor.Name = "PB_Blank_Actor"
-        Me.PB_Blank_Actor.Size = New System.Drawing.Size(134, 200)
+        Me.PB_Blank_Actor.Size = New System.Drawing.Size(110, 165)
         Me.PB_Blank_Actor.TabStop = False
         Me.PB_Blank_Actor.Visible = False
         '
@@ -1576,33 +1575,25 @@ Partial Class Form_Main
         Me.ListView_Cast.Location = New System.Drawing.Point(4, 4)
         Me.ListView_Cast.MultiSelect = False
         Me.ListView_Cast.Name = "ListView_Cast"
-        Me.ListView_Cast.Size = New System.Drawing.Size(396, 184)
+        Me.ListView_Cast.Size = New System.Drawing.Size(420, 184)
         Me.ListView_Cast.View = System.Windows.Forms.View.Details
         '
         'ColumnHeader1
         '
         Me.ColumnHeader1.Text = "Actor"
-        Me.ColumnHeader1.Width = 170
+        Me.ColumnHeader1.Width = 180
         '
         'ColumnHeader2
         '
         Me.ColumnHeader2.Text = "Character"
-        Me.ColumnHeader2.Width = 200
-        '
-        'Label_Actor_Update
-        '
-        Me.Label_Actor_Update.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Label_Actor_Update.ForeColor = System.Drawing.Color.DimGray
-        Me.Label_Actor_Update.Location = New System.Drawing.Point(4, 190)
-        Me.Label_Actor_Update.Name = "Label_Actor_Update"
-        Me.Label_Actor_Update.Size = New System.Drawing.Size(396, 16)
+        Me.ColumnHeader2.Width = 210
         '
         'PBAR_Cast
         '
         Me.PBAR_Cast.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.PBAR_Cast.Location = New System.Drawing.Point(406, 192)
+        Me.PBAR_Cast.Location = New System.Drawing.Point(430, 157)
         Me.PBAR_Cast.Name = "PBAR_Cast"
-        Me.PBAR_Cast.Size = New System.Drawing.Size(130, 10)
+        Me.PBAR_Cast.Size = New System.Drawing.Size(106, 10)
         Me.PBAR_Cast.Visible = False
         '
         'PB_Cast_Actor
@@ -1610,9 +1601,9 @@ Partial Class Form_Main
         Me.PB_Cast_Actor.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PB_Cast_Actor.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Cast_Actor.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Cast_Actor.Location = New System.Drawing.Point(404, 4)
+        Me.PB_Cast_Actor.Location = New System.Drawing.Point(428, 4)
         Me.PB_Cast_Actor.Name = "PB_Cast_Actor"
-        Me.PB_Cast_Actor.Size = New System.Drawing.Size(134, 200)
+        Me.PB_Cast_Actor.Size = New System.Drawing.Size(110, 165)
         Me.PB_Cast_Actor.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.PB_Cast_Actor.TabStop = False
         '
@@ -2045,6 +2036,14 @@ Partial Class Form_Main
         Me.WebBrowser1.Size = New System.Drawing.Size(200, 100)
         Me.WebBrowser1.Visible = False
         '
+        'Label_Actor_Update
+        '
+        Me.Label_Actor_Update.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Label_Actor_Update.ForeColor = System.Drawing.Color.DimGray
+        Me.Label_Actor_Update.Location = New System.Drawing.Point(4, 190)
+        Me.Label_Actor_Update.Name = "Label_Actor_Update"
+        Me.Label_Actor_Update.Size = New System.Drawing.Size(420, 16)
+        '
         'TabPage_Posters
         '
         Me.TabPage_Posters.Controls.Add(Me.PB_DWL_Posters)
@@ -2076,7 +2075,7 @@ Partial Class Form_Main
         'PB_DWL_Posters
         '
         Me.PB_DWL_Posters.Image = New System.Drawing.Bitmap(150, 220)
-        Me.PB_DWL_Posters.Location = New System.Drawing.Point(22, 4)
+        Me.PB_DWL_Posters.Location = New System.Drawing.Point(22, 28)
         Me.PB_DWL_Posters.Name = "PB_DWL_Posters"
         Me.PB_DWL_Posters.Size = New System.Drawing.Size(150, 220)
         Me.PB_DWL_Posters.TabStop = False
@@ -2085,7 +2084,7 @@ Partial Class Form_Main
         'PB_NOT_Seasons
         '
         Me.PB_NOT_Seasons.Image = New System.Drawing.Bitmap(150, 220)
-        Me.PB_NOT_Seasons.Location = New System.Drawing.Point(22, 4)
+        Me.PB_NOT_Seasons.Location = New System.Drawing.Point(22, 28)
         Me.PB_NOT_Seasons.Name = "PB_NOT_Seasons"
         Me.PB_NOT_Seasons.Size = New System.Drawing.Size(150, 220)
         Me.PB_NOT_Seasons.TabStop = False
@@ -2093,42 +2092,42 @@ Partial Class Form_Main
         '
         'PBAR_Posters_1
         '
-        Me.PBAR_Posters_1.Location = New System.Drawing.Point(24, 202)
+        Me.PBAR_Posters_1.Location = New System.Drawing.Point(24, 226)
         Me.PBAR_Posters_1.Name = "PBAR_Posters_1"
         Me.PBAR_Posters_1.Size = New System.Drawing.Size(146, 10)
         Me.PBAR_Posters_1.Visible = False
         '
         'PBAR_Posters_2
         '
-        Me.PBAR_Posters_2.Location = New System.Drawing.Point(198, 202)
+        Me.PBAR_Posters_2.Location = New System.Drawing.Point(198, 226)
         Me.PBAR_Posters_2.Name = "PBAR_Posters_2"
         Me.PBAR_Posters_2.Size = New System.Drawing.Size(146, 10)
         Me.PBAR_Posters_2.Visible = False
         '
         'PBAR_Posters_3
         '
-        Me.PBAR_Posters_3.Location = New System.Drawing.Point(372, 202)
+        Me.PBAR_Posters_3.Location = New System.Drawing.Point(372, 226)
         Me.PBAR_Posters_3.Name = "PBAR_Posters_3"
         Me.PBAR_Posters_3.Size = New System.Drawing.Size(146, 10)
         Me.PBAR_Posters_3.Visible = False
         '
         'PBAR_Posters_4
         '
-        Me.PBAR_Posters_4.Location = New System.Drawing.Point(24, 426)
+        Me.PBAR_Posters_4.Location = New System.Drawing.Point(24, 450)
         Me.PBAR_Posters_4.Name = "PBAR_Posters_4"
         Me.PBAR_Posters_4.Size = New System.Drawing.Size(146, 10)
         Me.PBAR_Posters_4.Visible = False
         '
         'PBAR_Posters_5
         '
-        Me.PBAR_Posters_5.Location = New System.Drawing.Point(198, 426)
+        Me.PBAR_Posters_5.Location = New System.Drawing.Point(198, 450)
         Me.PBAR_Posters_5.Name = "PBAR_Posters_5"
         Me.PBAR_Posters_5.Size = New System.Drawing.Size(146, 10)
         Me.PBAR_Posters_5.Visible = False
         '
         'PBAR_Posters_6
         '
-        Me.PBAR_Posters_6.Location = New System.Drawing.Point(372, 426)
+        Me.PBAR_Posters_6.Location = New System.Drawing.Point(372, 450)
         Me.PBAR_Posters_6.Name = "PBAR_Posters_6"
         Me.PBAR_Posters_6.Size = New System.Drawing.Size(146, 10)
         Me.PBAR_Posters_6.Visible = False
@@ -2137,7 +2136,7 @@ Partial Class Form_Main
         '
         Me.PB_Posters_1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Posters_1.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Posters_1.Location = New System.Drawing.Point(22, 4)
+        Me.PB_Posters_1.Location = New System.Drawing.Point(22, 28)
         Me.PB_Posters_1.Name = "PB_Posters_1"
         Me.PB_Posters_1.Size = New System.Drawing.Size(150, 220)
         Me.PB_Posters_1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -2148,7 +2147,7 @@ Partial Class Form_Main
         '
         Me.PB_Posters_2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Posters_2.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Posters_2.Location = New System.Drawing.Point(196, 4)
+        Me.PB_Posters_2.Location = New System.Drawing.Point(196, 28)
         Me.PB_Posters_2.Name = "PB_Posters_2"
         Me.PB_Posters_2.Size = New System.Drawing.Size(150, 220)
         Me.PB_Posters_2.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -2159,7 +2158,7 @@ Partial Class Form_Main
         '
         Me.PB_Posters_3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Posters_3.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Posters_3.Location = New System.Drawing.Point(370, 4)
+        Me.PB_Posters_3.Location = New System.Drawing.Point(370, 28)
         Me.PB_Posters_3.Name = "PB_Posters_3"
         Me.PB_Posters_3.Size = New System.Drawing.Size(150, 220)
         Me.PB_Posters_3.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -2170,7 +2169,7 @@ Partial Class Form_Main
         '
         Me.PB_Posters_4.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Posters_4.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Posters_4.Location = New System.Drawing.Point(22, 228)
+        Me.PB_Posters_4.Location = New System.Drawing.Point(22, 252)
         Me.PB_Posters_4.Name = "PB_Posters_4"
         Me.PB_Posters_4.Size = New System.Drawing.Size(150, 220)
         Me.PB_Posters_4.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -2181,7 +2180,7 @@ Partial Class Form_Main
         '
         Me.PB_Posters_5.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Posters_5.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Posters_5.Location = New System.Drawing.Point(196, 228)
+        Me.PB_Posters_5.Location = New System.Drawing.Point(196, 252)
         Me.PB_Posters_5.Name = "PB_Posters_5"
         Me.PB_Posters_5.Size = New System.Drawing.Size(150, 220)
         Me.PB_Posters_5.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -2192,7 +2191,7 @@ Partial Class Form_Main
         '
         Me.PB_Posters_6.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Posters_6.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Posters_6.Location = New System.Drawing.Point(370, 228)
+        Me.PB_Posters_6.Location = New System.Drawing.Point(370, 252)
         Me.PB_Posters_6.Name = "PB_Posters_6"
         Me.PB_Posters_6.Size = New System.Drawing.Size(150, 220)
         Me.PB_Posters_6.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -2203,7 +2202,7 @@ Partial Class Form_Main
         '
         Me.PB_Posters_Prev.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Posters_Prev.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Posters_Prev.Location = New System.Drawing.Point(100, 456)
+        Me.PB_Posters_Prev.Location = New System.Drawing.Point(100, 2)
         Me.PB_Posters_Prev.Name = "PB_Posters_Prev"
         Me.PB_Posters_Prev.Size = New System.Drawing.Size(20, 20)
         Me.PB_Posters_Prev.TabStop = False
@@ -2211,7 +2210,7 @@ Partial Class Form_Main
         'Label_Posters_Prev
         '
         Me.Label_Posters_Prev.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label_Posters_Prev.Location = New System.Drawing.Point(122, 459)
+        Me.Label_Posters_Prev.Location = New System.Drawing.Point(122, 4)
         Me.Label_Posters_Prev.Name = "Label_Posters_Prev"
         Me.Label_Posters_Prev.Size = New System.Drawing.Size(90, 16)
         Me.Label_Posters_Prev.Text = "Previous page"
@@ -2219,7 +2218,7 @@ Partial Class Form_Main
         '
         'Label_Posters_Page
         '
-        Me.Label_Posters_Page.Location = New System.Drawing.Point(216, 459)
+        Me.Label_Posters_Page.Location = New System.Drawing.Point(216, 4)
         Me.Label_Posters_Page.Name = "Label_Posters_Page"
         Me.Label_Posters_Page.Size = New System.Drawing.Size(110, 16)
         Me.Label_Posters_Page.Text = "Page 0/0"
@@ -2228,7 +2227,7 @@ Partial Class Form_Main
         'Label_Posters_Next
         '
         Me.Label_Posters_Next.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label_Posters_Next.Location = New System.Drawing.Point(330, 459)
+        Me.Label_Posters_Next.Location = New System.Drawing.Point(330, 4)
         Me.Label_Posters_Next.Name = "Label_Posters_Next"
         Me.Label_Posters_Next.Size = New System.Drawing.Size(90, 16)
         Me.Label_Posters_Next.Text = "Next page"
@@ -2238,7 +2237,7 @@ Partial Class Form_Main
         '
         Me.PB_Posters_Next.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Posters_Next.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Posters_Next.Location = New System.Drawing.Point(422, 456)
+        Me.PB_Posters_Next.Location = New System.Drawing.Point(422, 2)
         Me.PB_Posters_Next.Name = "PB_Posters_Next"
         Me.PB_Posters_Next.Size = New System.Drawing.Size(20, 20)
         Me.PB_Posters_Next.TabStop = False
@@ -2273,7 +2272,7 @@ Partial Class Form_Main
         'PB_DWL_Fanart
         '
         Me.PB_DWL_Fanart.Image = New System.Drawing.Bitmap(260, 146)
-        Me.PB_DWL_Fanart.Location = New System.Drawing.Point(9, 4)
+        Me.PB_DWL_Fanart.Location = New System.Drawing.Point(9, 28)
         Me.PB_DWL_Fanart.Name = "PB_DWL_Fanart"
         Me.PB_DWL_Fanart.Size = New System.Drawing.Size(260, 146)
         Me.PB_DWL_Fanart.TabStop = False
@@ -2281,42 +2280,42 @@ Partial Class Form_Main
         '
         'PBAR_Fanart_1
         '
-        Me.PBAR_Fanart_1.Location = New System.Drawing.Point(11, 134)
+        Me.PBAR_Fanart_1.Location = New System.Drawing.Point(11, 158)
         Me.PBAR_Fanart_1.Name = "PBAR_Fanart_1"
         Me.PBAR_Fanart_1.Size = New System.Drawing.Size(256, 10)
         Me.PBAR_Fanart_1.Visible = False
         '
         'PBAR_Fanart_2
         '
-        Me.PBAR_Fanart_2.Location = New System.Drawing.Point(275, 134)
+        Me.PBAR_Fanart_2.Location = New System.Drawing.Point(275, 158)
         Me.PBAR_Fanart_2.Name = "PBAR_Fanart_2"
         Me.PBAR_Fanart_2.Size = New System.Drawing.Size(256, 10)
         Me.PBAR_Fanart_2.Visible = False
         '
         'PBAR_Fanart_3
         '
-        Me.PBAR_Fanart_3.Location = New System.Drawing.Point(11, 284)
+        Me.PBAR_Fanart_3.Location = New System.Drawing.Point(11, 308)
         Me.PBAR_Fanart_3.Name = "PBAR_Fanart_3"
         Me.PBAR_Fanart_3.Size = New System.Drawing.Size(256, 10)
         Me.PBAR_Fanart_3.Visible = False
         '
         'PBAR_Fanart_4
         '
-        Me.PBAR_Fanart_4.Location = New System.Drawing.Point(275, 284)
+        Me.PBAR_Fanart_4.Location = New System.Drawing.Point(275, 308)
         Me.PBAR_Fanart_4.Name = "PBAR_Fanart_4"
         Me.PBAR_Fanart_4.Size = New System.Drawing.Size(256, 10)
         Me.PBAR_Fanart_4.Visible = False
         '
         'PBAR_Fanart_5
         '
-        Me.PBAR_Fanart_5.Location = New System.Drawing.Point(11, 434)
+        Me.PBAR_Fanart_5.Location = New System.Drawing.Point(11, 458)
         Me.PBAR_Fanart_5.Name = "PBAR_Fanart_5"
         Me.PBAR_Fanart_5.Size = New System.Drawing.Size(256, 10)
         Me.PBAR_Fanart_5.Visible = False
         '
         'PBAR_Fanart_6
         '
-        Me.PBAR_Fanart_6.Location = New System.Drawing.Point(275, 434)
+        Me.PBAR_Fanart_6.Location = New System.Drawing.Point(275, 458)
         Me.PBAR_Fanart_6.Name = "PBAR_Fanart_6"
         Me.PBAR_Fanart_6.Size = New System.Drawing.Size(256, 10)
         Me.PBAR_Fanart_6.Visible = False
@@ -2325,7 +2324,7 @@ Partial Class Form_Main
         '
         Me.PB_Fanart_1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Fanart_1.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Fanart_1.Location = New System.Drawing.Point(9, 4)
+        Me.PB_Fanart_1.Location = New System.Drawing.Point(9, 28)
         Me.PB_Fanart_1.Name = "PB_Fanart_1"
         Me.PB_Fanart_1.Size = New System.Drawing.Size(260, 146)
         Me.PB_Fanart_1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -2336,7 +2335,7 @@ Partial Class Form_Main
         '
         Me.PB_Fanart_2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Fanart_2.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Fanart_2.Location = New System.Drawing.Point(273, 4)
+        Me.PB_Fanart_2.Location = New System.Drawing.Point(273, 28)
         Me.PB_Fanart_2.Name = "PB_Fanart_2"
         Me.PB_Fanart_2.Size = New System.Drawing.Size(260, 146)
         Me.PB_Fanart_2.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -2347,7 +2346,7 @@ Partial Class Form_Main
         '
         Me.PB_Fanart_3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Fanart_3.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Fanart_3.Location = New System.Drawing.Point(9, 154)
+        Me.PB_Fanart_3.Location = New System.Drawing.Point(9, 178)
         Me.PB_Fanart_3.Name = "PB_Fanart_3"
         Me.PB_Fanart_3.Size = New System.Drawing.Size(260, 146)
         Me.PB_Fanart_3.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -2358,7 +2357,7 @@ Partial Class Form_Main
         '
         Me.PB_Fanart_4.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Fanart_4.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Fanart_4.Location = New System.Drawing.Point(273, 154)
+        Me.PB_Fanart_4.Location = New System.Drawing.Point(273, 178)
         Me.PB_Fanart_4.Name = "PB_Fanart_4"
         Me.PB_Fanart_4.Size = New System.Drawing.Size(260, 146)
         Me.PB_Fanart_4.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -2369,7 +2368,7 @@ Partial Class Form_Main
         '
         Me.PB_Fanart_5.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Fanart_5.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Fanart_5.Location = New System.Drawing.Point(9, 304)
+        Me.PB_Fanart_5.Location = New System.Drawing.Point(9, 328)
         Me.PB_Fanart_5.Name = "PB_Fanart_5"
         Me.PB_Fanart_5.Size = New System.Drawing.Size(260, 146)
         Me.PB_Fanart_5.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -2380,7 +2379,7 @@ Partial Class Form_Main
         '
         Me.PB_Fanart_6.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Fanart_6.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Fanart_6.Location = New System.Drawing.Point(273, 304)
+        Me.PB_Fanart_6.Location = New System.Drawing.Point(273, 328)
         Me.PB_Fanart_6.Name = "PB_Fanart_6"
         Me.PB_Fanart_6.Size = New System.Drawing.Size(260, 146)
         Me.PB_Fanart_6.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -2391,7 +2390,7 @@ Partial Class Form_Main
         '
         Me.PB_Fanart_Prev.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Fanart_Prev.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Fanart_Prev.Location = New System.Drawing.Point(100, 456)
+        Me.PB_Fanart_Prev.Location = New System.Drawing.Point(100, 2)
         Me.PB_Fanart_Prev.Name = "PB_Fanart_Prev"
         Me.PB_Fanart_Prev.Size = New System.Drawing.Size(20, 20)
         Me.PB_Fanart_Prev.TabStop = False
@@ -2399,7 +2398,7 @@ Partial Class Form_Main
         'Label_Fanart_Prev
         '
         Me.Label_Fanart_Prev.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label_Fanart_Prev.Location = New System.Drawing.Point(122, 459)
+        Me.Label_Fanart_Prev.Location = New System.Drawing.Point(122, 4)
         Me.Label_Fanart_Prev.Name = "Label_Fanart_Prev"
         Me.Label_Fanart_Prev.Size = New System.Drawing.Size(90, 16)
         Me.Label_Fanart_Prev.Text = "Previous page"
@@ -2407,7 +2406,7 @@ Partial Class Form_Main
         '
         'Label_Fanart_Page
         '
-        Me.Label_Fanart_Page.Location = New System.Drawing.Point(216, 459)
+        Me.Label_Fanart_Page.Location = New System.Drawing.Point(216, 4)
         Me.Label_Fanart_Page.Name = "Label_Fanart_Page"
         Me.Label_Fanart_Page.Size = New System.Drawing.Size(110, 16)
         Me.Label_Fanart_Page.Text = "Page 0/0"
@@ -2416,7 +2415,7 @@ Partial Class Form_Main
         'Label_Fanart_Next
         '
         Me.Label_Fanart_Next.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label_Fanart_Next.Location = New System.Drawing.Point(330, 459)
+        Me.Label_Fanart_Next.Location = New System.Drawing.Point(330, 4)
         Me.Label_Fanart_Next.Name = "Label_Fanart_Next"
         Me.Label_Fanart_Next.Size = New System.Drawing.Size(90, 16)
         Me.Label_Fanart_Next.Text = "Next page"
@@ -2426,7 +2425,7 @@ Partial Class Form_Main
         '
         Me.PB_Fanart_Next.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PB_Fanart_Next.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PB_Fanart_Next.Location = New System.Drawing.Point(422, 456)
+        Me.PB_Fanart_Next.Location = New System.Drawing.Point(422, 2)
         Me.PB_Fanart_Next.Name = "PB_Fanart_Next"
         Me.PB_Fanart_Next.Size = New System.Drawing.Size(20, 20)
         Me.PB_Fanart_Next.TabStop = False
@@ -2670,9 +2669,9 @@ Partial Class Form_Main
         Me.TabPage_Bloopers.Controls.Add(Me.Label12)
         Me.TabPage_Bloopers.Controls.Add(Me.TB_Bloopers_Search)
         Me.TabPage_Bloopers.Controls.Add(Me.PB_Bloopers_Search)
-        Me.TabPage_Bloopers.Controls.Add(Me.Label_Bloopers_Indexed)
         Me.TabPage_Bloopers.Controls.Add(Me.ListView_Bloopers)
         Me.TabPage_Bloopers.Controls.Add(Me.Label_Line_Bloopers)
+        Me.TabPage_Bloopers.Controls.Add(Me.Label_Bloopers_Indexed)
         Me.TabPage_Bloopers.Controls.Add(Me.Label_Bloopers_Disclaimer)
         Me.TabPage_Bloopers.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Bloopers.Name = "TabPage_Bloopers"
@@ -2785,16 +2784,6 @@ Partial Class Form_Main
         Me.PB_Bloopers_Search.Size = New System.Drawing.Size(20, 20)
         Me.PB_Bloopers_Search.TabStop = False
         '
-        'Label_Bloopers_Indexed
-        '
-        Me.Label_Bloopers_Indexed.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Label_Bloopers_Indexed.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label_Bloopers_Indexed.Location = New System.Drawing.Point(282, 263)
-        Me.Label_Bloopers_Indexed.Name = "Label_Bloopers_Indexed"
-        Me.Label_Bloopers_Indexed.Size = New System.Drawing.Size(256, 16)
-        Me.Label_Bloopers_Indexed.Text = "Total video indexed: 0"
-        Me.Label_Bloopers_Indexed.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        '
         'ListView_Bloopers
         '
         Me.ListView_Bloopers.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader_Bloopers})
@@ -2807,7 +2796,7 @@ Partial Class Form_Main
         Me.ListView_Bloopers.Location = New System.Drawing.Point(4, 284)
         Me.ListView_Bloopers.MultiSelect = False
         Me.ListView_Bloopers.Name = "ListView_Bloopers"
-        Me.ListView_Bloopers.Size = New System.Drawing.Size(534, 170)
+        Me.ListView_Bloopers.Size = New System.Drawing.Size(534, 160)
         Me.ListView_Bloopers.View = System.Windows.Forms.View.Details
         '
         'ColumnHeader_Bloopers
@@ -2819,16 +2808,26 @@ Partial Class Form_Main
         '
         Me.Label_Line_Bloopers.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Label_Line_Bloopers.BackColor = System.Drawing.Color.DarkGray
-        Me.Label_Line_Bloopers.Location = New System.Drawing.Point(4, 460)
+        Me.Label_Line_Bloopers.Location = New System.Drawing.Point(4, 450)
         Me.Label_Line_Bloopers.Name = "Label_Line_Bloopers"
         Me.Label_Line_Bloopers.Size = New System.Drawing.Size(534, 1)
+        '
+        'Label_Bloopers_Indexed
+        '
+        Me.Label_Bloopers_Indexed.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Label_Bloopers_Indexed.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.Label_Bloopers_Indexed.Location = New System.Drawing.Point(4, 454)
+        Me.Label_Bloopers_Indexed.Name = "Label_Bloopers_Indexed"
+        Me.Label_Bloopers_Indexed.Size = New System.Drawing.Size(534, 16)
+        Me.Label_Bloopers_Indexed.Text = "Total video indexed: 0"
+        Me.Label_Bloopers_Indexed.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Label_Bloopers_Disclaimer
         '
         Me.Label_Bloopers_Disclaimer.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Label_Bloopers_Disclaimer.Location = New System.Drawing.Point(4, 464)
+        Me.Label_Bloopers_Disclaimer.Location = New System.Drawing.Point(4, 472)
         Me.Label_Bloopers_Disclaimer.Name = "Label_Bloopers_Disclaimer"
-        Me.Label_Bloopers_Disclaimer.Size = New System.Drawing.Size(534, 44)
+        Me.Label_Bloopers_Disclaimer.Size = New System.Drawing.Size(534, 36)
         Me.Label_Bloopers_Disclaimer.Text = "Videos are played from YouTube and belong to their owners."
         '
         'PB_Add_Movie
