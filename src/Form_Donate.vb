@@ -9,11 +9,19 @@ Public Class Form_Donate
     End Sub
 
     Private Sub Button_PayPal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_PayPal.Click
-        Process.Start(WEB_Site_URL & "donate-paypal.html")
+        Open_Page(WEB_Site_URL & "donate-paypal.html")
     End Sub
 
     Private Sub Button_Mobile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Mobile.Click
-        Process.Start(WEB_Site_URL & "donate-sms.html")
+        Open_Page(WEB_Site_URL & "donate-sms.html")
+    End Sub
+
+    Private Sub Open_Page(ByVal my_URL As String)
+        Try
+            Process.Start(my_URL)
+        Catch ex As Exception
+            Update_LOG("ERROR [Form_Donate] cannot open [" & my_URL & "] [" & ex.Message & "]", True)
+        End Try
     End Sub
 
 End Class

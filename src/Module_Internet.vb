@@ -143,7 +143,9 @@ Module Module_Internet
             my_MD5 = BitConverter.ToString(my_Hash.ComputeHash(File.ReadAllBytes(Application.ExecutablePath))).Replace("-", "").ToLower
         End Using
         If my_MD5 <> my_Published.ToLower Then
-            Update_LOG("WEB_Verify_MD5_EXE: the EXE file is not the published one [" & my_MD5 & "] <> [" & my_Published & "]", True)
+            'told once for each EXE, logged every time
+            Update_LOG("WEB_Verify_MD5_EXE: the EXE file is not the published one [" & my_MD5 & "] <> [" & my_Published & "]", Config_Read("md5Told", "", True) <> my_MD5)
+            Config_Save("md5Told", my_MD5, "", False, True)
         End If
     End Sub
 

@@ -38,9 +38,14 @@ Public Class SiteTests
 
     <Fact>
     Public Sub IntegrityCheck_ReportsAnExeThatIsNotThePublishedOne()
+        Config_Save("md5Told", "", "", True, True)
         App.Dialogs.Clear()
         WEB_Verify_MD5_EXE()
         Assert.Contains(App.Dialogs, Function(d) d.Contains("not the published one"))
+        App.Dialogs.Clear()
+        File.Delete(DAT_Path & "log.txt")
+        WEB_Verify_MD5_EXE()
+        Assert.Empty(App.Dialogs)
         Assert.Contains("not the published one", File.ReadAllText(DAT_Path & "log.txt"))
     End Sub
 
