@@ -60,4 +60,22 @@ Public Class ImageTests
         Assert.Contains("SystemParametersInfo", File.ReadAllText(DAT_Path & "log.txt"))
     End Sub
 
+    <Fact>
+    Public Sub ImageMenus_FollowThePicture()
+        App.Main.TB_SearchMovie.Text = "orbit small things"
+        App.Click("PB_GetData_Click")
+        App.Main.ListView_SearchMovie.Items(0).Selected = True
+        App.Click("ListView_SearchSeries_SelectedIndexChanged")
+        App.CallPrivate("PB_SearchBanner_Click", App.Main.PB_SearchPoster, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+        Assert.Same(App.Main.PB_SearchPoster, App.Main.DAT_ImageMenu_Picture)
+        Assert.True(App.Main.CMS_FullImage.Visible)
+        Assert.False(App.Main.TSM_Set_Wallpaper.Available)
+        App.Main.CMS_FullImage.Close()
+
+        Dim my_Empty As New PictureBox With {.Name = "PB_Fanart_1", .Tag = "missing.jpg"}
+        App.CallPrivate("PB_Images_Click", my_Empty, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+        Assert.True(App.Main.CMS_NoImage.Visible)
+        App.Main.CMS_NoImage.Close()
+    End Sub
+
 End Class

@@ -54,10 +54,13 @@ Public Class ScrapeTests
         App.CallPrivate("Show_IMDBImages", "tt9990501", True)
         Dim my_Pictures = App.Main.Panel_IMDB_Movie_Images.Controls.OfType(Of PictureBox).ToList
         Assert.NotEmpty(my_Pictures)
-        Assert.True(File.Exists(DB_PATH_IMDB & "img-tt9990501.xml"))
-        Assert.True(Nodes(DB_PATH_IMDB & "img-tt9990501.xml", "//*") > my_Pictures.Count)
+        Assert.True(Nodes(DB_PATH_IMDB & "img-tt9990501.xml", "imdbdata/images/image") > 12)
         App.Click("Button_IMDB_Stop_Click")
         Assert.False(App.Main.Button_IMDB_Stop.Enabled)
+
+        App.CallPrivate("Show_IMDBImages", "nm9991101", False)
+        Assert.NotEmpty(App.Main.Panel_IMDB_Cast_Images.Controls.OfType(Of PictureBox))
+        Assert.True(Nodes(DB_PATH_IMDB & "cast\img-nm9991101.xml", "imdbdata/images/image") > 12)
     End Sub
 
     <Fact>
