@@ -2567,13 +2567,13 @@ Partial Class Form_Main
         '
         Me.WebBrowser_Video.Location = New System.Drawing.Point(7, 22)
         Me.WebBrowser_Video.Name = "WebBrowser_Video"
-        Me.WebBrowser_Video.Size = New System.Drawing.Size(528, 330)
+        Me.WebBrowser_Video.Size = New System.Drawing.Size(528, 326)
         '
         'Label_Video_URL
         '
         Me.Label_Video_URL.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Label_Video_URL.ForeColor = System.Drawing.Color.Blue
-        Me.Label_Video_URL.Location = New System.Drawing.Point(4, 354)
+        Me.Label_Video_URL.Location = New System.Drawing.Point(4, 350)
         Me.Label_Video_URL.Name = "Label_Video_URL"
         Me.Label_Video_URL.Size = New System.Drawing.Size(534, 16)
         Me.Label_Video_URL.Text = "Youtube URL: ----"
