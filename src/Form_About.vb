@@ -16,29 +16,29 @@ Public Class Form_About
     End Sub
 
     Private Sub Label_C_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_C.Click
-        Process.Start(WEB_Site_URL)
+        Open_Page(WEB_Site_URL)
     End Sub
 
     Private Sub Label_TheTVDB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_TheTVDB.Click
         ' This address is written separately from the label text set in the designer, so change
         ' both together.
-        Process.Start("http://www.themoviedb.org")
+        Open_Page("http://www.themoviedb.org")
     End Sub
 
     Private Sub Label_ZipLib_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_ZipLib.Click
-        Process.Start("http://sharpdevelop.net/OpenSource/SharpZipLib")
+        Open_Page("http://sharpdevelop.net/OpenSource/SharpZipLib")
     End Sub
 
     Private Sub Label_Icon0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_Icon0.Click
-        Process.Start(PRG_IconUrl0)
+        Open_Page(PRG_IconUrl0)
     End Sub
 
     Private Sub Label_Icon1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_Icon1.Click
-        Process.Start(PRG_IconUrl1)
+        Open_Page(PRG_IconUrl1)
     End Sub
 
     Private Sub Label_Icon2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_Icon2.Click
-        Process.Start(PRG_IconUrl2)
+        Open_Page(PRG_IconUrl2)
     End Sub
 
 End Class

@@ -16,12 +16,4 @@ Public Class Form_Donate
         Open_Page(WEB_Site_URL & "donate-sms.html")
     End Sub
 
-    Private Sub Open_Page(ByVal my_URL As String)
-        Try
-            Process.Start(my_URL)
-        Catch ex As Exception
-            Update_LOG("ERROR [Form_Donate] cannot open [" & my_URL & "] [" & ex.Message & "]", True)
-        End Try
-    End Sub
-
 End Class

@@ -94,12 +94,12 @@ Public Class Form_Export
                 ' Only the text format gets category banners. CSV and XML repeat the category on
                 ' every row instead.
                 If myEXP_Format = "txt" And my_OneNode <> myLastCategory Then
-                    myLastCategory = my_OneNode
                     ' Assigning rather than appending resets the buffer, so each category header
                     ' after the first starts with a blank line.
                     If myLastCategory <> "" Then
                         myExportData = vbCrLf
                     End If
+                    myLastCategory = my_OneNode
 
                     myExportData &= StrDup(80, "=") & vbCrLf
                     If my_OneNode.Length < 78 Then

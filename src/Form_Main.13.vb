@@ -438,15 +438,15 @@ Partial Public Class Form_Main
     ''' <param name="my_MaxNumber"></param>
     ''' <remarks></remarks>
     Private Function Rotate_Fanart_GetRnd(ByRef my_Hashtable As Hashtable, ByVal my_MaxNumber As Double) As Double
-        ' The result lies from 0 to my_MaxNumber - 1, and the loop ends only while some value in
-        ' that range is still free in the table. Callers draw four values with my_MaxNumber of at
-        ' least 4, so the loop always finds one. On an exception my_MaxNumber itself is returned.
+        ' The result lies from 0 to my_MaxNumber (the last valid index), and the loop ends only while
+        ' some value in that range is still free in the table. On an exception my_MaxNumber itself
+        ' is returned.
         Try
             Dim l_Rnd As New Random
-            Dim l_Number As Double = Math.Floor(l_Rnd.NextDouble() * my_MaxNumber)
+            Dim l_Number As Double = Math.Floor(l_Rnd.NextDouble() * (my_MaxNumber + 1))
 
             While my_Hashtable.ContainsKey(l_Number)
-                l_Number = Math.Floor(l_Rnd.NextDouble() * my_MaxNumber)
+                l_Number = Math.Floor(l_Rnd.NextDouble() * (my_MaxNumber + 1))
             End While
 
             ' Recording the number in the shared table keeps the four boxes of one rotation on

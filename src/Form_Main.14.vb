@@ -631,6 +631,7 @@ Partial Public Class Form_Main
         End If
 
         TB_Filter.Text = ""
+        FILTER_Text = ""
         remove_Highlight()
     End Sub
 

@@ -303,6 +303,7 @@ Partial Public Class Form_Main
     ' Events VIDEO
     '
     Private Sub Label_Bloopers_Indexed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_Bloopers_Indexed.Click
+        Config_Save("videoLastUpdate", "", "", True, True)
         Refresh_VideoList()
     End Sub
 
@@ -592,12 +593,12 @@ Partial Public Class Form_Main
                 ' thread.
                 Show_Wait_Panel("Setting wallpaper")
 
-                ' A menu item with Tag "C" passes False for cropping. Any other sender passes
-                ' True.
+                ' A menu item with Tag "C" passes True for cropping. Any other sender passes
+                ' False.
                 If sender.tag = "C" Then ' CROP
-                    _res = Set_Wallpaper(DAT_ImageMenu_Picture.tag, "moviedbWallpaper.bmp", False)
-                Else ' FULL
                     _res = Set_Wallpaper(DAT_ImageMenu_Picture.tag, "moviedbWallpaper.bmp", True)
+                Else ' FULL
+                    _res = Set_Wallpaper(DAT_ImageMenu_Picture.tag, "moviedbWallpaper.bmp", False)
                 End If
                 Update_Status("", False)
                 Show_Wait_Panel()

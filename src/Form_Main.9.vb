@@ -251,7 +251,7 @@ Partial Public Class Form_Main
                     ' THE COUNT SHOWN IS OF ALL FILES, BEFORE NON-MOVIE FILES ARE FILTERED OUT.
                     If my_MsgBox("Total files found: " & my_Sub.Length & vbNewLine & vbNewLine _
                                                                         & "Are you sure do you want to continue?", _
-                                                    MessageBoxIcon.Information) = Windows.Forms.DialogResult.No Then
+                                                    MessageBoxIcon.Information, True) = Windows.Forms.DialogResult.No Then
 
                         Return
 
@@ -578,6 +578,7 @@ ALC_Search:
 
             Next
 
+            PRG_Busy = False
             Show_Wait_Panel()
 
             ' WITH A SINGLE ADD THE PER-MOVIE MESSAGE STAYS IN THE STATUS BAR; THE TOTAL IS SHOWN
@@ -617,6 +618,7 @@ ALC_Search:
 
             GA_Report_ERR("Button_Add_Movie_Click [" & ex.Message & "]")
 
+            PRG_Busy = False
             Show_Wait_Panel()
 
         End Try

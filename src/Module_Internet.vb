@@ -80,6 +80,15 @@ Module Module_Internet
         End Try
     End Function
 
+    'Opens the page in the default browser; a failure is logged and told
+    Public Sub Open_Page(ByVal my_URL As String)
+        Try
+            Process.Start(my_URL)
+        Catch ex As Exception
+            Update_LOG("ERROR [Open_Page] cannot open [" & my_URL & "] [" & ex.Message & "]", True)
+        End Try
+    End Sub
+
     'Start the update check: Timer_Update checks the web site
     Public Sub PRG_CheckUpdates(ByVal my_ShowIfNone As Boolean)
         Form_Main.Timer_Update.Interval = 5 * 1000

@@ -47,14 +47,19 @@ Public Class ImageTests
     End Sub
 
     <Fact>
-    Public Sub Wallpaper_IsWrittenAtScreenSizeThoughTheDesktopCannotBeSet()
-        Dim my_File As String = ShowBackdrop()
+    Public Sub Wallpaper_IsWrittenAtScreenSizeWithBandsOrCroppedThoughTheDesktopCannotBeSet()
+        ShowBackdrop()
+        App.Main.DAT_ImageMenu_Picture = App.Main.PB_Movie_Backdrop
         Dim my_Bitmap As String = DAT_Path & "moviedbWallpaper_" & Convert_To_Hex(Environment.UserName) & ".bmp"
-        For Each my_Crop As Boolean In {False, True}
+        For Each my_Item As ToolStripMenuItem In {App.Main.TSM_Set_Wallpaper, App.Main.TSM_Set_Wallpaper_Crop}
             If File.Exists(my_Bitmap) Then File.Delete(my_Bitmap)
-            Assert.False(Set_Wallpaper(my_File, "moviedbWallpaper.bmp", my_Crop))
-            Using my_Image As Drawing.Image = Drawing.Image.FromStream(New MemoryStream(File.ReadAllBytes(my_Bitmap)))
+            App.Dialogs.Clear()
+            App.CallPrivate("TSM_Set_Wallpaper_Click", my_Item, EventArgs.Empty)
+            Assert.Contains(App.Dialogs, Function(d) d.Contains("Cannot set this image as wallpaper"))
+            Using my_Image As New Drawing.Bitmap(New MemoryStream(File.ReadAllBytes(my_Bitmap)))
                 Assert.Equal(Screen.PrimaryScreen.Bounds.Size, my_Image.Size)
+                ' The 16:9 backdrop on a taller screen: empty bands above and below, unless cropped.
+                Assert.Equal(my_Item Is App.Main.TSM_Set_Wallpaper, (my_Image.GetPixel(my_Image.Width \ 2, 0).ToArgb And &HFFFFFF) = 0)
             End Using
         Next
         Assert.Contains("SystemParametersInfo", File.ReadAllText(DAT_Path & "log.txt"))

@@ -36,6 +36,7 @@ Public Class JobTests
         App.Dialogs.Clear()
         App.AddMovie("winter glass", "504", "Drama")
         Assert.Contains(App.Dialogs, Function(d) d.Contains("already present"))
+        Assert.False(PRG_Busy)
 
         App.Dialogs.Clear()
         App.AddMovie("winter glass", "504", " ")
@@ -96,7 +97,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Filter_HighlightsMatchesOrSaysNotFound()
+    Public Sub Filter_HighlightsMatchesSaysNotFoundAndClears()
         App.AddMovie("last night train", "507", "Thriller")
         App.Main.TB_Filter.Text = "LAST night"
         App.Click("PB_Search_Movie_Click")
@@ -107,6 +108,13 @@ Public Class JobTests
         Assert.Contains(App.Dialogs, Function(d) d.Contains("Movie not found"))
         App.Click("PB_Search_Clear_Click")
         Assert.Equal("", App.Main.TB_Filter.Text)
+        File.Delete(DB_PATH & "TreeState.xml")
+        Try
+            App.CallPrivate("Form_TvDB_FormClosing", App.Main, New FormClosingEventArgs(CloseReason.UserClosing, False))
+        Finally
+            PRG_Exit = False
+        End Try
+        Assert.True(File.Exists(DB_PATH & "TreeState.xml"))
     End Sub
 
     <Fact>
@@ -248,6 +256,35 @@ Public Class JobTests
         App.Click("PB_Rotate_Fanart_Click")
         Assert.NotNull(App.Main.PB_RND_IMG_1.Image)
         Assert.Contains("wallpapers", App.Main.PB_RND_IMG_1.Tag.ToString)
+    End Sub
+
+    <Fact>
+    Public Sub Rotations_DrawEveryEntryTheLastIncluded()
+        Dim my_IDs As String() = {"fmdb501blp1", "fmdb502blp1", "fmdb503blp1", "fmdb504blp1", "fmdb505blp1", "fmdb506blp1"}
+        File.WriteAllText(DB_PATH & "Bloopers.txt", "#freemoviedb.bloopers#" & vbCrLf & String.Join(vbCrLf, my_IDs.Select(Function(id) id & "|0|" & id)))
+        App.CallPrivate("Refresh_VideoList")
+        Dim my_Boxes As PictureBox() = {App.Main.PB_Bloopers_1, App.Main.PB_Bloopers_2, App.Main.PB_Bloopers_3, App.Main.PB_Bloopers_4, App.Main.PB_Bloopers_5, App.Main.PB_Bloopers_6}
+        Assert.Equal(my_IDs, my_Boxes.Select(Function(b) b.Tag.ToString).OrderBy(Function(id) id))
+
+        ' Five backdrops for four boxes: over many rotations the last file is drawn too.
+        Dim my_Backdrops As String = DB_PATH_Images_Backdrop
+        DB_PATH_Images_Backdrop = Path.Combine(Path.GetTempPath(), "fmdb-rotate") & Path.DirectorySeparatorChar
+        Try
+            Directory.CreateDirectory(DB_PATH_Images_Backdrop)
+            For i As Integer = 1 To 5
+                Using my_Image As New Drawing.Bitmap(16, 9)
+                    my_Image.Save(DB_PATH_Images_Backdrop & i & ".jpg", Drawing.Imaging.ImageFormat.Jpeg)
+                End Using
+            Next
+            Dim my_Drawn As New HashSet(Of String)
+            For i As Integer = 1 To 30
+                App.Click("PB_Rotate_Fanart_Click")
+                my_Drawn.UnionWith({App.Main.PB_RND_IMG_1, App.Main.PB_RND_IMG_2, App.Main.PB_RND_IMG_3, App.Main.PB_RND_IMG_4}.Select(Function(b) Path.GetFileName(b.Tag.ToString)))
+            Next
+            Assert.Equal(5, my_Drawn.Count)
+        Finally
+            DB_PATH_Images_Backdrop = my_Backdrops
+        End Try
     End Sub
 
     <Fact>

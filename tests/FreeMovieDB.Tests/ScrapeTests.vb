@@ -100,7 +100,6 @@ Public Class ScrapeTests
         App.CallPrivate("Refresh_VideoList")
         Assert.Empty(App.Main.ListView_Bloopers.Items)
         Assert.Contains(App.Dialogs, Function(d) d.Contains("Incorrect video list format"))
-        Config_Save("videoLastUpdate", "", "", True, True)
         App.Click("Label_Bloopers_Indexed_Click")
         Assert.NotEmpty(App.Main.ListView_Bloopers.Items)
     End Sub
