@@ -266,12 +266,12 @@ Partial Public Class Form_Main
                 Exit Sub
             End If
 
+            ' Visible
+            my_PictureBox.Visible = True
             ' Thumbnails are cached per id. The network is used only when the cached jpg is
             ' missing.
             If IO.File.Exists(DB_PATH_Images_Youtube & my_YoutubeID & ".jpg") = False Then
                 fileinfo = WEB_Download(DB_YoutubeVideo.Replace("<youtubeid>", my_YoutubeID), "", False, Nothing, False, True, False, False, False)
-                ' Visible
-                my_PictureBox.Visible = True
 
                 If fileinfo Is Nothing = False Then
                     ' create temp file

@@ -100,8 +100,11 @@ Public Class ScrapeTests
         App.CallPrivate("Refresh_VideoList")
         Assert.Empty(App.Main.ListView_Bloopers.Items)
         Assert.Contains(App.Dialogs, Function(d) d.Contains("Incorrect video list format"))
+        App.Main.TabControl_Tv.SelectedTab = App.Main.TabPage_Bloopers
         App.Click("Label_Bloopers_Indexed_Click")
         Assert.NotEmpty(App.Main.ListView_Bloopers.Items)
+        Assert.True(App.Main.PB_Bloopers_1.Visible And App.Main.PB_Bloopers_6.Visible)
+        App.Main.TabControl_Tv.SelectedTab = App.Main.TabPage_AddSeries
     End Sub
 
     <Fact>
