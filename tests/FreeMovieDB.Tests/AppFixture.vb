@@ -87,6 +87,15 @@ Public Class AppFixture
         Return my_Target.GetType.GetMethod(my_Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(my_Target, my_Args)
     End Function
 
+    ' Runs the main window's closing handler as a user's close does, then lets the program go on.
+    Public Sub CloseProgram()
+        Try
+            CallPrivate("Form_TvDB_FormClosing", Main, New FormClosingEventArgs(CloseReason.UserClosing, False))
+        Finally
+            PRG_Exit = False
+        End Try
+    End Sub
+
     ' Right-clicks the movie's node, as a user does before using the movie menu.
     Public Sub RightClickMovie(ByVal my_ID As String)
         Dim my_Node As TreeNode = Main.TreeView_TV.Nodes.Find(my_ID, True).First

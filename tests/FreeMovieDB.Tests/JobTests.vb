@@ -109,11 +109,7 @@ Public Class JobTests
         App.Click("PB_Search_Clear_Click")
         Assert.Equal("", App.Main.TB_Filter.Text)
         File.Delete(DB_PATH & "TreeState.xml")
-        Try
-            App.CallPrivate("Form_TvDB_FormClosing", App.Main, New FormClosingEventArgs(CloseReason.UserClosing, False))
-        Finally
-            PRG_Exit = False
-        End Try
+        App.CloseProgram()
         Assert.True(File.Exists(DB_PATH & "TreeState.xml"))
     End Sub
 

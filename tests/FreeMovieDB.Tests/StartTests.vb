@@ -26,11 +26,7 @@ Public Class StartTests
     <Fact>
     Public Sub Closing_SavesViewSizeAndPosition()
         App.Main.TabControl_MovieList.SelectedTab = App.Main.TabPage_ML_Library
-        Try
-            App.CallPrivate("Form_TvDB_FormClosing", App.Main, New FormClosingEventArgs(CloseReason.UserClosing, False))
-        Finally
-            PRG_Exit = False
-        End Try
+        App.CloseProgram()
         Assert.Equal("C", Config_Read("lastView"))
         Assert.Equal(CStr(App.Main.Width), Config_Read("formW"))
         Assert.Equal(CStr(App.Main.Location.X), Config_Read("formX"))
