@@ -135,6 +135,8 @@ Public Class Form_Export
                 ' exception was thrown.
                 mySR.WriteLine("</mobiedbdata>")
             End If
+            ' Closed before the success message, so a failure to write the last rows is reported.
+            mySR.Close()
 
             If my_Err = False Then
                 my_MsgBox("Database exported!", MessageBoxIcon.Asterisk, False)
@@ -268,6 +270,7 @@ Public Class Form_Export
                                 "  <watched>" & Parse_DBDataOUT(my_Watched) & "</watched>" & vbCrLf & _
                                 "  <location>" & Parse_DBDataOUT(my_Location) & "</location>" & vbCrLf & _
                                 "  <runtime>" & Parse_DBDataOUT(my_Runtime) & "</runtime>" & vbCrLf & _
+                                "  <rating>" & Parse_DBDataOUT(my_Vote) & "</rating>" & vbCrLf & _
                                 "  <director>" & Parse_DBDataOUT(my_Director) & "</director>" & vbCrLf & _
                                 "  <overview>" & Parse_DBDataOUT(my_Overview) & "</overview>" & vbCrLf & _
                                 "</data>" & vbCrLf
@@ -305,9 +308,9 @@ Public Class Form_Export
 
     Private Function Parse_ExportCSV(my_Text As String) As String
         ' Double quotes become single quotes, so no escaping is needed inside the quoted field,
-        ' and CRLF becomes a space so each record stays on one line. Example: He said "hi" becomes
-        ' "He said 'hi'".
-        my_Text = my_Text.Replace("""", "'").Replace(vbCrLf, " ")
+        ' and CRLF or a bare LF becomes a space so each record stays on one line. Example: He said
+        ' "hi" becomes "He said 'hi'".
+        my_Text = my_Text.Replace("""", "'").Replace(vbCrLf, " ").Replace(vbLf, " ")
 
         Parse_ExportCSV = """" & my_Text & """"
     End Function

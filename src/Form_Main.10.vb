@@ -82,7 +82,10 @@ Partial Public Class Form_Main
                 If File.Exists(my_ImagePath + myImageFile) Then
                     ' Decoding the full image only tests that it is readable. A file that fails is
                     ' deleted, so it is downloaded again below.
-                    myThumb = New Bitmap(Read_Image(my_ImagePath + myImageFile, True))
+                    Using myImage As System.Drawing.Image = Read_Image(my_ImagePath + myImageFile, True)
+                        myThumb = New Bitmap(myImage)
+                    End Using
+                    myThumb.Dispose()
                 End If
             Catch ex As Exception
                 Update_LOG("ERROR [Show_Image.imageBitmapCK(" + my_ImagePath + myImageFile + ")] [" + ex.Message + "]", False, "", False)
@@ -98,9 +101,12 @@ Partial Public Class Form_Main
                 ' differs from the requested size is deleted, so it is fetched and resized again.
                 If my_isIMDb = True Then
                     If File.Exists(myThumbFile) Then
-                        myThumb = New Bitmap(Read_Image(myThumbFile, True))
+                        Using myImage As System.Drawing.Image = Read_Image(myThumbFile, True)
+                            myThumb = New Bitmap(myImage)
+                        End Using
                         Dim resize_IMDb As Boolean = False
                         If myThumb.Width <> my_ThumbWidth Or myThumb.Height <> my_ThumbHeight Then resize_IMDb = True
+                        myThumb.Dispose()
                         myThumb = Nothing
                         If resize_IMDb Then
                             File.Delete(myThumbFile)
@@ -240,9 +246,9 @@ Partial Public Class Form_Main
                     'Remove it in case of corruption
                     Update_LOG("ERROR [Show_Image][" + myThumbFile + "]: " + ex.Message, False, "", False)
                     Try
-                        File.Delete(my_ImagePath + myImageFile)
+                        File.Delete(myThumbFile)
                     Catch ex2 As Exception
-                        Update_LOG("ERROR [Show_Image.Delete][" + myThumbFile + "]: " + ex.Message, False, "", False)
+                        Update_LOG("ERROR [Show_Image.Delete][" + myThumbFile + "]: " + ex2.Message, False, "", False)
                     End Try
                     my_PictureBox.Image = Nothing
                     my_PictureBox.Tag = ""

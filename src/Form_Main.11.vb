@@ -312,11 +312,11 @@ Partial Public Class Form_Main
 
                             If File.Exists(my_WallFolder & "\tmb_" & my_PB_IMDB_Img_Name) Then
                                 my_PB_IMDB_DownStatus = "Loading"
-                                PBAR_IMDb_Movie.Visible = True
-                                PBAR_IMDb_Movie.Value = 100
+                                my_PBAR_Down.Visible = True
+                                my_PBAR_Down.Value = 100
                             Else
                                 my_PB_IMDB_DownStatus = "Downloading"
-                                PBAR_IMDb_Movie.Value = 0
+                                my_PBAR_Down.Value = 0
                             End If
                             ' Counters are padded to two digits, so 7 shows as "07".
                             my_Label_Status.Text = my_PB_IMDB_DownStatus & " images [" & Strings.Right("00" & my_Block_Count, 2) & "] / [" & Strings.Right("00" & my_Images_P_Page, 2) & "] - Page " & my_CPage
@@ -432,8 +432,14 @@ Exit_Point:
             GA_Report_ERR("Show_IMDBImages(" & my_IMDB_ID & ") [" & ex.Message & "]")
             Show_Wait_Panel("")
             PRG_Busy = False
-            PRV_IMDB_Loading = False
-            PRV_IMDB_Stop = False
+            my_Stop_Btn.Visible = False
+            If my_IsMovie Then
+                PRV_IMDB_Loading = False
+                PRV_IMDB_Stop = False
+            Else
+                PRV_IMDB_Cast_Loading = False
+                PRV_IMDB_Cast_Stop = False
+            End If
         End Try
     End Sub
 

@@ -342,7 +342,7 @@ Partial Public Class Form_Main
 				'Get total pages
 				PRV_Posters_ID = my_SeriesID
 				PRV_Posters_CPage = 1
-				If MovieJSON_Posters Is Nothing Then
+				If MovieJSON_Posters Is Nothing OrElse MovieJSON_Posters.Length = 0 Then
 					PRV_Posters_TPage = 1
 				Else
 					' Page count is the poster count divided by six, rounded up. For example, 13

@@ -9,6 +9,9 @@ Imports System.Web.Script.Serialization
 Partial Public Class Form_Main
     Inherits System.Windows.Forms.Form
 
+    'One tooltip for all the video thumbnails
+    Private PRV_YouTube_Tooltip As New ToolTip
+
 #Region "YOUTUBE VIDEOS"
 
     Private Sub Find_YouTube_Video(ByVal my_MovieName As String, Optional ByVal my_OnlyBloopers As Boolean = False)
@@ -21,6 +24,9 @@ Partial Public Class Form_Main
         Try
 
             '*** CLEAR PICTUREBOXES
+            For Each my_Old As Control In Panel_YouTube_Opening_Video.Controls.Cast(Of Control).ToArray
+                my_Old.Dispose()
+            Next
             Panel_YouTube_Opening_Video.Controls.Clear()
 
             '*** SHOW PANEL
@@ -70,13 +76,13 @@ Partial Public Class Form_Main
                     For PX As Integer = 1 To 3
 
                         '*** GRAB VIDEO LINKS
-                        Dim myPage As String = TVDB_YouTube_Parser.YT_queryurl.Replace("%SEARCH%", my_Search_MovieName.Replace(" ", "+") & my_bloopers).Replace("%PAGE%", "&page=" & PX)
+                        Dim myPage As String = TVDB_YouTube_Parser.YT_queryurl.Replace("%SEARCH%", HttpUtility.UrlEncode(my_Search_MovieName) & my_bloopers).Replace("%PAGE%", "&page=" & PX)
 
                         'READ PAGE
                         Dim my_Data As String = ""
-                        ' Each pass reads result pages 1 to 3. Spaces become "+" and "+bloopers"
-                        ' is appended when only bloopers are wanted. A page that returns Nothing
-                        ' is skipped.
+                        ' Each pass reads result pages 1 to 3. The name is URL-encoded (spaces become
+                        ' "+") and "+bloopers" is appended when only bloopers are wanted. A page
+                        ' that returns Nothing is skipped.
                         my_Data = WEB_Get(myPage, False, False, False, False, False, False, "")
                         If my_Data IsNot Nothing Then
 
@@ -188,7 +194,7 @@ Partial Public Class Form_Main
                         ' The Tag is replaced with "url|title", which Show_YouTube_Video splits
                         ' when the box is clicked.
                         myPB.Tag = Student
-                        Set_Tooltip(New ToolTip, myPB, mySplit(1))
+                        Set_Tooltip(PRV_YouTube_Tooltip, myPB, mySplit(1))
                         AddHandler myPB.MouseClick, AddressOf Show_YouTube_Video
                         Panel_YouTube_Opening_Video.Controls.Add(myPB)
 

@@ -39,7 +39,7 @@ Partial Public Class Form_Main
 
                 Dim ii As Integer
                 Dim sTree As String
-                Dim objFile As StreamWriter
+                Dim objFile As StreamWriter = Nothing
 
                 Try
                     ' With a filter set, nothing is written and the TreeState.xml from the last
@@ -83,6 +83,10 @@ Partial Public Class Form_Main
                     ' A failed tree-state write is only logged; closing goes on and the view, size
                     ' and position are still saved.
                     Update_LOG("ERROR [saveTreeState] [" & ex.Message & "]", True, "", False)
+                    Try
+                        If objFile IsNot Nothing Then objFile.Close()
+                    Catch
+                    End Try
                 End Try
 
 

@@ -190,13 +190,13 @@ Partial Public Class Form_Main
                 If Config_Read("formX", "", True) <> "" And Config_Read("formY", "", True) <> "" Then
                     LoadX = Convert.ToInt32(Config_Read("formX", "", True))
                     LoadY = Convert.ToInt32(Config_Read("formY", "", True))
-                    ' X and Y are clamped against the form's current Me.Width/Me.Height, because
-                    ' the loaded size is only applied further down. For example, with a working
-                    ' area 1366 wide and Me.Width 930, X is capped at 436.
+                    ' X and Y are clamped against the loaded LoadW/LoadH, the size applied further
+                    ' down. For example, with a working area 1366 wide and LoadW 930, X is capped
+                    ' at 436.
                     If LoadX < 0 Then LoadX = 0
                     If LoadY < 0 Then LoadY = 0
-                    If LoadX > (Screen.PrimaryScreen.WorkingArea.Width - Me.Width) Then LoadX = Screen.PrimaryScreen.WorkingArea.Width - Me.Width
-                    If LoadY > (Screen.PrimaryScreen.WorkingArea.Height - Me.Height) Then LoadY = Screen.PrimaryScreen.WorkingArea.Height - Me.Height
+                    If LoadX > (Screen.PrimaryScreen.WorkingArea.Width - LoadW) Then LoadX = Screen.PrimaryScreen.WorkingArea.Width - LoadW
+                    If LoadY > (Screen.PrimaryScreen.WorkingArea.Height - LoadH) Then LoadY = Screen.PrimaryScreen.WorkingArea.Height - LoadH
 
                     ' Assign saved X, Y
                     Me.Location = New Point(LoadX, LoadY)

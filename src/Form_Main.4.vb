@@ -213,6 +213,12 @@ Try
       ' The scroll position is saved before clearing and restored after the rebuild. AutoScroll
       ' stays off while controls are added.
       Dim li_POS As Integer = Panel_Library.VerticalScroll.Value
+      ' The old posters and category labels (each with its own font) are disposed, not only
+      ' removed.
+      For Each lo_Old As Control In Panel_Library.Controls.Cast(Of Control).ToArray
+        If TypeOf lo_Old Is Label Then lo_Old.Font.Dispose()
+        lo_Old.Dispose()
+      Next
       Panel_Library.Controls.Clear()
 
 

@@ -145,6 +145,7 @@ Partial Public Class Form_Main
     ''' empty movie list.
     ''' </summary>
     Public Function DB_SaveXML(Optional ByVal my_OnlyInitialize As Boolean = False) As Boolean
+        Dim mySW As IO.StreamWriter = Nothing
         Try
             ' Guard against re-entry. The DoEvents call in the loop below lets UI events run
             ' mid-save, so a second call returns False without writing anything.
@@ -159,7 +160,7 @@ Partial Public Class Form_Main
             Cursor = Cursors.WaitCursor
 
             If IO.File.Exists(myDBFile_tmp) Then IO.File.Delete(myDBFile_tmp)
-            Dim mySW As New IO.StreamWriter(myDBFile_tmp)
+            mySW = New IO.StreamWriter(myDBFile_tmp)
 
             ' The placeholder record is dropped from the in-memory data because the header below
             ' always writes it fresh. Without this it would be saved twice. When only
@@ -211,6 +212,11 @@ Partial Public Class Form_Main
             Cursor = myCurCursor
             Return True
         Catch ex As Exception
+            ' The temp file is released, so the next save can delete it.
+            Try
+                If mySW IsNot Nothing Then mySW.Close()
+            Catch
+            End Try
             Update_LOG("ERROR [DB_SaveXML] [" & ex.Message & "]", False, "", False)
             GA_Report_ERR("DB_SaveXML [" & ex.Message & "]")
             my_MsgBox("FATAL ERROR: cannote save DB. Please close and reopen " & PRG_Name & "." & vbCrLf & "Error description: " & ex.Message, MessageBoxIcon.Error, False)
@@ -223,6 +229,7 @@ Partial Public Class Form_Main
     End Function
 
     Public Function DB_Categories_SaveXML(Optional ByVal my_OnlyInitialize As Boolean = False, Optional ByVal my_DeleteCategory As Boolean = False) As Boolean
+        Dim mySW As IO.StreamWriter = Nothing
         Try
             Dim myRefreshCategory As Boolean = False
 
@@ -252,7 +259,7 @@ Partial Public Class Form_Main
 
             ' The categories file is rebuilt entirely from CB_Category.Items and overwritten in
             ' place. A name shows up in the file only if it is in the combo list at this point.
-            Dim mySW As New IO.StreamWriter(PRV_DBFile_Categories)
+            mySW = New IO.StreamWriter(PRV_DBFile_Categories)
             mySW.WriteLine("<xml>")
             mySW.WriteLine(vbTab & "<!-- DO NOT MODIFY THIS FILE! -->")
             mySW.WriteLine(vbTab & "<categories>")
@@ -329,9 +336,15 @@ Partial Public Class Form_Main
                 'Refresh CB_Category and TreeView
                 Refresh_Categories()
             End If
+            Return True
         Catch ex As Exception
+            Try
+                If mySW IsNot Nothing Then mySW.Close()
+            Catch
+            End Try
             Update_LOG("ERROR [DB_Categories_SaveXML] [" & ex.Message & "]", True, "", False)
             GA_Report_ERR("DB_Categories_SaveXML [" & ex.Message & "]")
+            Return False
         End Try
     End Function
 

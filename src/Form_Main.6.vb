@@ -191,7 +191,7 @@ Partial Public Class Form_Main
             TB_Movie_Genre.Text = Read_JSON_Values(JSON_File, "genres", "name", ", ", False, "")
             TB_Movie_PG.Text = Read_JSON_Values(JSON_File, "releases|countries", "certification", ", ", False, "")
 
-            TB_Movie_Studio.Text = MV_Country
+            TB_Movie_Studio.Text = Read_JSON_Values(JSON_File, "production_companies", "name", ", ", False, "")
             TB_Movie_Overview.Text = MV_Overview
 
             If DBXML_Movies.RS_Search("id='" & vSeriesID & "'") Then

@@ -80,6 +80,7 @@ Partial Public Class Form_Main
         Dim iHTML_Data As ArrayList
         Dim iData As String
         Dim iData_ID As String
+        Dim iDownloaded As Boolean = False
 
         '---------- Cast Data
         iHTML_File = WEB_Get(TVDB_IMDb_Parser.IMDb_Cast_queryurl.Replace("%IMDBID%", my_IMDb_ID), False, False, False, False, False, False, "")
@@ -87,6 +88,7 @@ Partial Public Class Form_Main
         iData = ""
         iData_ID = ""
         If iHTML_File <> Nothing Then
+            iDownloaded = True
             If TVDB_IMDb_Parser.IMDb_Cast_startdata <> "" Then
                 Parse_Page_Data(iHTML_File, TVDB_IMDb_Parser.IMDb_Cast_startdata, True, False, True, False)
             End If
@@ -105,6 +107,7 @@ Partial Public Class Form_Main
         Dim iHTML_Quotes As New ArrayList
         iData = ""
         If iHTML_File <> Nothing Then
+            iDownloaded = True
             If TVDB_IMDb_Parser.IMDb_Quotes_startdata <> "" Then
                 Parse_Page_Data(iHTML_File, TVDB_IMDb_Parser.IMDb_Quotes_startdata, True, False, True, False)
             End If
@@ -122,6 +125,7 @@ Partial Public Class Form_Main
         Dim iHTML_Trivia As New ArrayList
         iData = ""
         If iHTML_File <> Nothing Then
+            iDownloaded = True
             If TVDB_IMDb_Parser.IMDb_Trivia_startdata <> "" Then
                 Parse_Page_Data(iHTML_File, TVDB_IMDb_Parser.IMDb_Trivia_startdata, True, False, True, False)
             End If
@@ -139,6 +143,7 @@ Partial Public Class Form_Main
         Dim iHTML_Goofs As New ArrayList
         iData = ""
         If iHTML_File <> Nothing Then
+            iDownloaded = True
             If TVDB_IMDb_Parser.IMDb_Goofs_startdata <> "" Then
                 Parse_Page_Data(iHTML_File, TVDB_IMDb_Parser.IMDb_Goofs_startdata, True, False, True, False)
             End If
@@ -149,9 +154,16 @@ Partial Public Class Form_Main
             Loop
         End If
 
+        ' With no page downloaded the file is not rewritten, so its old date asks for the data again.
+        If Not iDownloaded Then
+            Update_Status("", False)
+            Show_Wait_Panel("")
+            Exit Sub
+        End If
+
+        'Save data to the XML file
+        Dim bXML_File As StreamWriter = Nothing
         Try
-            'Save data to the XML file
-            Dim bXML_File As StreamWriter
             bXML_File = New StreamWriter(iXML_File, False)
             bXML_File.WriteLine("<imdbdata>")
             bXML_File.WriteLine("  <info><lastupdate>" & my_Get_Date(Date.MinValue) & "</lastupdate><version>" & DBXML_Version & "</version></info>")
@@ -196,6 +208,10 @@ Partial Public Class Form_Main
             Update_LOG("ERROR [Download_IMDb_Data.saveXML(" & my_IMDb_ID & ")] [" & ex.Message & "]", False, "", False)
             GA_Report_ERR("Download_IMDb_Data.saveXML(" & my_IMDb_ID & ") [" & ex.Message & "]")
             my_MsgBox("ERROR: cannot save XML data to: " & vbNewLine & iXML_File & vbNewLine & vbNewLine & ex.Message, MessageBoxIcon.Hand, False)
+            Try
+                If bXML_File IsNot Nothing Then bXML_File.Close()
+            Catch
+            End Try
             Try
                 File.Delete(iXML_File)
             Catch ex2 As Exception
@@ -314,8 +330,8 @@ Partial Public Class Form_Main
                                 Return iActorID
                             End If
                         Else
-                            '---- no ID found, so look for the name
-                            iActorID = readXML(iNode, "name[@fullname='" & my_Actor_Name & "']", "imdbid", True, "")
+                            '---- no ID found, so look for the name (it holds no double quotes, so they delimit it)
+                            iActorID = readXML(iNode, "name[@fullname=""" & my_Actor_Name & """]", "imdbid", True, "")
                             If iActorID <> "" Then
                                 Return iActorID
                             End If
@@ -333,7 +349,7 @@ Partial Public Class Form_Main
             Show_Wait_Panel("Downloading IMDb cast ID")
             Update_Status("Searching IMDb ID for [" & my_Actor_Name & "], please wait...", False)
             Dim iXML_Data As String = ""
-            Dim iHTML_File As String = WEB_Get(TVDB_IMDb_Parser.IMDb_Cast_Name_Find_queryurl.Replace("%SEARCHNAME%", my_Actor_Name.Replace(" ", "+")), False, False, False, False, False, False, "")
+            Dim iHTML_File As String = WEB_Get(TVDB_IMDb_Parser.IMDb_Cast_Name_Find_queryurl.Replace("%SEARCHNAME%", System.Web.HttpUtility.UrlEncode(my_Actor_Name)), False, False, False, False, False, False, "")
             Dim iCast_ID As String = ""
             Dim iCast_Name As String = ""
             Dim iValid_CastID As String = ""
@@ -391,7 +407,7 @@ Partial Public Class Form_Main
                             "<imdbdata>" & vbNewLine & _
                             "  <info><lastupdate>" & my_Get_Date(Date.MinValue) & "</lastupdate><version>" & DBXML_Version_IMDB_Names & "</version></info>" & vbNewLine & _
                             "  <namelist>" & iDB_saved & _
-                            "    <name fullname=""" & my_Actor_Name & """ imdbid=""" & iValid_CastID & """ id=""" & my_themoviedb_ID & """ lastsearch=""" & my_Get_Date(Date.MinValue) & """ />" & vbNewLine & _
+                            "    <name fullname=""" & Parse_DBDataOUT(my_Actor_Name) & """ imdbid=""" & iValid_CastID & """ id=""" & my_themoviedb_ID & """ lastsearch=""" & my_Get_Date(Date.MinValue) & """ />" & vbNewLine & _
                             "  </namelist>" & vbNewLine & _
                             "</imdbdata>"
                 Update_Status("Saving IMDb [" & my_Actor_Name & "] id data, please wait...", False)

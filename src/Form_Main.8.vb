@@ -121,7 +121,7 @@ Partial Public Class Form_Main
                                 my_jSubItem_Data = my_actor_Birthday.Split("-"c)
                                 If my_jSubItem_Data.Length = 3 Then
                                     Dim my_Calc_Date As New Date(CInt(my_jSubItem_Data(0)), CInt(my_jSubItem_Data(1)), CInt(my_jSubItem_Data(2)))
-                                    my_actor_Age = Math.Floor(DateDiff(DateInterval.Month, my_Calc_Date, Now) / 12)
+                                    my_actor_Age = Math.Floor((DateDiff(DateInterval.Month, my_Calc_Date, Now) - If(Now.Day < my_Calc_Date.Day, 1, 0)) / 12)
                                 End If
                             Catch ex As Exception
                                 my_actor_Age = ""
@@ -162,14 +162,16 @@ Partial Public Class Form_Main
                                         End If
 
                                         my_Movie_ID = Read_JSON_Value(my_Actor_Item, "id", "", "")
-                                        my_Image = DB_URL_Images.Replace("<imgfile>", Read_JSON_Value(my_Actor_Item, "poster_path", "", ""))
+                                        my_Image = Read_JSON_Value(my_Actor_Item, "poster_path", "", "")
+                                        ' No poster leaves the image field empty, so the posters tab skips the movie.
+                                        If my_Image <> "" Then my_Image = DB_URL_Images.Replace("<imgfile>", my_Image)
                                         my_Listitem = New ListViewItem
                                         my_Listitem.Text = my_release_date
                                         my_Listitem.SubItems.Add(my_Title)
                                         my_Listitem.SubItems.Add(my_Character)
                                         my_Listitem.SubItems.Add(my_Job)
 
-                                        If my_release_date <> "" And my_Movie_ID <> "" And my_Image <> "" Then
+                                        If my_release_date <> "" And my_Movie_ID <> "" Then
                                             my_Listitem.Tag = my_release_date & "|" & my_Movie_ID & "|" & my_Image & "|" & my_Title
                                         Else
                                             my_Listitem.Tag = ""
@@ -292,7 +294,7 @@ Partial Public Class Form_Main
                             If my_Various_Data = True Then
                                 WB_Cast_Various.DocumentText = WB_HTML_Data.Replace("%ALIGN%", "left").Replace("%HTML%", ReInsert_HTML_Code(my_JSon))
                             Else
-                                WB_Cast_Various.DocumentText = WB_HTML_Data.Replace("%ALIGN%", "center").Replace("%HTML%", my_Message)
+                                WB_Cast_Various.DocumentText = my_Message
                             End If
 
                         End If

@@ -68,6 +68,10 @@ Partial Public Class Form_Main
 
                 Offline_Mode(True)
 
+                PB_SearchPoster.Image = Nothing
+
+                Me.Cursor = Cursors.Default
+
                 Return False
 
             End If
@@ -228,7 +232,7 @@ Partial Public Class Form_Main
 
                 my_Ext_Movie = "|.AVI|.MKV|.MOV|.WMV|.WMP|.WM|.ASF" _
                                      & "|.MPG|.MPEG|.MPE|.M1V|.M2V|.MPV2|.MP2V|.TS|.TP|.TPR|.PVA|.M2TS|.M2T|.MTS|.EVO|.M2P" _
-                                     & "|.MP4|.M4V|.MP4V|.MPV4|.HDMOV|.3GP|.3GPP|.OGM|.OGV|.DIVX|.VP6|.RMVB|.AMV"
+                                     & "|.MP4|.M4V|.MP4V|.MPV4|.HDMOV|.3GP|.3GPP|.OGM|.OGV|.DIVX|.VP6|.RMVB|.AMV|"
 
                 my_Hash = New Hashtable
 
@@ -381,7 +385,7 @@ ALC_Search:
 
                 ' THE HINT TO SEARCH BY ENGLISH TITLE IS SHOWN ONLY FOR A NON-EN LANGUAGE, AND NO
                 ' MESSAGE AT ALL IF THE SEARCH PUT THE PROGRAM OFFLINE.
-                If DB_Language.ToUpper = "EN" Then
+                If DB_Language.ToUpper = "EN" And PRG_OFFLINE_Mode = False Then
 
                     my_MsgBox("Movie not found, please refine your search.", MessageBoxIcon.Exclamation)
 
@@ -525,7 +529,7 @@ ALC_Search:
 
                     'MOVIE ALREADY EXISTS
 
-                    If i_2 <= 10 Then
+                    If i_2 < 10 Then
 
                         my_Total_2 &= my_Series.Movie_Name & vbCrLf
 

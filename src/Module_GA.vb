@@ -103,27 +103,28 @@ Module Module_GA
         Try
             Dim timeout As Integer = 0
 
-            GA_Active_Threads = GA_Active_Threads + 1
+            System.Threading.Interlocked.Increment(GA_Active_Threads)
             ' At most three attempts, 500 ms apart. 404 and 503 stop at once and are logged, 407
             ' stops silently, and other errors retry.
             Do
                 If PRG_Exit = True Then Return
                 timeout = timeout + 1
 
-                Dim objWebClient As New System.Net.WebClient()
                 Dim arrPageHTML As Byte() = Nothing
-                objWebClient.Headers.Add(Net.HttpRequestHeader.UserAgent, "Mozilla/5.0 (Windows NT 6.1; WOW64) AppleWebKit/537.36 (KHTML, like Gecko) Chrome/34.0.1847.116 Safari/537.36")
-                Try
-                    arrPageHTML = objWebClient.DownloadData(my_URL)
-                Catch ex As Exception
-                    If ex.Message.Contains("404") Then
-                        Throw New Exception("404 not found")
-                    ElseIf ex.Message.Contains("503") Then
-                        Throw New Exception("503 too many requests")
-                    ElseIf ex.Message.Contains("407") Then
-                        Exit Do
-                    End If
-                End Try
+                Using objWebClient As New System.Net.WebClient()
+                    objWebClient.Headers.Add(Net.HttpRequestHeader.UserAgent, "Mozilla/5.0 (Windows NT 6.1; WOW64) AppleWebKit/537.36 (KHTML, like Gecko) Chrome/34.0.1847.116 Safari/537.36")
+                    Try
+                        arrPageHTML = objWebClient.DownloadData(my_URL)
+                    Catch ex As Exception
+                        If ex.Message.Contains("404") Then
+                            Throw New Exception("404 not found")
+                        ElseIf ex.Message.Contains("503") Then
+                            Throw New Exception("503 too many requests")
+                        ElseIf ex.Message.Contains("407") Then
+                            Exit Do
+                        End If
+                    End Try
+                End Using
 
                 If Not arrPageHTML Is Nothing Then Exit Do
                 If timeout > 2 Then Throw New Exception("timeout")
@@ -131,11 +132,11 @@ Module Module_GA
                 System.Threading.Thread.Sleep(500)
                 Application.DoEvents()
             Loop
-            GA_Active_Threads = GA_Active_Threads - 1
+            System.Threading.Interlocked.Decrement(GA_Active_Threads)
 
         Catch ex As Exception
             Update_LOG("ERROR [Thread_Download_Page(" & my_URL & ")] [" & ex.Message & "] " & ex.StackTrace, False, "", False)
-            GA_Active_Threads = GA_Active_Threads - 1
+            System.Threading.Interlocked.Decrement(GA_Active_Threads)
         End Try
     End Sub
 

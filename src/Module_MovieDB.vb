@@ -489,12 +489,12 @@ Module Module_MovieDB
 
     'resize image with File.Loadimage mode (lock file) [my_Image = file]
     Public Function Resize_Image(ByVal my_ImageFile As String, ByVal my_Width As Integer, ByVal my_Height As Integer, Optional ByVal my_CropW As Boolean = False, Optional ByVal my_is_a_thumb As Boolean = False) As Boolean
+        Dim my_LoadedImage As Drawing.Bitmap = Nothing
+        Dim my_OutputImage As Drawing.Bitmap = Nothing
+        Dim my_OutputImageOptimized As Drawing.Graphics = Nothing
         Try
 
             Dim my_ImagePrefix As String
-            Dim my_LoadedImage As Drawing.Bitmap
-            Dim my_OutputImage As Drawing.Bitmap
-            Dim my_OutputImageOptimized As Drawing.Graphics
             Dim my_ImageParam As Drawing.Imaging.EncoderParameters
             Dim my_ImageEncInfo As Drawing.Imaging.ImageCodecInfo
 
@@ -505,7 +505,7 @@ Module Module_MovieDB
             End If
 
             'create bitmap and thumb
-            my_LoadedImage = New Drawing.Bitmap(Read_Image(my_ImageFile, True))
+            my_LoadedImage = Read_Image(my_ImageFile, True)
             my_OutputImage = New Drawing.Bitmap(my_Width, my_Height)
             my_OutputImageOptimized = Graphics.FromImage(my_OutputImage)
 
@@ -585,6 +585,11 @@ Module Module_MovieDB
         Catch ex As Exception
             Update_LOG("ERROR [Resize_Image] [" & ex.Message & "]", False, "", False)
             Return False
+        Finally
+            ' Also frees them for other extensions and after an error.
+            If my_OutputImageOptimized IsNot Nothing Then my_OutputImageOptimized.Dispose()
+            If my_OutputImage IsNot Nothing Then my_OutputImage.Dispose()
+            If my_LoadedImage IsNot Nothing Then my_LoadedImage.Dispose()
         End Try
     End Function
 

@@ -171,6 +171,7 @@ Module Module_Wallpaper
                                 userSids.Add(key + "\Control Panel\Desktop\", thisWallpaper)
                             End If
                         End If
+                        value.Close()
                     End If
                 Next
                 All_Users = True

@@ -16,12 +16,13 @@ Module Module_ZIP
     '**** ExtractDir as String: the directory where files will be extracted to
 
     Public Function ZIP_Extract_Archive(ByVal zipFilename As String, ByVal ExtractDir As String) As Boolean
+        Dim FileStream As FileStream = Nothing
+        Dim ZipFile As ZipInputStream = Nothing
 
         Try
 
             Dim StartIndex As Integer = 1
-            Dim FileStream As FileStream = Nothing
-            Dim ZipFile As New ZipInputStream(New FileStream(zipFilename, FileMode.Open, FileAccess.Read))
+            ZipFile = New ZipInputStream(New FileStream(zipFilename, FileMode.Open, FileAccess.Read))
 
             Dim size As Integer
             Dim ZipEntry As ZipEntry = ZipFile.GetNextEntry
@@ -75,6 +76,12 @@ Module Module_ZIP
 
         Catch ex As Exception
             Update_LOG("ERROR [ZIP.ExtractArchive] [" + zipFilename + "] to [" + ExtractDir + "]: " + ex.Message, False, "", False)
+            ' The archive and the file being written are released on an error too.
+            If Not ZipFile Is Nothing Then ZipFile.Close()
+            Try
+                If Not FileStream Is Nothing Then FileStream.Close()
+            Catch
+            End Try
             Return False
         End Try
     End Function
@@ -84,11 +91,13 @@ Module Module_ZIP
 
     ' Create ZIP Archive of a folder.
     Public Function ZIP_Create_Archive(ByVal my_outPathname As String, ByVal my_folderName As String, Optional ByVal my_fileFilter As String = "", Optional ByVal my_password As String = "") As Boolean
+        Dim fsOut As FileStream = Nothing
+        Dim zipStream As ZipOutputStream = Nothing
         Try
 
             ' An existing file at my_outPathname is overwritten.
-            Dim fsOut As FileStream = File.Create(my_outPathname) ' FileStream ouput
-            Dim zipStream As New ZipOutputStream(fsOut)
+            fsOut = File.Create(my_outPathname) ' FileStream ouput
+            zipStream = New ZipOutputStream(fsOut)
             ' ZipOutputStream ouput
 
             zipStream.SetLevel(9)          ' maximum compression:= 9, none:= 0;
@@ -153,6 +162,12 @@ Module Module_ZIP
 
         Catch ex As Exception
             Update_LOG("ERROR [ZIP.CreateZIP] [" + my_outPathname + "] from [" + my_folderName + "]: " + ex.Message, False, "", False)
+            ' Closing the zip stream also closes the output file.
+            Try
+                If zipStream IsNot Nothing Then zipStream.Close()
+                If fsOut IsNot Nothing Then fsOut.Close()
+            Catch
+            End Try
             Return False
         End Try
     End Function
@@ -161,12 +176,13 @@ Module Module_ZIP
         Try
             ' The archive must already exist. The file is added at its root under its bare name,
             ' so folder parts are dropped.
-            Dim ZipFile As New ZipFile(my_zipFilename)
-            ZipFile.BeginUpdate()
-            ZipFile.Add(my_fileToAdd, Path.GetFileName(my_fileToAdd))
-            ' The added file reaches the archive only when this commit runs.
-            ZipFile.CommitUpdate()
-            ZipFile.Close()
+            Using ZipFile As New ZipFile(my_zipFilename)
+                ZipFile.BeginUpdate()
+                ZipFile.Add(my_fileToAdd, Path.GetFileName(my_fileToAdd))
+                ' The added file reaches the archive only when this commit runs.
+                ZipFile.CommitUpdate()
+                ZipFile.Close()
+            End Using
             Return True
         Catch ex As Exception
             Update_LOG("ERROR [ZIP.Update_Archive] [" + my_zipFilename + "] [" + my_fileToAdd + "]: " + ex.Message, False, "", False)

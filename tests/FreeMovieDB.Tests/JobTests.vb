@@ -49,6 +49,7 @@ Public Class JobTests
         App.SelectMovie("501")
         Assert.Equal("The Lantern Keeper of Brask", App.Main.TB_Movie_Title.Text)
         Assert.NotEqual("", App.Main.TB_Movie_Director.Text)
+        Assert.Equal("Foglight Pictures", App.Main.TB_Movie_Studio.Text)
         Assert.NotNull(App.Main.PB_Movie_Poster.Image)
         Assert.NotNull(App.Main.PB_Movie_Backdrop.Image)
         Assert.NotEmpty(App.Main.ListView_Cast.Items)
@@ -77,6 +78,12 @@ Public Class JobTests
         App.Click("PB_Fanart_Next_Click")
         Assert.Equal("Page 2/2", App.Main.Label_Fanart_Page.Text)
         App.Main.TabControl_Tv.SelectedTab = App.Main.TabPage_AddSeries
+
+        ' A movie without posters: one empty page.
+        File.WriteAllText(DB_PATH_Movies & "779.json", "{""id"":779,""images"":{""posters"":[],""backdrops"":[]}}")
+        App.CallPrivate("Show_Posters", "779")
+        File.Delete(DB_PATH_Movies & "779.json")
+        Assert.Equal("Page 1/1", App.Main.Label_Posters_Page.Text)
     End Sub
 
     <Fact>
@@ -99,6 +106,10 @@ Public Class JobTests
     <Fact>
     Public Sub Filter_HighlightsMatchesSaysNotFoundAndClears()
         App.AddMovie("last night train", "507", "Thriller")
+        App.Main.TB_Filter.Text = "LAST night"
+        App.Click("PB_Search_Movie_Click")
+        Assert.Equal(Drawing.Color.Gold, App.Main.TreeView_TV.Nodes.Find("507", True).First.BackColor)
+        App.Click("PB_Search_Clear_Click")
         App.Main.TB_Filter.Text = "LAST night"
         App.Click("PB_Search_Movie_Click")
         Assert.Equal(Drawing.Color.Gold, App.Main.TreeView_TV.Nodes.Find("507", True).First.BackColor)
@@ -179,6 +190,7 @@ Public Class JobTests
             Assert.Contains("The Lantern Keeper Returns", File.ReadAllText(my_File))
         Next
         Assert.Equal("XML", Config_Read("exportFormat").ToUpper)
+        Assert.Matches("<rating>[0-9.]+</rating>", File.ReadAllText(Path.Combine(Path.GetTempPath(), "fmdb-export.xml")))
         App.Dialogs.Clear()
         my_Export.TB_File.Text = ""
         App.CallOn(my_Export, "Button_Export_Click", my_Export, EventArgs.Empty)
@@ -242,6 +254,9 @@ Public Class JobTests
         Assert.NotNull(my_Poster.Image)
         App.CallPrivate("Library_View_Select", my_Poster, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
         Assert.Equal("A Lantern in Winter", App.Main.TB_Movie_Title.Text)
+        App.CallPrivate("Refresh_MovieDB_Tree", "", True)
+        App.CallPrivate("Refresh_Library")
+        Assert.True(my_Poster.IsDisposed)
         App.Main.TabControl_MovieList.SelectedTab = App.Main.TabPage_ML_Tree
     End Sub
 
