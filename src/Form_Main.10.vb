@@ -82,9 +82,7 @@ Partial Public Class Form_Main
                 If File.Exists(my_ImagePath + myImageFile) Then
                     ' Decoding the full image only tests that it is readable. A file that fails is
                     ' deleted, so it is downloaded again below.
-                    Using myImage As System.Drawing.Image = Read_Image(my_ImagePath + myImageFile, True)
-                        myThumb = New Bitmap(myImage)
-                    End Using
+                    myThumb = Read_Image(my_ImagePath + myImageFile, True)
                     myThumb.Dispose()
                 End If
             Catch ex As Exception
@@ -101,9 +99,7 @@ Partial Public Class Form_Main
                 ' differs from the requested size is deleted, so it is fetched and resized again.
                 If my_isIMDb = True Then
                     If File.Exists(myThumbFile) Then
-                        Using myImage As System.Drawing.Image = Read_Image(myThumbFile, True)
-                            myThumb = New Bitmap(myImage)
-                        End Using
+                        myThumb = Read_Image(myThumbFile, True)
                         Dim resize_IMDb As Boolean = False
                         If myThumb.Width <> my_ThumbWidth Or myThumb.Height <> my_ThumbHeight Then resize_IMDb = True
                         myThumb.Dispose()
