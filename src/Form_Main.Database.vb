@@ -4,20 +4,9 @@ Partial Public Class Form_Main
 #Region "Private declarations (only reachable inside this form)"
     'Databases
     Private PRV_DB_Categories As Class_XMLDB
-    'Current Tree category selected (Movies, ...)
-    'Current Tree tvshowID selected
-    'Current Tree tvshowName
-    'Categories DB file
-
-    'Current GR Movie ID in grabber
-    'Current GR cast ID in grabber
 
 #End Region
 
-#Region "Form objects"
-#End Region
-
-#Region "mod.part1.vb"
     ''' <summary>
     ''' Returns every detail pane to its empty state, including grabber IDs and image panels.
     ''' </summary>
@@ -387,7 +376,6 @@ Partial Public Class Form_Main
     End Sub
 
     Public Sub Refresh_Location()
-        Dim myMovieCount As Integer
         Try
             Dim myHash As New Collections.Hashtable
             Dim myCount As Integer
@@ -424,7 +412,6 @@ Partial Public Class Form_Main
                 ' Movies with no location add nothing.
                 If myLoc = "" Then Continue For
                 If Not myHash.ContainsKey(myLoc) Then
-                    myMovieCount += 1
                     myHash.Add(myLoc, myLoc)
                     CB_Movie_Location.Items.Add(myLoc)
                 End If
@@ -464,7 +451,5 @@ Partial Public Class Form_Main
             TreeView_TV_AfterSelect(Panel_Library, Nothing)
         End If
     End Sub
-
-#End Region
 
 End Class

@@ -230,11 +230,11 @@ Try
 
 
       Dim ll_cnt_vert As Integer = -1
-      Dim ll_cnt_orig As Integer = 0
+      Dim ll_cnt_cat As Integer = 0
       Dim ll_cnt_hori As Integer = -1
       Dim ls_FilteredCategory As String = ""
-      Dim ls_Poster_folder As String = ""
-      Dim li_linkedSeries As Integer
+      Dim ls_PosterFile As String = ""
+      Dim li_Total As Integer
 
 
       Dim lb_saveDB As Boolean
@@ -265,7 +265,7 @@ Try
       ' differs from the previous row.
       DBXML_Movies.RS_Sort("category ASC, title ASC")
 
-      li_linkedSeries = DBXML_Movies.RS_SortResult.Table.Rows.Count
+      li_Total = DBXML_Movies.RS_SortResult.Table.Rows.Count
 
       For Each lo_DRV In DBXML_Movies.RS_SortResult
 
@@ -301,11 +301,11 @@ Try
 
             If File.Exists(DB_PATH_Movies & ls_ID & ".json") = True Then
 
-              Dim lo_ID As Object
+              Dim lo_JSON As Object
 
-              lo_ID = Read_JSON_File(DB_PATH_Movies & ls_ID & ".json")
+              lo_JSON = Read_JSON_File(DB_PATH_Movies & ls_ID & ".json")
 
-              If lo_ID Is Nothing Then
+              If lo_JSON Is Nothing Then
                 Update_LOG("Error reading " & DB_PATH_Movies & ls_ID & ".json - wrong json format?")
                 ' Unreadable JSON gets one re-download. If that copy is also unreadable, the movie
                 ' is skipped.
@@ -323,20 +323,20 @@ Try
                   ' Rows are 100 px posters plus a 4 px gap, and each header above adds 26 px plus
                   ' a 2 px gap. For example, the first header sits at y = 6 and its first poster
                   ' row at y = 4 + 28 + 2 = 34.
-                  lo_Label.Location = New Point(4, ll_cnt_vert * 100 + 4 + ll_cnt_vert * 4 + ll_cnt_orig * 26 + 2 + ll_cnt_orig * 2)
+                  lo_Label.Location = New Point(4, ll_cnt_vert * 100 + 4 + ll_cnt_vert * 4 + ll_cnt_cat * 26 + 2 + ll_cnt_cat * 2)
                   lo_Label.Size = New Point(Panel_Library.Width - 30, 26)
                   lo_Label.Font = New Font("Microsoft Sans Serif", 16, FontStyle.Underline, GraphicsUnit.Pixel)
                   lo_Label.TextAlign = ContentAlignment.MiddleLeft
                   lo_Label.Text = ls_FilteredCategory
                   Panel_Library.Controls.Add(lo_Label)
-                  ll_cnt_orig += 1
+                  ll_cnt_cat += 1
                 End If
 
-                ls_Poster_folder = Path.GetFileName(Read_JSON_Value(lo_ID, "poster_path"))
+                ls_PosterFile = Path.GetFileName(Read_JSON_Value(lo_JSON, "poster_path"))
 
-                ls_imageURL = DB_URL_Images.Replace("<imgfile>", Read_JSON_Value(lo_ID, "poster_path"))
+                ls_imageURL = DB_URL_Images.Replace("<imgfile>", Read_JSON_Value(lo_JSON, "poster_path"))
 
-                If ls_imageURL <> "" And ls_Poster_folder <> "" Then
+                If ls_imageURL <> "" And ls_PosterFile <> "" Then
 
                   lo_pb = New PictureBox
                   lo_pb.Size = New Point(74, 100)
@@ -347,7 +347,7 @@ Try
 
                   Dim lb_loadPosterOK As Boolean = True
 
-                  If showImage(lo_pb, DB_PATH_Images_Poster & ls_ID & "\", ls_Poster_folder, ls_imageURL, PB_DWL_Posters, PB_NOT_Seasons, False, PBAR_Season, True) = False Then
+                  If showImage(lo_pb, DB_PATH_Images_Poster & ls_ID & "\", ls_PosterFile, ls_imageURL, PB_DWL_Posters, PB_NOT_Seasons, False, PBAR_Season, True) = False Then
                     If WEB_Error_MSG.Contains("403") = True Or WEB_Error_MSG.Contains("404") = True Then
                       ' Only 403/404 responses trigger a re-download of the movie data, since the
                       ' stored poster path may be stale. Any other error ends the loop for this
@@ -367,7 +367,7 @@ Try
                     ' per row. Index 0 always fits.
                     If ll_cnt_hori * 74 + 4 + 74 + ll_cnt_hori * 4 > Panel_Library.Width - 26 Then ll_cnt_hori = 0 : ll_cnt_vert += 1
 
-                    lo_pb.Location = New Point(ll_cnt_hori * 74 + 4 + ll_cnt_hori * 4, ll_cnt_vert * 100 + 4 + ll_cnt_vert * 4 + ll_cnt_orig * 26 + 2 + ll_cnt_orig * 2)
+                    lo_pb.Location = New Point(ll_cnt_hori * 74 + 4 + ll_cnt_hori * 4, ll_cnt_vert * 100 + 4 + ll_cnt_vert * 4 + ll_cnt_cat * 26 + 2 + ll_cnt_cat * 2)
                     ' The Tag holds id, category and title separated by backslashes.
                     lo_pb.Tag = ls_ID & "\" & ls_FilteredCategory & "\" & ls_Title
 
@@ -379,7 +379,7 @@ Try
                   End If
 
                   ' Strings.Right keeps only the last three digits, so 1234 is shown as "234".
-                  Label_ML_Library.Text = "Building library / Downloading posters - [" & Strings.Right("000" & li_cnt, 3) & "] / [" & Strings.Right("000" & li_linkedSeries, 3) & "]"
+                  Label_ML_Library.Text = "Building library / Downloading posters - [" & Strings.Right("000" & li_cnt, 3) & "] / [" & Strings.Right("000" & li_Total, 3) & "]"
 
                 ElseIf lb_saveDB = True Then
                   lb_GoNext = True
@@ -427,7 +427,7 @@ End Try
 
 #Region " Form Functions "
 
-  Private Sub Refresh_MovieDB_Tree(Optional ByVal my_AddSeriesID As String = "", Optional ByVal my_ForceUpdate As Boolean = False)
+  Private Sub Refresh_MovieDB_Tree(Optional ByVal my_AddMovieID As String = "", Optional ByVal my_ForceUpdate As Boolean = False)
 
     If File.Exists(DBFILE_Movies) = False Then Exit Sub
 
@@ -440,22 +440,15 @@ End Try
 
 
 Try
-    Dim lo_MovDB As Collections.Hashtable
-    Dim lo_MovInit As Collections.Hashtable
     Dim li_tot As Integer
     Dim li_cnt As Integer
     Dim ls_FilteredID As String
     Dim ls_FilteredTitle As String
     Dim ls_FilteredCategory As String
     Dim lo_tmpNode As TreeNode
-    Dim li_ID As Integer
-    Dim li_ICAT As Integer
-    Dim li_JTIT As Integer
-    Dim ls_Existing_JSON_ID As String
-    Dim lb_thumb_OK As Boolean
+    Dim li_CatIdx As Integer
+    Dim li_NodeIdx As Integer
     Dim ls_Filtered_Watched As String
-    Dim lo_XMLNode As System.Xml.XmlNode
-    Dim lo_XMLNodeList As System.Xml.XmlNodeList
     Dim lb_EXPAND_NODES As Boolean
 
     PRV_TreeRefreshing = True
@@ -471,14 +464,11 @@ Try
       Update_Status("Loading database, please wait...")
     End If
 
-    lo_XMLNodeList = Nothing
-    lo_XMLNode = Nothing
-
     lb_EXPAND_NODES = False
 
     ' With an id given, existing nodes are kept and only that movie is appended. Progress, sorting
     ' and state restore are skipped.
-    If my_AddSeriesID = "" Then TreeView_TV.Nodes.Clear()
+    If my_AddMovieID = "" Then TreeView_TV.Nodes.Clear()
 
     li_tot = DBXML_Movies.RS_Data.Length - 1
 
@@ -486,25 +476,14 @@ Try
     ls_FilteredTitle = ""
     ls_FilteredCategory = ""
     ls_Filtered_Watched = ""
-    ls_Existing_JSON_ID = ""
-    lb_thumb_OK = False
-
-    lo_MovDB = New Collections.Hashtable
-    lo_MovInit = New Collections.Hashtable
-
-    Dim ls_JSON_Data As String = ""
-
-    lo_XMLNodeList = Nothing
-    lo_XMLNode = Nothing
 
     For li_cnt = 0 To li_tot
 
       If DBXML_Movies.RS_Data(li_cnt)("id") <> "[INTERNAL_USE]" Then
-        If my_AddSeriesID = "" Or my_AddSeriesID = DBXML_Movies.RS_Data(li_cnt)("id") Then
+        If my_AddMovieID = "" Or my_AddMovieID = DBXML_Movies.RS_Data(li_cnt)("id") Then
 
-          li_ICAT = -1
-          li_JTIT = -1
-          li_ID = -1
+          li_NodeIdx = -1
+          li_CatIdx = -1
           ls_FilteredID = DBXML_Movies.RS_Data(li_cnt)("id")
           ls_FilteredTitle = DBXML_Movies.RS_Data(li_cnt)("title")
           ls_FilteredCategory = Read_DSItem(DBXML_Movies.RS_Data(li_cnt)("category"))
@@ -517,15 +496,15 @@ Try
 
           lo_tmpNode = New TreeNode
 
-          li_ID = -1 : li_JTIT = -1
+          li_CatIdx = -1 : li_NodeIdx = -1
 
-          For li_JTIT = 0 To TreeView_TV.Nodes.Count - 1
-            If TreeView_TV.Nodes.Item(li_JTIT).Name = ls_FilteredCategory Then
-              li_ID = li_JTIT : Exit For
+          For li_NodeIdx = 0 To TreeView_TV.Nodes.Count - 1
+            If TreeView_TV.Nodes.Item(li_NodeIdx).Name = ls_FilteredCategory Then
+              li_CatIdx = li_NodeIdx : Exit For
             End If
           Next
 
-          If li_ID = -1 Then
+          If li_CatIdx = -1 Then
 
             lo_tmpNode = New TreeNode
             lo_tmpNode.Text = ls_FilteredCategory
@@ -536,9 +515,9 @@ Try
             TreeView_TV.Nodes.Add(lo_tmpNode)
 
 
-            For li_JTIT = 0 To TreeView_TV.Nodes.Count - 1
-              If TreeView_TV.Nodes.Item(li_JTIT).Name = ls_FilteredCategory Then
-                li_ID = li_JTIT : Exit For
+            For li_NodeIdx = 0 To TreeView_TV.Nodes.Count - 1
+              If TreeView_TV.Nodes.Item(li_NodeIdx).Name = ls_FilteredCategory Then
+                li_CatIdx = li_NodeIdx : Exit For
               End If
             Next
 
@@ -556,15 +535,13 @@ Try
             lo_tmpNode.ImageKey = "ToWatch" : lo_tmpNode.SelectedImageKey = "ToWatch"
           End If
 
-          TreeView_TV.Nodes.Item(li_ID).Nodes.Add(lo_tmpNode)
+          TreeView_TV.Nodes.Item(li_CatIdx).Nodes.Add(lo_tmpNode)
 
         End If
 
       End If
 
-      ls_Existing_JSON_ID = ls_FilteredID
-
-      If my_AddSeriesID = "" Then
+      If my_AddMovieID = "" Then
         ' li_tot is the last index, so the last row reaches 100. For example, row 50 of 0..200
         ' gives 25. With a single row this divides by zero, and the resulting error is swallowed.
         Try : PBAR_Tree.Value = Math.Floor(li_cnt * 100 / li_tot)
@@ -575,7 +552,7 @@ Try
 
     Next
 
-    If my_AddSeriesID = "" And TreeView_TV.Nodes.Count > 0 Then
+    If my_AddMovieID = "" And TreeView_TV.Nodes.Count > 0 Then
 
       PBAR_Tree.Value = 100
       Application.DoEvents()
@@ -596,14 +573,14 @@ Try
           lo_tsXMLDB = New Class_XMLDB(ls_TreeStateXMLDB)
           lo_tsXMLDB.DB_Open("category")
 
-          For li_ID = 0 To TreeView_TV.Nodes.Count - 1
+          For li_CatIdx = 0 To TreeView_TV.Nodes.Count - 1
             ' Apostrophes are doubled so category names containing them stay valid inside the
             ' filter.
-            lo_tsXMLDB.RS_Search("name='" & TreeView_TV.Nodes.Item(li_ID).Name.Replace("'", "''") & "'")
+            lo_tsXMLDB.RS_Search("name='" & TreeView_TV.Nodes.Item(li_CatIdx).Name.Replace("'", "''") & "'")
             If lo_tsXMLDB.RS_SearchResult.Length > 0 Then
               ' When the state file exists, only categories stored with expanded="1" are opened.
               ' Categories not listed stay collapsed.
-              If lo_tsXMLDB.RS_SearchResult(0)("expanded") = "1" Then TreeView_TV.Nodes.Item(li_ID).Expand()
+              If lo_tsXMLDB.RS_SearchResult(0)("expanded") = "1" Then TreeView_TV.Nodes.Item(li_CatIdx).Expand()
             End If
           Next
 
@@ -628,7 +605,7 @@ End Try
 
     ' Adding a movie or forcing an update marks the wall for rebuild. Refresh_Library runs now
     ' only if its tab is selected, otherwise the flag waits for a later call.
-    If my_AddSeriesID <> "" Or my_ForceUpdate = True Then PRV_Library_Refresh = True
+    If my_AddMovieID <> "" Or my_ForceUpdate = True Then PRV_Library_Refresh = True
 
     FRM_Size = Me.Size
 

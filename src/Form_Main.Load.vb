@@ -12,16 +12,6 @@ Partial Public Class Form_Main
 
 #Region "Form - Main"
 
-#Region "Declarations"
-
-#Region "Public"
-#End Region
-
-#Region "Private"
-#End Region
-
-#End Region
-
 #Region "Form"
 
     ''' <summary>

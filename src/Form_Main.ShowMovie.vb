@@ -12,13 +12,13 @@ Partial Public Class Form_Main
 
             If PRV_TreeRefreshing = True Then Exit Sub
             FRM_ClearFields()
-            Dim SS As String() = Nothing
+            Dim SelectedParts As String() = Nothing
 
             If sender Is Panel_Library Then
-                SS = sender.tag.split("\")
+                SelectedParts = sender.tag.split("\")
             Else
                 If Not IsNothing(TreeView_TV.SelectedNode.Name) Then
-                    If TreeView_TV.SelectedNode.Parent IsNot Nothing Then SS = TreeView_TV.SelectedNode.Name.Split("\") Else Exit Sub
+                    If TreeView_TV.SelectedNode.Parent IsNot Nothing Then SelectedParts = TreeView_TV.SelectedNode.Name.Split("\") Else Exit Sub
                 Else
                     Exit Sub
                 End If
@@ -26,14 +26,14 @@ Partial Public Class Form_Main
 
             API_Init()
 
-            Dim PrvTitle As String = TB_Movie_Title.Tag
+            Dim PrvMovieID As String = TB_Movie_Title.Tag
             Me.Cursor = Cursors.WaitCursor
             PRG_Busy = True
-            Dim vSeriesID As String = SS(0)
-            Dim DownloadFileSA As String = "" 'Search string for backdrop
-            Dim DownloadFileSA2 As String = "" 'Search string for poster
-            Dim FI As String = ""
-            Dim FI2 As String = ""
+            Dim vMovieID As String = SelectedParts(0)
+            Dim BackdropURL As String = "" 'Search string for backdrop
+            Dim PosterURL As String = "" 'Search string for poster
+            Dim BackdropFile As String = ""
+            Dim PosterFile As String = ""
             Dim MV_Runtime As String = "" 'Runtime field
             Dim MV_Tagline As String = "" 'Tagline field
             Dim MV_Overview As String = "" 'Overview field
@@ -43,39 +43,38 @@ Partial Public Class Form_Main
             Dim MV_Revenue As String 'Revenue field
             Dim MV_IMDbID As String 'IMDb ID field
 
-            Dim rnd As New System.Random
-            Dim PRV_NeedRescan As Boolean = False
-            Dim PRV_JsonNewer As Boolean = False
+            Dim NeedRescan As Boolean = False
+            Dim JsonNewer As Boolean = False
 
-            Dim CurrentMainDBxml As String = DB_PATH_Movies & vSeriesID & ".json" 'DB cache
-            Dim FallBackMainDBxml As String = DB_PATH_Movies & vSeriesID & "-en.json" 'DB cache
+            Dim MovieJSONPath As String = DB_PATH_Movies & vMovieID & ".json" 'DB cache
+            Dim FallbackJSONPath As String = DB_PATH_Movies & vMovieID & "-en.json" 'DB cache
 
             Try
-                If File.Exists(CurrentMainDBxml) = True And PRG_OFFLINE_Mode = False Then
-                    If Verify_DBFile_toUpdate(CurrentMainDBxml, "") = True Then PRV_JsonNewer = True
+                If File.Exists(MovieJSONPath) = True And PRG_OFFLINE_Mode = False Then
+                    If Verify_DBFile_toUpdate(MovieJSONPath, "") = True Then JsonNewer = True
                 End If
             Catch ex As Exception
-                Update_LOG("ERROR [TreeView_TV_AfterSelect.InfoUpdCk(" & vSeriesID & ")] [" & ex.Message & "]", False, "", False)
+                Update_LOG("ERROR [TreeView_TV_AfterSelect.InfoUpdCk(" & vMovieID & ")] [" & ex.Message & "]", False, "", False)
             End Try
 
-            If File.Exists(CurrentMainDBxml) = False Or PRV_JsonNewer = True Then
-                If Download_Movie(vSeriesID, False) Then
-                    If DB_Language.ToUpper <> "EN" Then Call Download_Movie(vSeriesID, True)
+            If File.Exists(MovieJSONPath) = False Or JsonNewer = True Then
+                If Download_Movie(vMovieID, False) Then
+                    If DB_Language.ToUpper <> "EN" Then Call Download_Movie(vMovieID, True)
                 End If
             End If
             Try
-                If File.Exists(CurrentMainDBxml) = True Then
-                    Dim DatesJ As New FileInfo(CurrentMainDBxml)
+                If File.Exists(MovieJSONPath) = True Then
+                    Dim DatesJ As New FileInfo(MovieJSONPath)
                     Label_Movie_Update.Text = "Info updated on " & DatesJ.LastWriteTime.Year & "-" & Microsoft.VisualBasic.Right("0" & DatesJ.LastWriteTime.Month, 2) & "-" & Microsoft.VisualBasic.Right("0" & DatesJ.LastWriteTime.Day, 2)
                     DatesJ = Nothing
                 End If
             Catch ex As Exception
-                Update_LOG("ERROR [TreeView_TV_AfterSelect.InfoUpd(" & vSeriesID & ")] [" & ex.Message & "]", False, "", False)
+                Update_LOG("ERROR [TreeView_TV_AfterSelect.InfoUpd(" & vMovieID & ")] [" & ex.Message & "]", False, "", False)
                 Label_Movie_Update.Text = "Info updated on ????-??-??"
             End Try
 
-            If File.Exists(CurrentMainDBxml) = False Then
-                Update_Status("db " & vSeriesID & ".json not found!", True)
+            If File.Exists(MovieJSONPath) = False Then
+                Update_Status("db " & vMovieID & ".json not found!", True)
                 Me.Cursor = Cursors.Default
                 PRG_Busy = False
                 Exit Sub
@@ -84,22 +83,22 @@ Partial Public Class Form_Main
             CK_Watched.Checked = False
             CK_Watched.Enabled = True
 
-            Dim JSON_File As Object = Read_JSON_File(CurrentMainDBxml)
+            Dim JSON_File As Object = Read_JSON_File(MovieJSONPath)
 
             If JSON_File Is Nothing Then
-                Dim tmp As Boolean = Download_Movie(vSeriesID, False) 'Try to download again
-                If tmp = True Then JSON_File = Read_JSON_File(CurrentMainDBxml)
-                If tmp = False Or JSON_File Is Nothing Then
-                    If tmp = False Then my_Msgbox("Error: cannot update " & vSeriesID & ".json, verify the log.", MessageBoxIcon.Error, False)
-                    If JSON_File Is Nothing Then my_Msgbox("Error: cannot open " & vSeriesID & ".json, the file is corrupted.", MessageBoxIcon.Error, False)
+                Dim DownloadOK As Boolean = Download_Movie(vMovieID, False) 'Try to download again
+                If DownloadOK = True Then JSON_File = Read_JSON_File(MovieJSONPath)
+                If DownloadOK = False Or JSON_File Is Nothing Then
+                    If DownloadOK = False Then my_Msgbox("Error: cannot update " & vMovieID & ".json, verify the log.", MessageBoxIcon.Error, False)
+                    If JSON_File Is Nothing Then my_Msgbox("Error: cannot open " & vMovieID & ".json, the file is corrupted.", MessageBoxIcon.Error, False)
                     TabControl_Tv.SelectTab(TabPage_AddSeries)
                     Me.Cursor = Cursors.Default
                     PRG_Busy = False
                     If JSON_File Is Nothing Then
                         my_Msgbox("Error: this movie is no longer available. Probably the ID is changed.", MessageBoxIcon.Error, False)
                         If my_Msgbox("Do you want to delete it and automatically search the new movie data?", MessageBoxIcon.Question, True) = Windows.Forms.DialogResult.Yes Then
-                            PRV_TreeSeriesID = vSeriesID
-                            If DBXML_Movies.RS_Search("id='" & vSeriesID & "'") = True Then
+                            PRV_TreeSeriesID = vMovieID
+                            If DBXML_Movies.RS_Search("id='" & vMovieID & "'") = True Then
                                 TB_SearchMovie.Text = Read_DSItem(DBXML_Movies.RS_SearchResult(0)("title"))
                                 TSM_Del_Movie_Click(TreeView_TV, Nothing)
                                 If TB_SearchMovie.Text <> "" Then Call PB_GetData_Click(Nothing, Nothing)
@@ -118,9 +117,9 @@ Partial Public Class Form_Main
 
             If DB_Language.ToUpper <> "EN" Then
                 Dim JSON_FileEN As Object
-                If File.Exists(FallBackMainDBxml) = False Then Call Download_Movie(vSeriesID, True)
+                If File.Exists(FallbackJSONPath) = False Then Call Download_Movie(vMovieID, True)
                 If MV_Runtime = "" Or MV_Tagline = "" Or MV_Overview = "" Or MV_Country = "" Or MV_Trailer = "" Then
-                    JSON_FileEN = Read_JSON_File(FallBackMainDBxml)
+                    JSON_FileEN = Read_JSON_File(FallbackJSONPath)
                     If JSON_FileEN IsNot Nothing Then
                         Try
                             If MV_Runtime = "" Then MV_Runtime = Read_JSON_Value(JSON_FileEN, "runtime", "", "")
@@ -143,12 +142,12 @@ Partial Public Class Form_Main
             End If
 
             MV_IMDbID = Read_JSON_Value(JSON_File, "imdb_id", "", "")
-            TSM_Info.Text = "TheMovieDB.org id: " & vSeriesID & " - IMDb.com id: " & MV_IMDbID
+            TSM_Info.Text = "TheMovieDB.org id: " & vMovieID & " - IMDb.com id: " & MV_IMDbID
 
             TB_Movie_Title.ContextMenuStrip = CMS_Info
 
             TB_Movie_Title.Text = Read_JSON_Value(JSON_File, "title", "", "") 'string
-            TB_Movie_Title.Tag = vSeriesID
+            TB_Movie_Title.Tag = vMovieID
             TB_Movie_Released.Text = Read_JSON_Value(JSON_File, "release_date", "", "") 'string
             TB_Movie_Released.Tag = MV_IMDbID 'string
             TB_Movie_Runtime.Text = MV_Runtime
@@ -194,7 +193,7 @@ Partial Public Class Form_Main
             TB_Movie_Studio.Text = Read_JSON_Values(JSON_File, "production_companies", "name", ", ", False, "")
             TB_Movie_Overview.Text = MV_Overview
 
-            If DBXML_Movies.RS_Search("id='" & vSeriesID & "'") Then
+            If DBXML_Movies.RS_Search("id='" & vMovieID & "'") Then
                 Dim MV_Watched As String = Read_DSItem(DBXML_Movies.RS_SearchResult(0)("watched"))
                 Dim MV_Location As String = Read_DSItem(DBXML_Movies.RS_SearchResult(0)("location"))
                 If MV_Watched.ToUpper = "Y" Then CK_Watched.Checked = True
@@ -204,7 +203,7 @@ Partial Public Class Form_Main
                 PB_Location.Image = PB_Location_C.Image
             End If
 
-            If PrvTitle = vSeriesID Then
+            If PrvMovieID = vMovieID Then
                 TabControl_Tv.SelectedTab = TabPage_Series
             Else
                 If TabControl_Tv.SelectedTab Is TabPage_AddSeries Or TabControl_Tv.SelectedTab Is TabPage_Bloopers Then
@@ -255,66 +254,66 @@ Partial Public Class Form_Main
             End If
 
             If Read_JSON_Value(JSON_File, "backdrop_path", "", "") <> "" Then
-                FI = Path.GetFileName(Read_JSON_Value(JSON_File, "backdrop_path", "", ""))
-                DownloadFileSA = DB_URL_Images.Replace("<imgfile>", Read_JSON_Value(JSON_File, "backdrop_path", "", "")) 'Search string
-                If showImage(PB_Movie_Backdrop, DB_PATH_Images_Backdrop & vSeriesID & "\", FI, DownloadFileSA, PB_DWL_Screens, PB_NOT_Screens, False, PBAR_Screen, True, 0, 0, False) = False Then
-                    PRV_NeedRescan = True
+                BackdropFile = Path.GetFileName(Read_JSON_Value(JSON_File, "backdrop_path", "", ""))
+                BackdropURL = DB_URL_Images.Replace("<imgfile>", Read_JSON_Value(JSON_File, "backdrop_path", "", "")) 'Search string
+                If showImage(PB_Movie_Backdrop, DB_PATH_Images_Backdrop & vMovieID & "\", BackdropFile, BackdropURL, PB_DWL_Screens, PB_NOT_Screens, False, PBAR_Screen, True, 0, 0, False) = False Then
+                    NeedRescan = True
                 End If
             End If
 
             If Read_JSON_Value(JSON_File, "poster_path", "", "") <> "" Then
-                FI2 = Path.GetFileName(Read_JSON_Value(JSON_File, "poster_path", "", ""))
-                DownloadFileSA2 = DB_URL_Images.Replace("<imgfile>", Read_JSON_Value(JSON_File, "poster_path", "", "")) 'Search string
-                If showImage(PB_Movie_Poster, DB_PATH_Images_Poster & vSeriesID & "\", FI2, DownloadFileSA2, PB_DWL_Posters, PB_NOT_Seasons, False, PBAR_Season, True, 0, 0, False) = False Then
-                    PRV_NeedRescan = True
+                PosterFile = Path.GetFileName(Read_JSON_Value(JSON_File, "poster_path", "", ""))
+                PosterURL = DB_URL_Images.Replace("<imgfile>", Read_JSON_Value(JSON_File, "poster_path", "", "")) 'Search string
+                If showImage(PB_Movie_Poster, DB_PATH_Images_Poster & vMovieID & "\", PosterFile, PosterURL, PB_DWL_Posters, PB_NOT_Seasons, False, PBAR_Season, True, 0, 0, False) = False Then
+                    NeedRescan = True
                 End If
             End If
-            Dim MV_Genre As String = "" 'Genre
+            Dim MV_Message As String = "" 'Message page
 
             Dim CastList As New Hashtable
 
             If MV_IMDbID = "" Then
-                MV_Genre = "<body style='margin: 0px 0px 0px 0px;'><div style='font-size:12px; font-family:Arial; text-align:center;'><br><br><b>Cannot download data: IMDb ID not available</b></div></body>"
-                WB_Movie_Quotes.DocumentText = MV_Genre
-                WB_Movie_Trivia.DocumentText = MV_Genre
-                WB_Movie_Goofs.DocumentText = MV_Genre
+                MV_Message = "<body style='margin: 0px 0px 0px 0px;'><div style='font-size:12px; font-family:Arial; text-align:center;'><br><br><b>Cannot download data: IMDb ID not available</b></div></body>"
+                WB_Movie_Quotes.DocumentText = MV_Message
+                WB_Movie_Trivia.DocumentText = MV_Message
+                WB_Movie_Goofs.DocumentText = MV_Message
             Else
                 Call Download_IMDb_Data(MV_IMDbID, False)
 
                 Show_Wait_Panel("Loading IMDb data")
-                Dim VideoFile_DBxml As String = DB_PATH_IMDB & "data-" & MV_IMDbID & ".xml"
+                Dim IMDbDataFile As String = DB_PATH_IMDB & "data-" & MV_IMDbID & ".xml"
 
-                If File.Exists(VideoFile_DBxml) = False Then 'maybe the file doesn't exist, this is OK (not always there is info)
+                If File.Exists(IMDbDataFile) = False Then 'maybe the file doesn't exist, this is OK (not always there is info)
                     If PRG_OFFLINE_Mode = True Then
-                        MV_Genre = WB_HTML_Data.Replace("%ALIGN%", "center").Replace("%HTML%", "<br><br><b>Working in offline mode: cannot download data</b>")
+                        MV_Message = WB_HTML_Data.Replace("%ALIGN%", "center").Replace("%HTML%", "<br><br><b>Working in offline mode: cannot download data</b>")
                     Else
-                        MV_Genre = WB_HTML_Data.Replace("%ALIGN%", "center").Replace("%HTML%", "<br><br><b>Error: " & MV_IMDbID & ".xml not found. Verify the log (download error?).</b>")
+                        MV_Message = WB_HTML_Data.Replace("%ALIGN%", "center").Replace("%HTML%", "<br><br><b>Error: " & MV_IMDbID & ".xml not found. Verify the log (download error?).</b>")
                     End If
-                    WB_Movie_Quotes.DocumentText = MV_Genre
-                    WB_Movie_Trivia.DocumentText = MV_Genre
-                    WB_Movie_Goofs.DocumentText = MV_Genre
+                    WB_Movie_Quotes.DocumentText = MV_Message
+                    WB_Movie_Trivia.DocumentText = MV_Message
+                    WB_Movie_Goofs.DocumentText = MV_Message
                 Else
                     Dim XmlFile As XmlNodeList
                     Dim SingleNode As XmlNode = Nothing
                     Dim vData As String = ""
-                    XmlFile = readXMLdocument(VideoFile_DBxml, "imdbdata")
+                    XmlFile = readXMLdocument(IMDbDataFile, "imdbdata")
                     If XmlFile Is Nothing Then
-                        MV_Genre = WB_HTML_Data.Replace("%ALIGN%", "center").Replace("%HTML%", "<br><br><b>Error: " & MV_IMDbID & ".xml is corrupted. Verify the log.</b>")
-                        WB_Movie_Quotes.DocumentText = MV_Genre
-                        WB_Movie_Trivia.DocumentText = MV_Genre
-                        WB_Movie_Goofs.DocumentText = MV_Genre
+                        MV_Message = WB_HTML_Data.Replace("%ALIGN%", "center").Replace("%HTML%", "<br><br><b>Error: " & MV_IMDbID & ".xml is corrupted. Verify the log.</b>")
+                        WB_Movie_Quotes.DocumentText = MV_Message
+                        WB_Movie_Trivia.DocumentText = MV_Message
+                        WB_Movie_Goofs.DocumentText = MV_Message
                     Else
                         If XmlFile.Count > 0 Then
 
                             Show_Wait_Panel("Loading IMDb data (cast)")
                             SingleNode = XmlFile(0)
-                            Dim MV_Data As XmlNodeList
+                            Dim CastNodes As XmlNodeList
                             Try
-                                MV_Data = XmlFile(0).SelectNodes("castdata/cast")
-                                If MV_Data.Count > 0 Then
-                                    For Each MV_Box As XmlNode In MV_Data
-                                        Dim IMDb_Cast_ID As String = readXMLattribute(MV_Box, "id")
-                                        Dim IMDb_Cast_Name As String = System.Web.HttpUtility.HtmlDecode(readXML(MV_Box, "", "", False, ""))
+                                CastNodes = XmlFile(0).SelectNodes("castdata/cast")
+                                If CastNodes.Count > 0 Then
+                                    For Each CastNode As XmlNode In CastNodes
+                                        Dim IMDb_Cast_ID As String = readXMLattribute(CastNode, "id")
+                                        Dim IMDb_Cast_Name As String = System.Web.HttpUtility.HtmlDecode(readXML(CastNode, "", "", False, ""))
                                         If Not CastList.ContainsKey(IMDb_Cast_Name.ToUpper) Then CastList.Add(IMDb_Cast_Name.ToUpper, IMDb_Cast_ID)
                                     Next
                                 End If
@@ -355,12 +354,12 @@ Partial Public Class Form_Main
             Dim vCastID As String = ""
             Dim vCastCharacter As String = ""
             'Cast
-            Dim MV_DataA As [Object]() = JSON_File("casts")("cast")
+            Dim CastItems As [Object]() = JSON_File("casts")("cast")
             Dim Cast As [Object] = Nothing
 
             Show_Wait_Panel("Loading cast data")
 
-            For Each Cast In MV_DataA
+            For Each Cast In CastItems
                 vCastName = Read_JSON_Value(Cast, "name", "", "")
                 vCastID = Read_JSON_Value(Cast, "id", "", "")
                 vCastCharacter = Read_JSON_Value(Cast, "character", "", "")
@@ -380,7 +379,7 @@ Partial Public Class Form_Main
             Show_Wait_Panel("")
             Update_Status("", False)
 
-            If PRV_NeedRescan Then Call Offline_Mode(True)
+            If NeedRescan Then Call Offline_Mode(True)
 
             Me.Cursor = Cursors.Default
             PRG_Busy = False
