@@ -9,7 +9,6 @@ Partial Public Class Form_Main
 
     Private Sub Download_Actor_Data(ByVal my_ID As String, ByVal my_IMDb_ID As String, Optional ByVal my_ForceUpdate As Boolean = False)
         Dim my_File As String = DB_PATH_Actors & "actor-" & my_ID & ".json"
-        Dim my_IMDb_File As String = DB_PATH_IMDB & "actor-" & my_IMDb_ID & ".xml"
 
         If Verify_DBFile_toUpdate(my_File, "") Or my_ForceUpdate = True Then
             Show_Wait_Panel("Downloading data")
@@ -50,7 +49,7 @@ Partial Public Class Form_Main
         Dim my_File As String
         Dim my_HTML_Data As String = ""
         Dim my_File_IMDb As String
-        Dim my_jSubItem_Data() As String
+        Dim my_Birthday_Parts() As String
         Dim my_ID As String
         Dim my_IMDb_ID As String
         Dim my_JSon As String
@@ -118,9 +117,9 @@ Partial Public Class Form_Main
                         my_actor_Age = ""
                         If my_actor_Birthday <> "" Then
                             Try
-                                my_jSubItem_Data = my_actor_Birthday.Split("-"c)
-                                If my_jSubItem_Data.Length = 3 Then
-                                    Dim my_Calc_Date As New Date(CInt(my_jSubItem_Data(0)), CInt(my_jSubItem_Data(1)), CInt(my_jSubItem_Data(2)))
+                                my_Birthday_Parts = my_actor_Birthday.Split("-"c)
+                                If my_Birthday_Parts.Length = 3 Then
+                                    Dim my_Calc_Date As New Date(CInt(my_Birthday_Parts(0)), CInt(my_Birthday_Parts(1)), CInt(my_Birthday_Parts(2)))
                                     my_actor_Age = Math.Floor((DateDiff(DateInterval.Month, my_Calc_Date, Now) - If(Now.Day < my_Calc_Date.Day, 1, 0)) / 12)
                                 End If
                             Catch ex As Exception
@@ -385,8 +384,8 @@ Partial Public Class Form_Main
 
 
             If my_Selected_Items(0).Tag <> "" Then
-                Dim my_jItems() As String = Split(my_Selected_Items(0).Tag, "|")
-                showImage(PB_SearchPoster, DB_PATH_Images_Poster & "_searchPosters", my_jItems(0), my_jItems(1), PB_DWL_Posters, PB_NOT_Seasons, , PBAR_SearchBanner)
+                Dim my_Poster_Parts() As String = Split(my_Selected_Items(0).Tag, "|")
+                showImage(PB_SearchPoster, DB_PATH_Images_Poster & "_searchPosters", my_Poster_Parts(0), my_Poster_Parts(1), PB_DWL_Posters, PB_NOT_Seasons, , PBAR_SearchBanner)
             Else
                 PB_SearchPoster.Image = PB_NOT_Seasons.Image
                 PB_SearchPoster.Tag = ""

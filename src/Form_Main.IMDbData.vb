@@ -77,14 +77,14 @@ Partial Public Class Form_Main
 
         'Variables
         Dim iHTML_File As String
-        Dim iHTML_Data As ArrayList
+        Dim iHTML_Cast As ArrayList
         Dim iData As String
         Dim iData_ID As String
         Dim iDownloaded As Boolean = False
 
         '---------- Cast Data
         iHTML_File = WEB_Get(TVDB_IMDb_Parser.IMDb_Cast_queryurl.Replace("%IMDBID%", my_IMDb_ID), False, False, False, False, False, False, "")
-        iHTML_Data = New ArrayList
+        iHTML_Cast = New ArrayList
         iData = ""
         iData_ID = ""
         If iHTML_File <> Nothing Then
@@ -96,7 +96,7 @@ Partial Public Class Form_Main
                 iData_ID = Parse_Page_Data(iHTML_File, TVDB_IMDb_Parser.IMDb_Cast_link, True, False, False, False)
                 iData = Parse_Page_Data(iHTML_File, TVDB_IMDb_Parser.IMDb_Cast_data, True, False, False, False)
                 If iData_ID = "" Then Exit Do
-                iHTML_Data.Add(Trim(iData_ID) & "|" & Trim(iData))
+                iHTML_Cast.Add(Trim(iData_ID) & "|" & Trim(iData))
             Loop
         End If
 
@@ -172,7 +172,7 @@ Partial Public Class Form_Main
             bXML_File.WriteLine("  <castdata>")
             Dim iData_Values() As String
             Dim bList As New Hashtable
-            For Each iData In iHTML_Data
+            For Each iData In iHTML_Cast
                 iData_Values = iData.Split("|")
                 If bList.ContainsKey(iData_Values(0)) = False Then
                     bList.Add(iData_Values(0), iData_Values(0))

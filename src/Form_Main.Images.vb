@@ -273,7 +273,7 @@ Partial Public Class Form_Main
 
     ''' <summary>
     ''' Builds a grid of poster boxes for the films in ListView_Filmography, six per row, one per
-    ''' IMDb code.
+    ''' movie id.
     ''' </summary>
     Private Sub Show_Actor_Posters(ByVal my_ActorID As String)
 
@@ -294,17 +294,15 @@ Partial Public Class Form_Main
         ' PRG_Busy is reset on both the normal and the error path.
         PRG_Busy = True
         Try
-            Dim myFilename As String
+            Dim myLabelWord As String
             Dim i As Integer
-            Dim myRow As String()
             Dim imageExists As Boolean
-            Dim mySrc As String = ""
-            Dim myDst As Integer
-            Dim myL_Counter As Integer = -1
+            Dim myGridRow As Integer
+            Dim myGridColumn As Integer = -1
             Dim myCastRow As String()
-            Dim myCharCast As String = ""
+            Dim myTitle As String = ""
             Dim myActImage As String = ""
-            Dim myImdbCode As String = ""
+            Dim myMovieID As String = ""
             Dim allActImages As New System.Collections.ArrayList
             Dim tmpPosterTagValue As New Hashtable
 
@@ -336,33 +334,33 @@ Partial Public Class Form_Main
                     ' still count, and the label can jump numbers.
                     showImageCounter += 1
                     myCastRow = allActImages.Item(i).Split("|")
-                    ' Only rows with exactly four "|" fields are used. Field 1 is the IMDb code,
-                    ' field 2 the image URL and field 3 the character.
+                    ' Only rows with exactly four "|" fields are used. Field 1 is the movie id,
+                    ' field 2 the image URL and field 3 the title.
                     If myCastRow.Length = 4 Then
-                        myImdbCode = myCastRow(1)
+                        myMovieID = myCastRow(1)
                         myActImage = myCastRow(2)
-                        myCharCast = myCastRow(3)
+                        myTitle = myCastRow(3)
                         ' tmpPosterTagValue stops a film listed twice from getting a second box.
-                        If (myActImage <> "") And (myImdbCode <> "") And Not tmpPosterTagValue.ContainsKey(myImdbCode) Then
+                        If (myActImage <> "") And (myMovieID <> "") And Not tmpPosterTagValue.ContainsKey(myMovieID) Then
                             ' The label word is only a hint. The check looks for a ".jpg" name,
                             ' while showImage takes the extension from the URL.
-                            If File.Exists(DB_PATH_Images_Actor + "filmography\" + myImdbCode + ".jpg") Then
-                                myFilename = "Loading"
+                            If File.Exists(DB_PATH_Images_Actor + "filmography\" + myMovieID + ".jpg") Then
+                                myLabelWord = "Loading"
                             Else
-                                myFilename = "Downloading"
+                                myLabelWord = "Downloading"
                             End If
                             ' Counts are padded to three digits, so 7 of 12 shows "[007] / [012]".
                             ' Counts above 999 show only their last three digits.
-                            Label_Cast_Images_Posters.Text = myFilename + " images [" + Microsoft.VisualBasic.Right("000" & showImageCounter, 3) + "] / [" + Microsoft.VisualBasic.Right("000" & allActImages.Count, 3) + "]"
+                            Label_Cast_Images_Posters.Text = myLabelWord + " images [" + Microsoft.VisualBasic.Right("000" & showImageCounter, 3) + "] / [" + Microsoft.VisualBasic.Right("000" & allActImages.Count, 3) + "]"
 
                             Application.DoEvents()
                             'Create the PictureBox
-                            myL_Counter += 1
-                            ' myL_Counter starts at -1, so the first poster sits in column 0.
+                            myGridColumn += 1
+                            ' myGridColumn starts at -1, so the first poster sits in column 0.
                             ' After column 5 it wraps to a new row.
-                            If myL_Counter > 5 Then
-                                myL_Counter = 0
-                                myDst += 1
+                            If myGridColumn > 5 Then
+                                myGridColumn = 0
+                                myGridRow += 1
                             End If
 
                             ' Each slot is 75x115 with a 4-pixel gap and a 4-pixel margin. Column
@@ -370,7 +368,7 @@ Partial Public Class Form_Main
                             ' names unique.
                             Dim imagepicturebox As New PictureBox With {
                             .Name = "PB_Cast_Actor_Poster_" + showImageCounter.ToString,
-                            .Location = New Point(myL_Counter * 75 + 4 + myL_Counter * 4, myDst * 115 + 4 + myDst * 4),
+                            .Location = New Point(myGridColumn * 75 + 4 + myGridColumn * 4, myGridRow * 115 + 4 + myGridRow * 4),
                                      .Size = New System.Drawing.Size(75, 115),
                                      .BorderStyle = BorderStyle.FixedSingle,
                                      .SizeMode = PictureBoxSizeMode.StretchImage,
@@ -385,7 +383,7 @@ Partial Public Class Form_Main
                             ' MaximumSize. A hidden box still takes its grid slot.
                             imageExists = showImage(imagepicturebox, _
                                                     DB_PATH_Images_Actor + "filmography\", _
-                                                    myImdbCode, _
+                                                    myMovieID, _
                                                     myActImage, _
                                                     PB_DWL_Posters, _
                                                     Nothing, _
@@ -398,13 +396,13 @@ Partial Public Class Form_Main
                             ' Only boxes for which showImage returned True get the Tag and the
                             ' click handler that reads it.
                             If imageExists Then
-                                imagepicturebox.Tag = myImdbCode + "\-\" + myCharCast
+                                imagepicturebox.Tag = myMovieID + "\-\" + myTitle
                                 AddHandler imagepicturebox.MouseClick, AddressOf PB_Cast_Actor_Poster_Click
 
                             End If
-                            ' The code is recorded even when no image was found, so later rows
+                            ' The id is recorded even when no image was found, so later rows
                             ' with the same film are skipped.
-                            tmpPosterTagValue.Add(myImdbCode, myImdbCode)
+                            tmpPosterTagValue.Add(myMovieID, myMovieID)
                             Application.DoEvents()
                         End If
                     End If

@@ -185,12 +185,11 @@ Partial Public Class Form_Main
     Private Sub Button_ScanDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PB_ScanDir.Click, Label_ScanDir.Click
 
         Dim my_Dir As String
-        Dim my_Files As String
+        Dim my_File As String
 
         Dim my_Ext_Movie As String
 
         Dim my_Movie As String
-        Dim my_Title As String
 
         Dim my_Hash As Hashtable
 
@@ -228,8 +227,6 @@ Partial Public Class Form_Main
 
                 my_Dir = FolderBrowserDialog_Movie.SelectedPath
 
-                my_Title = ""
-
                 my_Ext_Movie = "|.AVI|.MKV|.MOV|.WMV|.WMP|.WM|.ASF" _
                                      & "|.MPG|.MPEG|.MPE|.M1V|.M2V|.MPV2|.MP2V|.TS|.TP|.TPR|.PVA|.M2TS|.M2T|.MTS|.EVO|.M2P" _
                                      & "|.MP4|.M4V|.MP4V|.MPV4|.HDMOV|.3GP|.3GPP|.OGM|.OGV|.DIVX|.VP6|.RMVB|.AMV|"
@@ -242,9 +239,9 @@ Partial Public Class Form_Main
                 If Directory.Exists(my_Dir) Then
 
                     'GET ALL FILES IN CURRENT FOLDER AND SUBFOLDERS
-                    Dim my_Sub = Directory.GetFiles(my_Dir, "*.*", SearchOption.AllDirectories)
+                    Dim my_All_Files = Directory.GetFiles(my_Dir, "*.*", SearchOption.AllDirectories)
 
-                    If my_Sub.Length = 0 Then
+                    If my_All_Files.Length = 0 Then
 
                         my_MsgBox("The directory is empty!", MessageBoxIcon.Exclamation)
 
@@ -253,7 +250,7 @@ Partial Public Class Form_Main
                     End If
 
                     ' THE COUNT SHOWN IS OF ALL FILES, BEFORE NON-MOVIE FILES ARE FILTERED OUT.
-                    If my_MsgBox("Total files found: " & my_Sub.Length & vbNewLine & vbNewLine _
+                    If my_MsgBox("Total files found: " & my_All_Files.Length & vbNewLine & vbNewLine _
                                                                         & "Are you sure do you want to continue?", _
                                                     MessageBoxIcon.Information, True) = Windows.Forms.DialogResult.No Then
 
@@ -263,12 +260,12 @@ Partial Public Class Form_Main
 
                     Show_Wait_Panel("Scanning directory")
 
-                    For Each my_Files In my_Sub
+                    For Each my_File In my_All_Files
 
                         'SKIP FILES THAT ARE NOT MOVIES
-                        If InStr(my_Ext_Movie, "|" & Path.GetExtension(my_Files).ToUpper & "|", CompareMethod.Binary) = 0 Then Continue For
+                        If InStr(my_Ext_Movie, "|" & Path.GetExtension(my_File).ToUpper & "|", CompareMethod.Binary) = 0 Then Continue For
 
-                        my_Movie = Path.GetFileNameWithoutExtension(my_Files)
+                        my_Movie = Path.GetFileNameWithoutExtension(my_File)
 
                         'REPLACE . AND _ WITH SPACE
                         my_Movie = my_Movie.Replace(".", " ").Replace("_", " ")
@@ -433,9 +430,9 @@ ALC_Search:
 
         End If
 
-        Dim i As Integer
+        Dim my_Added_Count As Integer
 
-        Dim my_Exists As Boolean
+        Dim my_Added As Boolean
 
         Dim my_Category As String
 
@@ -505,9 +502,9 @@ ALC_Search:
 
             If Not CheckDBState() Then Exit Sub
 
-            Dim i_2 As Integer = 0
+            Dim my_Present_Count As Integer = 0
 
-            Dim my_Total_2 As String = ""
+            Dim my_Present_Names As String = ""
 
             Dim my_Updated As Boolean = False
 
@@ -515,52 +512,52 @@ ALC_Search:
 
             PRG_Busy = True
 
-            For Each my_Series In my_STR_CheckedMovies
+            For Each my_Movie In my_STR_CheckedMovies
 
                 ' SKIPS THE INITIAL EMPTY SLOT OF THE ARRAY.
-                If my_Series.Movie_ID Is Nothing Then Continue For
+                If my_Movie.Movie_ID Is Nothing Then Continue For
 
                 'RESET FLAG
-                my_Exists = False
+                my_Added = False
 
                 ' A MOVIE ALREADY IN THE LOCAL DB IS NOT DOWNLOADED AGAIN; ITS NAME IS ONLY
                 ' COLLECTED FOR THE FINAL MESSAGE.
-                If DBXML_Movies.RS_Search("id='" & my_Series.Movie_ID & "'") Then
+                If DBXML_Movies.RS_Search("id='" & my_Movie.Movie_ID & "'") Then
 
                     'MOVIE ALREADY EXISTS
 
-                    If i_2 < 10 Then
+                    If my_Present_Count < 10 Then
 
-                        my_Total_2 &= my_Series.Movie_Name & vbCrLf
+                        my_Present_Names &= my_Movie.Movie_Name & vbCrLf
 
                     End If
 
-                    i_2 += 1
+                    my_Present_Count += 1
 
                 Else
 
                     ' THE MOVIE IS ADDED TO THE DB ONLY AFTER ITS DATA HAS BEEN DOWNLOADED; IN
                     ' OFFLINE MODE DOWNLOAD RETURNS TRUE WITHOUT A REQUEST.
-                    If Download_Movie(my_Series.Movie_ID) Then
+                    If Download_Movie(my_Movie.Movie_ID) Then
 
                         Update_Status("Updating DB... please wait...")
 
                         'RESET SEARCH FILTER
                         If FILTER_Text <> "" Then PB_Search_Movie_Click(Nothing, Nothing)
 
-                        my_Exists = Add_SeriesToDB(my_Series.Movie_ID, _
-                                                   my_Series.Movie_Name, _
-                                                   my_Category)
+                        my_Added = Add_SeriesToDB(my_Movie.Movie_ID, _
+                                                  my_Movie.Movie_Name, _
+                                                  my_Category)
 
 
                         Update_Status()
 
-                        If my_Exists Then
+                        If my_Added Then
 
                             'CANCELLO EVENTUALI SERIE PRECEDENTMENTE LEVATE DALLA DB
-                            Delete_Movie(my_Series.Movie_ID, True)
+                            Delete_Movie(my_Movie.Movie_ID, True)
 
-                            Refresh_MovieDB_Tree(my_Series.Movie_ID)
+                            Refresh_MovieDB_Tree(my_Movie.Movie_ID)
 
                             DB_Categories_SaveXML()
 
@@ -570,9 +567,9 @@ ALC_Search:
 
                             my_Updated = True
 
-                            i += 1
+                            my_Added_Count += 1
 
-                            Update_Status("Movie [" & my_Series.Movie_Name & "] has been added to database")
+                            Update_Status("Movie [" & my_Movie.Movie_Name & "] has been added to database")
 
                         End If
 
@@ -587,31 +584,31 @@ ALC_Search:
 
             ' WITH A SINGLE ADD THE PER-MOVIE MESSAGE STAYS IN THE STATUS BAR; THE TOTAL IS SHOWN
             ' ONLY FOR TWO OR MORE.
-            If my_Updated And i > 1 Then _
-                Update_Status(i & " movies added to database")
+            If my_Updated And my_Added_Count > 1 Then _
+                Update_Status(my_Added_Count & " movies added to database")
 
             If my_Updated Then set_FormTitle()
 
-            If my_Total_2 <> "" Then
+            If my_Present_Names <> "" Then
 
                 Dim my_Keyword_Mex As String = "This movie:"
                 Dim my_Keyword_Verb As String = "it's"
 
                 ' SINGULAR OR PLURAL WORDING OF THE ALREADY-PRESENT MESSAGE.
-                If i_2 > 1 Then
+                If my_Present_Count > 1 Then
 
                     my_Keyword_Mex = "These movies:"
                     my_Keyword_Verb = "they're"
 
-                    If i_2 > 10 Then
+                    If my_Present_Count > 10 Then
 
-                        my_Total_2 &= "and other " & i_2 - 10 & " movies" & vbCrLf
+                        my_Present_Names &= "and other " & my_Present_Count - 10 & " movies" & vbCrLf
 
                     End If
 
                 End If
 
-                my_MsgBox(my_Keyword_Mex & vbCrLf & my_Total_2 & vbCrLf & "has not been added because " & my_Keyword_Verb & " already present in DB!", _
+                my_MsgBox(my_Keyword_Mex & vbCrLf & my_Present_Names & vbCrLf & "has not been added because " & my_Keyword_Verb & " already present in DB!", _
                           MessageBoxIcon.Information)
 
             End If
@@ -673,14 +670,13 @@ ALC_Search:
     ' ********************************************************************************************************
     ' DOWNLOAD SERIES DATA FROM MIRROR SERVER
     ' ********************************************************************************************************
-    Public Function Download_Movie(ByVal my_SeriesID As String, _
+    Public Function Download_Movie(ByVal my_MovieID As String, _
                                    Optional ByVal my_Download_EN As Boolean = False) As Boolean
 
         'IF REQUIRED DOWNLOAD EN LANGUAGE
-        Dim my_URL, my_JSON, my_Temp_JSON As String
+        Dim my_URL, my_JSON As String
 
         ' OFFLINE MODE RETURNS TRUE SO CALLERS GO ON WITH WHATEVER LOCAL COPY EXISTS.
-        Dim my_MSG As String
 
         Dim my_Err As Boolean = False
 
@@ -700,19 +696,15 @@ ALC_Search:
 
             Show_Wait_Panel("Downloading movie data")
 
-            my_Temp_JSON = DB_Language
-
             If my_Download_EN Then
-
-                my_Temp_JSON = "en"
 
                 ' THE ENGLISH COPY IS A SEPARATE FILE ("-en.json"), SO IT NEVER OVERWRITES THE
                 ' LOCAL-LANGUAGE ONE.
-                my_JSON = DB_PATH_Movies & my_SeriesID & "-en.json"
+                my_JSON = DB_PATH_Movies & my_MovieID & "-en.json"
 
             Else
 
-                my_JSON = DB_PATH_Movies & my_SeriesID & ".json"
+                my_JSON = DB_PATH_Movies & my_MovieID & ".json"
 
             End If
 
@@ -743,14 +735,14 @@ ALC_Search:
                     Update_LOG("ERROR [Download_Movie.Delete(" & my_JSON & ")] [" & ex.Message & "]")
 
                     'IN CASO DI ERRORE, PREVIENE DEL PROBLEMA
-                    Throw New Exception("cannot delete movie data " & my_SeriesID & ".json")
+                    Throw New Exception("cannot delete movie data " & my_MovieID & ".json")
 
                 End Try
 
             End If
 
             'URL = QUERY->SERIES
-            my_URL = DB_Mirror & DB_GetMovie.Replace("<id>", my_SeriesID)
+            my_URL = DB_Mirror & DB_GetMovie.Replace("<id>", my_MovieID)
 
             ' FOR ENGLISH THE LANGUAGE PLACEHOLDER IS REMOVED FROM THE URL.
             If DB_Language.ToUpper = "EN" Or my_Download_EN Then
@@ -853,10 +845,6 @@ ALC_Search:
     ' #DB_PATH_Actors#\actor-ID.json
     ' ********************************************************************************************************
     Public Function Download_Actor(ByVal my_ActorID As String) As Boolean
-
-        Dim my_Msg As String
-
-        Dim my_Err As Boolean = False
 
         Try
 
