@@ -74,10 +74,10 @@ Partial Public Class Form_Main
     ''' <summary>
     ''' Load selected page of Fanart images
     ''' </summary>
-    ''' <param name="my_SeriesID"></param>
+    ''' <param name="my_MovieID"></param>
     ''' <remarks></remarks>
-    Private Sub Show_Fanart(ByVal my_SeriesID As String)
-        If my_SeriesID = "" Then Exit Sub
+    Private Sub Show_Fanart(ByVal my_MovieID As String)
+        If my_MovieID = "" Then Exit Sub
 
         Dim l_Counter As Integer
         Dim l_URL As String
@@ -87,11 +87,11 @@ Partial Public Class Form_Main
 
         Dim l_Array(6, 2) As String ' Max 6 images per page [x,0]=imagename; [x,1]=url
         Dim l_Connection_Error As Boolean = False
-        l_URL = DB_PATH_Movies & my_SeriesID & ".json"
+        l_URL = DB_PATH_Movies & my_MovieID & ".json"
 
         ' Every language other than EN reads the "-en" file.
         If DB_Language.ToUpper <> "EN" Then ' JSON is using "" instead of "en" // en_backdrops doesn't exists...
-            l_URL = DB_PATH_Movies & my_SeriesID & "-en" & ".json"
+            l_URL = DB_PATH_Movies & my_MovieID & "-en" & ".json"
         End If
 
         l_JSON = Read_JSON_File(l_URL)
@@ -106,8 +106,8 @@ Partial Public Class Form_Main
 
             ' Page state is reset only when a different movie is shown. The Prev/Next handlers
             ' call back with the same ID, so their page number is kept.
-            If PRV_Fanart_ID <> my_SeriesID Then
-                PRV_Fanart_ID = my_SeriesID
+            If PRV_Fanart_ID <> my_MovieID Then
+                PRV_Fanart_ID = my_MovieID
                 PRV_Fanart_CPage = 1
 
                 If l_Fanart Is Nothing OrElse l_Fanart.Length = 0 Then
@@ -153,12 +153,12 @@ Partial Public Class Form_Main
             If Directory.Exists(DB_PATH_Images_Backdrop & PRV_Fanart_ID) = False Then Directory.CreateDirectory(DB_PATH_Images_Backdrop & PRV_Fanart_ID)
             ' A false result from any of the six downloads counts as a connection error and
             ' switches the form to offline mode.
-            If showImage(PB_Fanart_1, DB_PATH_Images_Backdrop & my_SeriesID, l_Array(0, 0), l_Array(0, 1), PB_DWL_Fanart, Nothing, True, PBAR_Fanart_1, True, 0, 0, False) = False Then l_Connection_Error = True
-            If showImage(PB_Fanart_2, DB_PATH_Images_Backdrop & my_SeriesID, l_Array(1, 0), l_Array(1, 1), PB_DWL_Fanart, Nothing, True, PBAR_Fanart_2, True, 0, 0, False) = False Then l_Connection_Error = True
-            If showImage(PB_Fanart_3, DB_PATH_Images_Backdrop & my_SeriesID, l_Array(2, 0), l_Array(2, 1), PB_DWL_Fanart, Nothing, True, PBAR_Fanart_3, True, 0, 0, False) = False Then l_Connection_Error = True
-            If showImage(PB_Fanart_4, DB_PATH_Images_Backdrop & my_SeriesID, l_Array(3, 0), l_Array(3, 1), PB_DWL_Fanart, Nothing, True, PBAR_Fanart_4, True, 0, 0, False) = False Then l_Connection_Error = True
-            If showImage(PB_Fanart_5, DB_PATH_Images_Backdrop & my_SeriesID, l_Array(4, 0), l_Array(4, 1), PB_DWL_Fanart, Nothing, True, PBAR_Fanart_5, True, 0, 0, False) = False Then l_Connection_Error = True
-            If showImage(PB_Fanart_6, DB_PATH_Images_Backdrop & my_SeriesID, l_Array(5, 0), l_Array(5, 1), PB_DWL_Fanart, Nothing, True, PBAR_Fanart_6, True, 0, 0, False) = False Then l_Connection_Error = True
+            If showImage(PB_Fanart_1, DB_PATH_Images_Backdrop & my_MovieID, l_Array(0, 0), l_Array(0, 1), PB_DWL_Fanart, Nothing, True, PBAR_Fanart_1, True, 0, 0, False) = False Then l_Connection_Error = True
+            If showImage(PB_Fanart_2, DB_PATH_Images_Backdrop & my_MovieID, l_Array(1, 0), l_Array(1, 1), PB_DWL_Fanart, Nothing, True, PBAR_Fanart_2, True, 0, 0, False) = False Then l_Connection_Error = True
+            If showImage(PB_Fanart_3, DB_PATH_Images_Backdrop & my_MovieID, l_Array(2, 0), l_Array(2, 1), PB_DWL_Fanart, Nothing, True, PBAR_Fanart_3, True, 0, 0, False) = False Then l_Connection_Error = True
+            If showImage(PB_Fanart_4, DB_PATH_Images_Backdrop & my_MovieID, l_Array(3, 0), l_Array(3, 1), PB_DWL_Fanart, Nothing, True, PBAR_Fanart_4, True, 0, 0, False) = False Then l_Connection_Error = True
+            If showImage(PB_Fanart_5, DB_PATH_Images_Backdrop & my_MovieID, l_Array(4, 0), l_Array(4, 1), PB_DWL_Fanart, Nothing, True, PBAR_Fanart_5, True, 0, 0, False) = False Then l_Connection_Error = True
+            If showImage(PB_Fanart_6, DB_PATH_Images_Backdrop & my_MovieID, l_Array(5, 0), l_Array(5, 1), PB_DWL_Fanart, Nothing, True, PBAR_Fanart_6, True, 0, 0, False) = False Then l_Connection_Error = True
 
             If l_Connection_Error Then
                 Offline_Mode(True)
@@ -367,11 +367,11 @@ Partial Public Class Form_Main
             Else
                 ' From five files up, four distinct random indexes are drawn. Below that, the
                 ' files are shown in listing order and unused boxes are hidden.
-                Dim l_Rnd As Double = l_FilesArr.Count - 1
-                l_File = l_FilesArr(Rotate_Fanart_GetRnd(l_RND_HT, l_Rnd)) : l_Path = Path.GetDirectoryName(l_File) & "\" : l_File = Path.GetFileName(l_File) : showImage(PB_RND_IMG_1, l_Path, l_File, "", PB_DWL_Fanart, Nothing, False, Nothing, True, 0, 0, False)
-                l_File = l_FilesArr(Rotate_Fanart_GetRnd(l_RND_HT, l_Rnd)) : l_Path = Path.GetDirectoryName(l_File) & "\" : l_File = Path.GetFileName(l_File) : showImage(PB_RND_IMG_2, l_Path, l_File, "", PB_DWL_Fanart, Nothing, False, Nothing, True, 0, 0, False)
-                l_File = l_FilesArr(Rotate_Fanart_GetRnd(l_RND_HT, l_Rnd)) : l_Path = Path.GetDirectoryName(l_File) & "\" : l_File = Path.GetFileName(l_File) : showImage(PB_RND_IMG_3, l_Path, l_File, "", PB_DWL_Fanart, Nothing, False, Nothing, True, 0, 0, False)
-                l_File = l_FilesArr(Rotate_Fanart_GetRnd(l_RND_HT, l_Rnd)) : l_Path = Path.GetDirectoryName(l_File) & "\" : l_File = Path.GetFileName(l_File) : showImage(PB_RND_IMG_4, l_Path, l_File, "", PB_DWL_Fanart, Nothing, False, Nothing, True, 0, 0, False)
+                Dim l_LastIndex As Double = l_FilesArr.Count - 1
+                l_File = l_FilesArr(Rotate_Fanart_GetRnd(l_RND_HT, l_LastIndex)) : l_Path = Path.GetDirectoryName(l_File) & "\" : l_File = Path.GetFileName(l_File) : showImage(PB_RND_IMG_1, l_Path, l_File, "", PB_DWL_Fanart, Nothing, False, Nothing, True, 0, 0, False)
+                l_File = l_FilesArr(Rotate_Fanart_GetRnd(l_RND_HT, l_LastIndex)) : l_Path = Path.GetDirectoryName(l_File) & "\" : l_File = Path.GetFileName(l_File) : showImage(PB_RND_IMG_2, l_Path, l_File, "", PB_DWL_Fanart, Nothing, False, Nothing, True, 0, 0, False)
+                l_File = l_FilesArr(Rotate_Fanart_GetRnd(l_RND_HT, l_LastIndex)) : l_Path = Path.GetDirectoryName(l_File) & "\" : l_File = Path.GetFileName(l_File) : showImage(PB_RND_IMG_3, l_Path, l_File, "", PB_DWL_Fanart, Nothing, False, Nothing, True, 0, 0, False)
+                l_File = l_FilesArr(Rotate_Fanart_GetRnd(l_RND_HT, l_LastIndex)) : l_Path = Path.GetDirectoryName(l_File) & "\" : l_File = Path.GetFileName(l_File) : showImage(PB_RND_IMG_4, l_Path, l_File, "", PB_DWL_Fanart, Nothing, False, Nothing, True, 0, 0, False)
             End If
 
             Set_Tooltip(PRV_PBRND1_Tooltip, PB_RND_IMG_1, Find_Movie_Name(PB_RND_IMG_1.Tag))
@@ -473,12 +473,12 @@ Partial Public Class Form_Main
     Private Sub Delete_Movie(ByVal my_ID As String, Optional ByVal my_RemoveFromTree As Boolean = False, Optional ByVal my_NewTitle As String = "")
         Try
             Dim l_Category As Integer, l_Movie As Integer, l_Found As Integer = -1
-            Dim l_Series_ID As String = my_ID
+            Dim l_Movie_ID As String = my_ID
 
             ' With my_RemoveFromTree True, only the tree is touched and the stored record and
             ' fields stay.
             If my_RemoveFromTree = False Then
-                DBXML_Movies.RS_Delete("id='" & l_Series_ID & "'")
+                DBXML_Movies.RS_Delete("id='" & l_Movie_ID & "'")
                 DB_SaveXML(False)
                 FRM_ClearFields()
             End If
@@ -491,7 +491,7 @@ Partial Public Class Form_Main
             ' category that holds the node.
             For l_Category = 0 To TreeView_TV.Nodes.Count - 1
                 For l_Movie = 0 To TreeView_TV.Nodes(l_Category).Nodes.Count - 1
-                    If TreeView_TV.Nodes(l_Category).Nodes(l_Movie).Name = l_Series_ID Then
+                    If TreeView_TV.Nodes(l_Category).Nodes(l_Movie).Name = l_Movie_ID Then
                         l_Found = l_Movie
                         Exit For
                     End If
@@ -580,9 +580,5 @@ Partial Public Class Form_Main
     End Sub
 
 #End Region 'TreeView Stuff
-
-#Region "Preview"
-
-#End Region 'Preview
 
 End Class

@@ -108,7 +108,7 @@ Partial Public Class Form_Main
             'Declare general variables
             Dim my_Temp_Count As Integer
             Dim my_Temp_Total As Integer
-            Dim my_Temp_Total_Col As Integer
+            Dim my_Temp_Total_Pages As Integer
             Dim my_Temp_DIV_Row As Integer
             Dim my_Temp_Col As Integer = 4
             Dim my_txt As String
@@ -215,7 +215,6 @@ Partial Public Class Form_Main
                 If File.Exists(my_XMLfile) Then File.Delete(my_XMLfile)
 
                 Dim my_File As New StreamWriter(my_XMLfile)
-                Dim my_XML_Data As String = ""
                 my_File.WriteLine("<imdbdata>")
                 my_File.WriteLine("  <info><lastupdate>" & my_FileString & "</lastupdate><version>" & DBXML_Version & "</version></info>")
                 my_File.WriteLine("  <images>")
@@ -232,24 +231,24 @@ Partial Public Class Form_Main
 
             'Image Settings
             Dim my_Margin As Integer = 100
-            Dim my_TopMargin As Integer = 4
+            Dim my_LeftMargin As Integer = 4
             Dim my_Block_Count As Integer = 0
             Dim my_Images_P_Page As Integer = 20
             ' Cast galleries use 66 px thumbnails and 21 per page. The margin is both the
             ' thumbnail size passed to showImage and the row height.
             If Not my_IsMovie Then
                 my_Margin = 66
-                my_TopMargin = 15
+                my_LeftMargin = 15
                 my_Images_P_Page = 21
             End If
 
-            my_Temp_Col = my_TopMargin
+            my_Temp_Col = my_LeftMargin
             my_Temp_Total = readxmlnodes.Count
             ' Page count is the ceiling of total divided by page size: 45 images at 20 per page
             ' give 2.25, so 3 pages.
-            my_Temp_Total_Col = Math.Floor(my_Temp_Total / my_Images_P_Page)
+            my_Temp_Total_Pages = Math.Floor(my_Temp_Total / my_Images_P_Page)
             If my_Temp_Total / my_Images_P_Page <> Math.Floor(my_Temp_Total / my_Images_P_Page) Then
-                my_Temp_Total_Col = Math.Floor(my_Temp_Total / my_Images_P_Page) + 1
+                my_Temp_Total_Pages = Math.Floor(my_Temp_Total / my_Images_P_Page) + 1
             End If
             my_Temp_Count = 0
             ' The local my_LPage is reused as the first item index on the current page. Page 3 at
@@ -331,9 +330,9 @@ Partial Public Class Form_Main
                                     my_Temp_Width = my_Margin
                                 End Try
                                 ' Wraps to a new row when the next image would pass the panel
-                                ' width minus 15. my_TopMargin is reused here as the left indent.
+                                ' width minus 15, and the new row starts at my_LeftMargin.
                                 If my_Temp_Col + my_Temp_Width > my_Panel.Width - 15 Then
-                                    my_Temp_Col = my_TopMargin
+                                    my_Temp_Col = my_LeftMargin
                                     my_Temp_DIV_Row += 1
                                 End If
                                 my_PB_IMDB_Img_Name = Mid(my_PB_IMDB_Img, InStrRev(my_PB_IMDB_Img, "/") + 1).Replace("@", "")
@@ -390,7 +389,7 @@ Partial Public Class Form_Main
                 AddHandler my_Label_Page_Next.MouseClick, AddressOf Label_IMDB_Page_Click
 
                 Dim my_Label_Page As New Label
-                my_Label_Page.Text = "Page [" & my_CPage & "] / [" & my_Temp_Total_Col & "]"
+                my_Label_Page.Text = "Page [" & my_CPage & "] / [" & my_Temp_Total_Pages & "]"
                 my_Label_Page.BorderStyle = BorderStyle.FixedSingle
                 my_Label_Page.BackColor = Color.White
                 my_Label_Page.ForeColor = Color.Black
@@ -417,11 +416,11 @@ Normal_Exit:
 Exit_Point:
             my_Stop_Btn.Visible = False
             If my_IsMovie Then
-                PRV_IMDB_TPage = my_Temp_Total_Col
+                PRV_IMDB_TPage = my_Temp_Total_Pages
                 PRV_IMDB_Loading = False
                 PRV_IMDB_Stop = False
             Else
-                PRV_IMDB_Cast_TPage = my_Temp_Total_Col
+                PRV_IMDB_Cast_TPage = my_Temp_Total_Pages
                 PRV_IMDB_Cast_Loading = False
                 PRV_IMDB_Cast_Stop = False
             End If
@@ -489,7 +488,7 @@ Exit_Point:
             If e.Button = Windows.Forms.MouseButtons.Left Or e.Button = Windows.Forms.MouseButtons.Right And File.Exists(my_IMG) = False Then
                 Dim my_URL As String = sender.AccessibleDescription
 
-                Dim my_Forzato As Boolean = False
+                Dim my_Download_Failed As Boolean = False
                 If Not File.Exists(my_IMG) Then
                     Dim my_Panel As Panel, my_Label_Status As Label, my_PBAR_Down As ProgressBar
                     If sender.name.ToString.StartsWith("PB_Cast_Images") Then
@@ -507,11 +506,11 @@ Exit_Point:
                     ' A Nothing result marks the download as failed, and the full view is then not
                     ' opened.
                     If WEB_Download(my_URL, my_IMG, False, my_PBAR_Down, True) Is Nothing Then
-                        my_Forzato = True
+                        my_Download_Failed = True
                     End If
                     my_Panel.Visible = False
                 End If
-                If Not my_Forzato AndAlso e.Button = Windows.Forms.MouseButtons.Left Then
+                If Not my_Download_Failed AndAlso e.Button = Windows.Forms.MouseButtons.Left Then
                     DAT_ImageMenu_Picture = sender
                     ShowFull_Image(my_IMG, TB_Movie_Title.Text & " - " & Path.GetFileName(my_IMG), True, False)
                 ElseIf e.Button = Windows.Forms.MouseButtons.Right Then

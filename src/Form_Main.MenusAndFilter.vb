@@ -208,7 +208,7 @@ Partial Public Class Form_Main
             Dim temp_MovieData As Object
             Dim hashTable As Hashtable
             Dim temp_DirName As String
-            Dim temp_Move As Boolean
+            Dim temp_Remove As Boolean
             Dim progressCount As Double
             Dim progressTot As Double
             Dim temp_Files() As String
@@ -280,7 +280,7 @@ Partial Public Class Form_Main
                     progressCount = 0
                     For Each temp_Dir In temp_Dirs
                         progressCount = progressCount + 1
-                        temp_Move = False
+                        temp_Remove = False
                         temp_DirName = Path.GetFileName(temp_Dir)
                         'Check if exsist in DB
 
@@ -288,7 +288,7 @@ Partial Public Class Form_Main
                             ' IMDb folders are named by IMDb ID, so they are checked against the
                             ' map values. The shared "CAST" folder is always kept.
                             If Not hashTable.ContainsValue(temp_DirName) And Not temp_DirName.ToUpper = "CAST" Then
-                                temp_Move = True
+                                temp_Remove = True
                                 'Remove XML
                                 Try
                                     ' The IMDb XML files live beside the folder and are removed
@@ -303,16 +303,16 @@ Partial Public Class Form_Main
                             ' YouTube image folders are always removed, whether or not the movie
                             ' is still in the DB.
                             If DB_PATH_Images_Youtube = temp_SubDir Then
-                                temp_Move = True
+                                temp_Remove = True
                             Else
                                 ' Poster and backdrop folders are named by movie ID.
                                 If Not hashTable.ContainsKey(temp_DirName) Then
-                                    temp_Move = True
+                                    temp_Remove = True
                                 End If
                             End If
                         End If
 
-                        If temp_Move Then
+                        If temp_Remove Then
                             Try
                                 'Count files
                                 Try

@@ -1,13 +1,11 @@
 Option Explicit On
 Imports Free_MovieDB.Module_MyFunctions
 Imports Free_MovieDB.Module_Graphics
-Imports Free_MovieDB.Module_DB
 Imports Free_MovieDB.Module_MovieDB
 Imports Free_MovieDB.Module_Functions
 Imports Free_MovieDB.Module_JSON
 Imports Free_MovieDB.Module_XML
 Imports Free_MovieDB.Module_Internet
-Imports Free_MovieDB.Module_DiskCache
 Imports System.Windows.Forms
 
 Partial Public Class Form_Main
@@ -155,17 +153,17 @@ Partial Public Class Form_Main
 	End Sub
 
 	Private Sub TabControl_Tv_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl_Tv.SelectedIndexChanged
-		Dim my_SeriesID As String
+		Dim my_MovieID As String
 		Dim tmp_TrailerURL As String
 		Dim tmp_TrailerEmbed As String
 		Try
-			my_SeriesID = ""
+			my_MovieID = ""
 			If PRG_NetbookMode Then TabControl_Cast.Location = New Point(TabControl_Cast.Location.X, 171)
 
 			' TB_Movie_Title.Tag holds the movie ID. An empty value means no movie is selected, so
 			' no tab is filled.
 			If TB_Movie_Title.Tag = "" Then Exit Sub
-			my_SeriesID = TB_Movie_Title.Tag
+			my_MovieID = TB_Movie_Title.Tag
 			PRV_IMDB_ID = TB_Movie_Released.Tag
 
 			If Me.TabControl_Tv.SelectedTab Is TabPage_IMDB_Images Then
@@ -190,7 +188,7 @@ Partial Public Class Form_Main
 				PB_Fanart_5.Visible = False
 				PB_Fanart_6.Image = Nothing
 				PB_Fanart_6.Visible = False
-				Show_Posters(my_SeriesID)
+				Show_Posters(my_MovieID)
 			ElseIf Me.TabControl_Tv.SelectedTab Is TabPage_Fanart Then
 				PB_Posters_1.Image = Nothing
 				PB_Posters_1.Visible = False
@@ -204,7 +202,7 @@ Partial Public Class Form_Main
 				PB_Posters_5.Visible = False
 				PB_Posters_6.Image = Nothing
 				PB_Posters_6.Visible = False
-				Show_Fanart(my_SeriesID)
+				Show_Fanart(my_MovieID)
 			ElseIf Me.TabControl_Tv.SelectedTab Is TabPage_Video Then
 				Try
 					Label_Video_Series.Text = ""
@@ -213,7 +211,7 @@ Partial Public Class Form_Main
 					Panel_YouTube_Opening.Visible = False
 					Button_Find_YouTube_Video.Enabled = False
 					Button_Find_YouTube_Bloopers.Enabled = False
-					If my_SeriesID <> "" Then
+					If my_MovieID <> "" Then
 						Button_Find_YouTube_Video.Tag = TB_Movie_Title.Text
 						Button_Find_YouTube_Video.Enabled = True
 						Button_Find_YouTube_Bloopers.Enabled = True
@@ -309,7 +307,7 @@ Partial Public Class Form_Main
 		End Try
 	End Sub
 
-	Private Sub Show_Posters(ByVal my_SeriesID As String)
+	Private Sub Show_Posters(ByVal my_MovieID As String)
 		Dim FNAME_MovieJS As String
 		Dim Arr_Posters_URL(6, 2) As String
 		Dim MovieJSON As Object
@@ -318,14 +316,14 @@ Partial Public Class Form_Main
 		Dim j As Integer
 		Dim my_err As Boolean
 
-		If my_SeriesID = "" Then Exit Sub
+		If my_MovieID = "" Then Exit Sub
 
 		my_err = False
-		FNAME_MovieJS = DB_PATH_Movies & my_SeriesID & ".json"
+		FNAME_MovieJS = DB_PATH_Movies & my_MovieID & ".json"
 		' For a non-English language the posters are read from the "-en.json" file of the movie
 		' rather than the localized one.
 		If DB_Language.ToUpper <> "EN" Then
-			FNAME_MovieJS = DB_PATH_Movies & my_SeriesID & "-en.json"
+			FNAME_MovieJS = DB_PATH_Movies & my_MovieID & "-en.json"
 		End If
 
 		MovieJSON = Read_JSON_File(FNAME_MovieJS)
@@ -338,9 +336,9 @@ Partial Public Class Form_Main
 
 			' Paging is reset only when a different movie is shown. Otherwise the current page is
 			' kept so the previous/next buttons can move through it.
-			If PRV_Posters_ID <> my_SeriesID Then
+			If PRV_Posters_ID <> my_MovieID Then
 				'Get total pages
-				PRV_Posters_ID = my_SeriesID
+				PRV_Posters_ID = my_MovieID
 				PRV_Posters_CPage = 1
 				If MovieJSON_Posters Is Nothing OrElse MovieJSON_Posters.Length = 0 Then
 					PRV_Posters_TPage = 1
@@ -379,12 +377,12 @@ Partial Public Class Form_Main
 					Arr_Posters_URL(j, 1) = ""
 				End If
 			Next
-			If Not showImage(PB_Posters_1, DB_PATH_Images_Poster & my_SeriesID, Arr_Posters_URL(0, 0), Arr_Posters_URL(0, 1), PB_DWL_Posters, Nothing, True, PBAR_Posters_1) Then my_err = True
-			If Not showImage(PB_Posters_2, DB_PATH_Images_Poster & my_SeriesID, Arr_Posters_URL(1, 0), Arr_Posters_URL(1, 1), PB_DWL_Posters, Nothing, True, PBAR_Posters_2) Then my_err = True
-			If Not showImage(PB_Posters_3, DB_PATH_Images_Poster & my_SeriesID, Arr_Posters_URL(2, 0), Arr_Posters_URL(2, 1), PB_DWL_Posters, Nothing, True, PBAR_Posters_3) Then my_err = True
-			If Not showImage(PB_Posters_4, DB_PATH_Images_Poster & my_SeriesID, Arr_Posters_URL(3, 0), Arr_Posters_URL(3, 1), PB_DWL_Posters, Nothing, True, PBAR_Posters_4) Then my_err = True
-			If Not showImage(PB_Posters_5, DB_PATH_Images_Poster & my_SeriesID, Arr_Posters_URL(4, 0), Arr_Posters_URL(4, 1), PB_DWL_Posters, Nothing, True, PBAR_Posters_5) Then my_err = True
-			If Not showImage(PB_Posters_6, DB_PATH_Images_Poster & my_SeriesID, Arr_Posters_URL(5, 0), Arr_Posters_URL(5, 1), PB_DWL_Posters, Nothing, True, PBAR_Posters_6) Then my_err = True
+			If Not showImage(PB_Posters_1, DB_PATH_Images_Poster & my_MovieID, Arr_Posters_URL(0, 0), Arr_Posters_URL(0, 1), PB_DWL_Posters, Nothing, True, PBAR_Posters_1) Then my_err = True
+			If Not showImage(PB_Posters_2, DB_PATH_Images_Poster & my_MovieID, Arr_Posters_URL(1, 0), Arr_Posters_URL(1, 1), PB_DWL_Posters, Nothing, True, PBAR_Posters_2) Then my_err = True
+			If Not showImage(PB_Posters_3, DB_PATH_Images_Poster & my_MovieID, Arr_Posters_URL(2, 0), Arr_Posters_URL(2, 1), PB_DWL_Posters, Nothing, True, PBAR_Posters_3) Then my_err = True
+			If Not showImage(PB_Posters_4, DB_PATH_Images_Poster & my_MovieID, Arr_Posters_URL(3, 0), Arr_Posters_URL(3, 1), PB_DWL_Posters, Nothing, True, PBAR_Posters_4) Then my_err = True
+			If Not showImage(PB_Posters_5, DB_PATH_Images_Poster & my_MovieID, Arr_Posters_URL(4, 0), Arr_Posters_URL(4, 1), PB_DWL_Posters, Nothing, True, PBAR_Posters_5) Then my_err = True
+			If Not showImage(PB_Posters_6, DB_PATH_Images_Poster & my_MovieID, Arr_Posters_URL(5, 0), Arr_Posters_URL(5, 1), PB_DWL_Posters, Nothing, True, PBAR_Posters_6) Then my_err = True
 			' If any of the six images fails, the program switches to offline mode.
 			If my_err Then
 				Offline_Mode(True)
