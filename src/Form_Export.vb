@@ -28,7 +28,6 @@ Public Class Form_Export
         Dim my_Err As Boolean
         Dim mySR As System.IO.StreamWriter = Nothing
         Dim myFile As String
-        Dim myTXT As String
         Dim myExportData As String
 
         Try
@@ -54,7 +53,6 @@ Public Class Form_Export
             myFile = TB_File.Text
 
             myEXP_Format = ""
-            myTXT = Space(4)
 
             my_OneNode = ""
             myLastCategory = ""

@@ -1,27 +1,11 @@
 Partial Public Class Form_Main
     Inherits System.Windows.Forms.Form
 
-#Region "Form Controls"
-
-#End Region
-
 #Region "Private Properties"
 
     ' -- Bloopers
     Private PRV_DB_VideoHT As Hashtable
     Private PRV_DB_BloopersGallery As ArrayList
-
-    ' - Treeview
-
-    ' - Library
-
-    ' - Download List (bloopers)
-
-    ' - IMDB Stop
-
-    ' - IMDB Cast Stop
-
-    ' - Images menu
 
 #End Region
 
@@ -32,7 +16,6 @@ Partial Public Class Form_Main
         Try
             '
             Dim _Stream_Download As String = ""
-            Dim _Stream_Old As String = ""
             Dim _FileContent() As Byte = Nothing
             Dim _TEMP_DIR As String
             Dim _ErrorDownloading As Boolean
@@ -160,7 +143,7 @@ Partial Public Class Form_Main
             Update_Status("", False)
             ColumnHeader_Bloopers.Text = ListView_Bloopers.Items.Count & " video"
 
-            ' This is set after the status was cleared at 198, so the error stays visible.
+            ' This is set after the status was cleared, so the error stays visible.
             If _ErrorDownloading = True Then
                 Update_Status("cannot download video list. Verify the log for more info.", True)
             End If
@@ -254,7 +237,7 @@ Partial Public Class Form_Main
 
         Try
 
-            Dim fileinfo() As Byte
+            Dim _FileContent() As Byte
             Dim newFile As System.IO.BinaryWriter
 
             ' The id becomes part of a file name, so ids with characters not allowed in file names
@@ -271,12 +254,12 @@ Partial Public Class Form_Main
             ' Thumbnails are cached per id. The network is used only when the cached jpg is
             ' missing.
             If IO.File.Exists(DB_PATH_Images_Youtube & my_YoutubeID & ".jpg") = False Then
-                fileinfo = WEB_Download(DB_YoutubeVideo.Replace("<youtubeid>", my_YoutubeID), "", False, Nothing, False, True, False, False, False)
+                _FileContent = WEB_Download(DB_YoutubeVideo.Replace("<youtubeid>", my_YoutubeID), "", False, Nothing, False, True, False, False, False)
 
-                If fileinfo Is Nothing = False Then
+                If _FileContent Is Nothing = False Then
                     ' create temp file
                     newFile = New System.IO.BinaryWriter(System.IO.File.Create(DB_PATH_Images_Youtube & my_YoutubeID & ".jpg"))
-                    newFile.Write(fileinfo)
+                    newFile.Write(_FileContent)
                     newFile.Close()
                 Else ' image not found
                     my_PictureBox.Image = Nothing
@@ -314,12 +297,12 @@ Partial Public Class Form_Main
     '
     ' REMOVE BG color
     '
-    Private Sub remove_ListBox_Highlight(ByRef my_ListBox As ListView)
+    Private Sub remove_ListBox_Highlight(ByRef my_ListView As ListView)
         Try
-            For i As Integer = 0 To my_ListBox.Items.Count - 1
+            For i As Integer = 0 To my_ListView.Items.Count - 1
                 ' Only gold rows are reset, so other background colours are left alone.
-                If my_ListBox.Items(i).BackColor = Color.Gold Then
-                    my_ListBox.Items(i).BackColor = Color.White
+                If my_ListView.Items(i).BackColor = Color.Gold Then
+                    my_ListView.Items(i).BackColor = Color.White
                 End If
             Next
         Catch ex As Exception
@@ -416,7 +399,6 @@ Partial Public Class Form_Main
         Try
             ' ---
             Dim _Selected_Tag As String = ""
-            Dim _WB_Content As String
 
             Try
                 ' This is late-bound. For the ListView it takes the first selected item. When
@@ -440,8 +422,7 @@ Partial Public Class Form_Main
                 Update_Status("Loading video, please wait...", False)
                 ' The placeholders must match the template text exactly, including "%EIGHT%". The
                 ' player size is fixed at 387 by 250.
-                _WB_Content = WB_YouTube_Browser.Replace("%VIDEO%", _Selected_Tag).Replace("%WIDTH%", "387").Replace("%EIGHT%", "250")
-                WebBrowser_Bloopers.DocumentText = _WB_Content
+                WebBrowser_Bloopers.DocumentText = WB_YouTube_Browser.Replace("%VIDEO%", _Selected_Tag).Replace("%WIDTH%", "387").Replace("%EIGHT%", "250")
                 Update_Status("", False)
             End If
         Catch ex As Exception

@@ -50,21 +50,16 @@ Partial Public Class Form_Main
             If my_Search_MovieName_Original = "" Then my_Search_MovieName_Original = my_Search_MovieName
 
             'GET MOVIE INFORMATION
-            Dim my_YoutTube_Data As String = ""
-            Dim my_YouTube_Movie_Detail As String = ""
-            Dim my_YouTube_Clips_Array As New ArrayList
             Dim my_YouTube_Clips_Detail_Array As New ArrayList
-            Dim my_YouTube_First_Run As Boolean = False
-            Dim my_YouTube_Second_Run As Boolean = False
 
             '*** PERFOM SEARCH ON ORIGINAL LANGUAGE NAME AND ENGLISH MOVIE NAME
-            For ZZZ As Integer = 1 To 2
+            For my_Pass As Integer = 1 To 2
                 ' The second pass runs only when the original-language name differs from the given
                 ' name, ignoring case. An empty TB_Movie_Language.Tag falls back to the given
                 ' name, so only one pass runs.
-                If ZZZ = 1 Or (ZZZ = 2 And my_Search_MovieName.ToUpper <> my_Search_MovieName_Original.ToUpper) Then
+                If my_Pass = 1 Or (my_Pass = 2 And my_Search_MovieName.ToUpper <> my_Search_MovieName_Original.ToUpper) Then
 
-                    If ZZZ = 2 Then my_Search_MovieName = my_Search_MovieName_Original
+                    If my_Pass = 2 Then my_Search_MovieName = my_Search_MovieName_Original
 
                     '*** BUILD URL
                     Dim myMovieName() As String = Split(my_Search_MovieName, " ")
@@ -118,15 +113,15 @@ Partial Public Class Form_Main
 
                                     '*** SCAN IF VIDEO IS FROM ORIGINAL TITLE
                                     Dim Nr_Matches As Integer = 0
-                                    For Each myMovie As String In myMovieName
+                                    For Each myWord As String In myMovieName
                                         ' A word counts only as a whole word: at the start
                                         ' followed by a space, at the end after a space, or
                                         ' between spaces, ignoring case. For "Alien", "Alien
                                         ' Trailer" matches but a title of just "Alien" does not.
                                         ' One matching word is enough to keep the video.
-                                        If my_TitleMovie.ToUpper.StartsWith(myMovie.ToUpper & " ") = True _
-                                        Or my_TitleMovie.ToUpper.EndsWith(" " & myMovie.ToUpper) = True _
-                                        Or InStr(my_TitleMovie.ToUpper, " " & myMovie.ToUpper & " ") > 0 Then
+                                        If my_TitleMovie.ToUpper.StartsWith(myWord.ToUpper & " ") = True _
+                                        Or my_TitleMovie.ToUpper.EndsWith(" " & myWord.ToUpper) = True _
+                                        Or InStr(my_TitleMovie.ToUpper, " " & myWord.ToUpper & " ") > 0 Then
 
                                             Nr_Matches += 1
 
@@ -153,12 +148,12 @@ Partial Public Class Form_Main
                 End If
             Next
 
-            Dim Student As String = ""
-            Dim StudentList As New ArrayList
+            Dim my_Clip As String = ""
+            Dim my_ClipList As New ArrayList
 
             '*** BUILD ARRAYLIST
-            For Each Student In my_YouTube_Clips_Detail_Array
-                StudentList.Add(Student)
+            For Each my_Clip In my_YouTube_Clips_Detail_Array
+                my_ClipList.Add(my_Clip)
             Next
 
             '*** CREATE IMAGE GALLERY
@@ -167,12 +162,12 @@ Partial Public Class Form_Main
             ' This starts at -1 because ii is raised before each box is placed, so the first box
             ' gets index 0.
             ii = -1
-            If StudentList.Count > 0 Then
-                For Each Student In StudentList
+            If my_ClipList.Count > 0 Then
+                For Each my_Clip In my_ClipList
                     ' This shows the number of thumbnails handled so far, so the first message
                     ' reads 0 of the total.
-                    Show_Wait_Panel("Downloading thumbnails (" & ii + 1 & "/" & StudentList.Count & ")")
-                    Dim mySplit() As String = Split(Student, "|")
+                    Show_Wait_Panel("Downloading thumbnails (" & ii + 1 & "/" & my_ClipList.Count & ")")
+                    Dim mySplit() As String = Split(my_Clip, "|")
                     If PRG_Exit = True Then Exit Sub
                     Application.DoEvents()
                     ii += 1
@@ -193,7 +188,7 @@ Partial Public Class Form_Main
 
                         ' The Tag is replaced with "url|title", which Show_YouTube_Video splits
                         ' when the box is clicked.
-                        myPB.Tag = Student
+                        myPB.Tag = my_Clip
                         Set_Tooltip(PRV_YouTube_Tooltip, myPB, mySplit(1))
                         AddHandler myPB.MouseClick, AddressOf Show_YouTube_Video
                         Panel_YouTube_Opening_Video.Controls.Add(myPB)
@@ -288,12 +283,12 @@ Partial Public Class Form_Main
                 Dim myXMLnodes As XmlNodeList = readXMLdocument(my_XML_File, my_Tag_Info)
                 Dim myXmlNode_Date As String = ""
                 Dim myXmlNode_Version As String = ""
-                Dim myXmlNodee As XmlNode
+                Dim myXmlNode As XmlNode
                 ' A file without the tag node is treated as needing a refresh.
-                If myXMLnodes.Count > 0 Then myXmlNodee = myXMLnodes.Item(0) Else myXmlNodee = Nothing
-                If myXmlNodee Is Nothing Then Return True
-                myXmlNode_Date = readXML(myXmlNodee, "lastupdate", "", False, "")
-                myXmlNode_Version = readXML(myXmlNodee, "version", "", False, "")
+                If myXMLnodes.Count > 0 Then myXmlNode = myXMLnodes.Item(0) Else myXmlNode = Nothing
+                If myXmlNode Is Nothing Then Return True
+                myXmlNode_Date = readXML(myXmlNode, "lastupdate", "", False, "")
+                myXmlNode_Version = readXML(myXmlNode, "version", "", False, "")
 
                 '*** CHECK XML VERSION
                 If myXmlNode_Date = "" Or myXmlNode_Version <> DBXML_Version Then Return True
@@ -388,7 +383,6 @@ Partial Public Class Form_Main
                 If Not IsNothing(ListView_Clips.SelectedItems(0).Tag) Then
                     '*** GRAB SELECTED VALUE
                     Dim my_Selected_Item As Integer = CInt(ListView_Clips.SelectedItems(0).Tag)
-                    Dim my_data As String = ""
                     '*** CHECK IF KEY EXISTS AND GET VALUE
                     If DB_ClipsData.ContainsKey(my_Selected_Item) Then
                         WebBrowser_Clips.DocumentText = "<body style='margin: 0px 0px 0px 0px;'>" & DB_ClipsData.Item(my_Selected_Item) & "</body>"
