@@ -29,7 +29,7 @@ Public Class Class_XMLDB
     End Sub
     Public Function DB_Open(Optional ByVal my_Table As String = "", Optional ByVal my_Colums As String = "") As Boolean
 
-        Dim CLS_tempcolums() As String
+        Dim columnNames() As String
 
         Try ' data request called
             ' A fresh DataSet stops a reopen from merging into tables read earlier.
@@ -55,20 +55,20 @@ Public Class Class_XMLDB
             If RS_DataSet.Tables.Count = 0 Then
                 DB_IsOpen = False
             Else
-                Dim tempcol As Boolean
+                Dim columnMissing As Boolean
                 If my_Colums <> "" Then  ' includes colums
                     ' Names are separated by "|", so "Title|Year" checks two columns. A name
                     ' already in the table is skipped, so a repeated name is added only once.
-                    CLS_tempcolums = my_Colums.Split("|"c)
-                    For tellingcol As Integer = 0 To CLS_tempcolums.Length - 1 ' add all colums
-                        tempcol = True
+                    columnNames = my_Colums.Split("|"c)
+                    For i As Integer = 0 To columnNames.Length - 1 ' add all colums
+                        columnMissing = True
                         For c As Integer = 0 To RS_DataSet.Tables.Item(DS_TableID).Columns.Count - 1
-                            If RS_DataSet.Tables.Item(DS_TableID).Columns(c).ColumnName = CLS_tempcolums(tellingcol) Then
-                                tempcol = False
+                            If RS_DataSet.Tables.Item(DS_TableID).Columns(c).ColumnName = columnNames(i) Then
+                                columnMissing = False
                                 Exit For
                             End If
                         Next
-                        If tempcol = True Then RS_DataSet.Tables.Item(DS_TableID).Columns.Add(CLS_tempcolums(tellingcol))
+                        If columnMissing = True Then RS_DataSet.Tables.Item(DS_TableID).Columns.Add(columnNames(i))
                     Next
                 End If
 

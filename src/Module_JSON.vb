@@ -137,22 +137,22 @@ Module Module_JSON
     End Function
 
     Public Function Read_JSON_Values(ByVal my_JSON As Object, ByVal my_FieldArray As String, ByVal my_Field As String, Optional ByVal my_Separator As String = ", ", Optional ByVal my_OnlyFirst As Boolean = False, Optional ByVal my_Find As String = "") As String
-        Dim my_Data2 As Object
+        Dim my_List As Object
         Dim my_Data As Object = Nothing
 
         Try
-            ' The path holds one to three keys joined by "|". With more than three, my_Data2 stays
+            ' The path holds one to three keys joined by "|". With more than three, my_List stays
             ' Nothing and the loop below throws into the Catch.
             Dim my_Fields() As String = my_FieldArray.Split("|"c)
-            my_Data2 = Nothing
+            my_List = Nothing
             If my_Fields.Count = 1 Then
-                my_Data2 = my_JSON(my_Fields(0))
+                my_List = my_JSON(my_Fields(0))
             Else
                 If my_Fields.Count = 2 Then
-                    my_Data2 = my_JSON(my_Fields(0))(my_Fields(1))
+                    my_List = my_JSON(my_Fields(0))(my_Fields(1))
                 Else
                     If my_Fields.Count = 3 Then
-                        my_Data2 = my_JSON(my_Fields(0))(my_Fields(1))(my_Fields(2))
+                        my_List = my_JSON(my_Fields(0))(my_Fields(1))(my_Fields(2))
                     End If
                 End If
             End If
@@ -163,7 +163,7 @@ Module Module_JSON
             ' a "|", VFind(1) throws.
             Dim VFind() As String = my_Find.Split("|"c)
             Dim VKeys As New Hashtable
-            For Each my_Data In my_Data2
+            For Each my_Data In my_List
 
                 If my_Find <> "" Then
                     my_Check = False

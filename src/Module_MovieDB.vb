@@ -403,7 +403,7 @@ Module Module_MovieDB
     Function Remove_HTML_Code(ByVal my_Data As String, Optional ByVal my_LineFeed As String = "") As String
         Try
 
-            Dim my_OpenBracket As Boolean = True
+            Dim my_OutsideTag As Boolean = True
             Dim my_ReturnString As String = ""
             Dim my_char As String
             Dim my_index As Integer
@@ -425,10 +425,10 @@ Module Module_MovieDB
             For my_index = 1 To my_Data.Length
                 my_char = Mid(my_Data, my_index, 1)
                 If my_char = "<" Then
-                    my_OpenBracket = False
+                    my_OutsideTag = False
                 ElseIf my_char = ">" Then
-                    my_OpenBracket = True
-                ElseIf my_OpenBracket Then
+                    my_OutsideTag = True
+                ElseIf my_OutsideTag Then
                     my_ReturnString += my_char
                 End If
             Next
@@ -672,7 +672,7 @@ Module Module_MovieDB
             Next
             ' Bytes are shown as whole megabytes: 5,242,880 bytes gives "5". FormatNumber applies
             ' the current culture's digit grouping.
-            Return FormatNumber((my_Size / 1024 / 1024), 0).ToString
+            Return FormatNumber((my_Size / 1024 / 1024), 0)
         Catch ex As Exception
             ' Any failure, such as a missing directory path, shows "???" instead of a number.
             Return "???"

@@ -47,8 +47,8 @@ Module Module_Wallpaper
             Dim My_UserName As String = Module_MyFunctions.Convert_To_Hex(Environment.UserName)
             my_Wallpaper = my_Wallpaper.Replace(".bmp", "_" + My_UserName + ".bmp")
             Dim wallpaperPath(1) As String
-            Dim rikol As Boolean
-            rikol = False
+            Dim saved As Boolean
+            saved = False
             ' C:\ is tried first and DAT_Path only if that save fails. my_Wallpaper is appended
             ' directly, so it must be a bare file name.
             wallpaperPath(0) = "C:\"
@@ -116,24 +116,24 @@ Module Module_Wallpaper
 
             encSet.Param(0) = New EncoderParameter(Imaging.Encoder.Quality, 100L)
             Try
-                ' A failure here is only logged; rikol stays False and the DAT_Path copy is tried.
+                ' A failure here is only logged; saved stays False and the DAT_Path copy is tried.
                 If Directory.Exists(wallpaperPath(0)) Then
                     wallpaperFilename = wallpaperPath(0) + my_Wallpaper
                     bm.Save(wallpaperFilename, Info, encSet)
-                    rikol = True
+                    saved = True
                 End If
             Catch ex As Exception
                 Update_LOG("ERROR [Set_Wallpaper.Save(" + wallpaperFilename + ")] [" + ex.Message + "]", False, "", False)
-                rikol = False
+                saved = False
             End Try
-            If Not rikol Then
+            If Not saved Then
                 Try
                     wallpaperFilename = wallpaperPath(1) + my_Wallpaper
                     bm.Save(wallpaperFilename, Info, encSet)
-                    rikol = True
+                    saved = True
                 Catch ex As Exception
                     Update_LOG("ERROR [Set_Wallpaper.Save(" + wallpaperFilename + ")] [" + ex.Message + "]", False, "", False)
-                    rikol = False
+                    saved = False
                 End Try
             End If
             ' Both bitmaps are released before the outcome is checked, so a failed save still
@@ -143,7 +143,7 @@ Module Module_Wallpaper
                 bm.Dispose()
             Catch ex As Exception
             End Try
-            If Not rikol Then Return False
+            If Not saved Then Return False
         Catch ex As Exception
             Update_LOG("ERROR [Set_Wallpaper(" + my_Image + " -> " + my_Wallpaper + ")] [" + ex.Message + "]", False, "", False)
             Return False

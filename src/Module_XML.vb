@@ -7,7 +7,6 @@ Module Module_XML
     ''' as XML text. Any load or XPath error gives Nothing, so callers must test for it.
     ''' </summary>
     Public Function readXMLdocument(ByVal my_XML As String, ByVal my_SelectNodes As String) As XmlNodeList
-        Dim my_Result As XmlNodeList
         Try
             Dim My_XML_Document As New XmlDocument()
             ' With no resolver, external DTDs and entities referenced by the document are not
@@ -18,8 +17,7 @@ Module Module_XML
             Else
                 My_XML_Document.LoadXml(my_XML)
             End If
-            my_Result = My_XML_Document.SelectNodes(my_SelectNodes)
-            Return my_Result
+            Return My_XML_Document.SelectNodes(my_SelectNodes)
         Catch ex As Exception
             Return Nothing
         End Try
@@ -28,11 +26,9 @@ Module Module_XML
     ' my_XMLnode = Fonction(readXMLdocument(my_XML,my_SelectNodes))
     Public Function readXMLattribute(ByRef my_XMLnode As XmlNode, ByVal my_Attribute As String) As String
         Try
-            Dim my_Result As String = ""
             ' A missing attribute or a Nothing node throws and comes back as "", the same as an
             ' empty attribute.
-            my_Result = my_XMLnode.Attributes.ItemOf(my_Attribute).InnerText
-            Return my_Result
+            Return my_XMLnode.Attributes.ItemOf(my_Attribute).InnerText
         Catch ex As Exception
             Return ""
         End Try

@@ -21,7 +21,6 @@ Module Module_ZIP
 
         Try
 
-            Dim StartIndex As Integer = 1
             ZipFile = New ZipInputStream(New FileStream(zipFilename, FileMode.Open, FileAccess.Read))
 
             Dim size As Integer
