@@ -319,7 +319,7 @@ Partial Public Class Form_Main
         End Try
     End Sub
 
-    Private Sub ListView_SearchSeries_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView_SearchMovie.Click
+    Private Sub ListView_SearchMovie_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView_SearchMovie.Click
         Try
             Dim my_Selected_Items As System.Windows.Forms.ListView.SelectedListViewItemCollection = ListView_SearchMovie.SelectedItems
 
@@ -391,12 +391,12 @@ Partial Public Class Form_Main
                 PB_SearchPoster.Tag = ""
             End If
         Catch ex As Exception
-            Update_LOG("ERROR [ListView_SearchSeries_SelectedIndexChanged] [" & ex.Message & "]")
-            GA_Report_ERR("ListView_SearchSeries_SelectedIndexChanged [" & ex.Message & "]")
+            Update_LOG("ERROR [ListView_SearchMovie_Click] [" & ex.Message & "]")
+            GA_Report_ERR("ListView_SearchMovie_Click [" & ex.Message & "]")
         End Try
     End Sub
 
-    Private Function Add_SeriesToDB(ByVal my_ID As String, ByVal my_Title As String, Optional ByVal my_Category As String = "Movies") As Boolean
+    Private Function Add_MovieToDB(ByVal my_ID As String, ByVal my_Title As String, Optional ByVal my_Category As String = "Movies") As Boolean
         Dim my_Watched As String
         Dim my_Location As String
         Dim my_File As String
@@ -442,8 +442,8 @@ Partial Public Class Form_Main
 
             Return True
         Catch ex As Exception
-            Update_LOG("ERROR [Add_SeriesToDB(" & my_ID & ")] [" & ex.Message & "]", True)
-            GA_Report_ERR("Add_SeriesToDB(" & my_ID & ") [" & ex.Message & "]")
+            Update_LOG("ERROR [Add_MovieToDB(" & my_ID & ")] [" & ex.Message & "]", True)
+            GA_Report_ERR("Add_MovieToDB(" & my_ID & ") [" & ex.Message & "]")
             Return False
         End Try
     End Function

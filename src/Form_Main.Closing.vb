@@ -14,7 +14,7 @@ Partial Public Class Form_Main
 
 
 #Region "Form Closing and Save Data"
-    Private Sub Form_TvDB_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Form_Main_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If PRG_Loading Then
 

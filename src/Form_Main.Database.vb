@@ -437,11 +437,11 @@ Partial Public Class Form_Main
                 'Show context menu only if tag <> ""
                 Dim myInfo() As String = sender.Tag.Split("\")
                 If myInfo.Length = 3 Then
-                    PRV_TreeSeriesID = myInfo(0)
+                    PRV_TreeMovieID = myInfo(0)
                     PRV_TreeCategory = myInfo(1)
-                    PRV_TreeSeriesName = myInfo(2)
-                    TSM_Upd_Movie.Text = "Update movie [" & PRV_TreeSeriesName & "]"
-                    TSM_Del_Movie.Text = "Delete movie [" & PRV_TreeSeriesName & "]"
+                    PRV_TreeMovieName = myInfo(2)
+                    TSM_Upd_Movie.Text = "Update movie [" & PRV_TreeMovieName & "]"
+                    TSM_Del_Movie.Text = "Delete movie [" & PRV_TreeMovieName & "]"
                     CMS_Movie.Show(MousePosition.X, MousePosition.Y)
                 End If
             End If

@@ -540,11 +540,11 @@ Partial Public Class Form_Main
                     l_SplitB = e.Node.FullPath.Split("\")
 
                     If l_Split.Length = 1 Then
-                        PRV_TreeSeriesID = l_Split(0)
+                        PRV_TreeMovieID = l_Split(0)
                         PRV_TreeCategory = l_SplitB(0)
-                        PRV_TreeSeriesName = l_SplitB(1)
-                        TSM_Upd_Movie.Text = "Update movie [" & PRV_TreeSeriesName & "]"
-                        TSM_Del_Movie.Text = "Delete movie [" & PRV_TreeSeriesName & "]"
+                        PRV_TreeMovieName = l_SplitB(1)
+                        TSM_Upd_Movie.Text = "Update movie [" & PRV_TreeMovieName & "]"
+                        TSM_Del_Movie.Text = "Delete movie [" & PRV_TreeMovieName & "]"
                     End If
                 End If
             End If
@@ -552,24 +552,24 @@ Partial Public Class Form_Main
             TSCB_Movie.SelectedIndex = 0
             ' Clearing all three after an error keeps a stale selection from being updated or
             ' deleted.
-            PRV_TreeSeriesID = "" : PRV_TreeSeriesName = "" : PRV_TreeCategory = ""
+            PRV_TreeMovieID = "" : PRV_TreeMovieName = "" : PRV_TreeCategory = ""
         End Try
     End Sub
 
     ''' <summary>
-    ''' Call Delete_Movie with PRV_TreeSeriesID loaded with id of movie the user right-clicked to select
+    ''' Call Delete_Movie with PRV_TreeMovieID loaded with id of movie the user right-clicked to select
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub TSM_Del_Movie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSM_Del_Movie.Click
-        If PRV_TreeSeriesID <> "" Then
+        If PRV_TreeMovieID <> "" Then
             Dim l_Ask As Boolean = True
             ' A call with the tree as sender deletes without asking.
             If sender Is TreeView_TV Then l_Ask = False
-            If l_Ask Then If my_MsgBox("Delete [" & PRV_TreeSeriesName & "] from database?", MessageBoxIcon.Question, True) = Windows.Forms.DialogResult.No Then Exit Sub
+            If l_Ask Then If my_MsgBox("Delete [" & PRV_TreeMovieName & "] from database?", MessageBoxIcon.Question, True) = Windows.Forms.DialogResult.No Then Exit Sub
 
-            Delete_Movie(PRV_TreeSeriesID, False, "")
+            Delete_Movie(PRV_TreeMovieID, False, "")
             ' The library is marked for refresh, but it is rebuilt now only when its tab is
             ' showing.
             PRV_Library_Refresh = True

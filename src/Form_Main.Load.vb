@@ -19,7 +19,7 @@ Partial Public Class Form_Main
     ''' library and backups. PRG_Loading stays True until the end and is cleared on both the exit
     ''' path and the normal path.
     ''' </summary>
-    Private Sub Form_TVShowDB_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form_Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Initial variable declaration
         PRG_Loading = True

@@ -13,7 +13,7 @@ Imports System.Web
 Partial Public Class Form_Main
 
     'Tree actions
-    Private Sub TSM_Upd_Series_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSM_Upd_Movie.Click
+    Private Sub TSM_Upd_Movie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSM_Upd_Movie.Click
         'Refresh Movie data from themoviedb.org
         Dim temp_File As String
         Dim temp_Data As Object
@@ -25,8 +25,8 @@ Partial Public Class Form_Main
 
         ' The rest of the refresh runs only when the download succeeds; on failure the wait panel
         ' is just cleared.
-        If Download_Movie(PRV_TreeSeriesID, False) Then
-            temp_File = DB_PATH_Movies & PRV_TreeSeriesID & ".json"
+        If Download_Movie(PRV_TreeMovieID, False) Then
+            temp_File = DB_PATH_Movies & PRV_TreeMovieID & ".json"
             'Read JSON file for Movie also if not present in the DB
             temp_Data = Read_JSON_File(temp_File)
             'Read IMDb ID
@@ -40,10 +40,10 @@ Partial Public Class Form_Main
 
             ' The movie is re-added under its current tree category, so a refresh does not move
             ' it.
-            Add_SeriesToDB(PRV_TreeSeriesID, "", PRV_TreeCategory)
+            Add_MovieToDB(PRV_TreeMovieID, "", PRV_TreeCategory)
 
             ' The title read from the JSON is passed here, along with the ID.
-            Delete_Movie(PRV_TreeSeriesID, True, temp_Movie_Name)
+            Delete_Movie(PRV_TreeMovieID, True, temp_Movie_Name)
         End If
 
         ' Runs on both paths, so the wait panel is always cleared with an empty message.
@@ -70,17 +70,17 @@ Partial Public Class Form_Main
 
             ' Index 0 never triggers a change. "And" does not short-circuit, so all three
             ' conditions are always evaluated.
-            If TSCB_Movie.SelectedIndex > 0 And PRV_TreeSeriesID <> "" And TSCB_Movie.Text <> "" Then
+            If TSCB_Movie.SelectedIndex > 0 And PRV_TreeMovieID <> "" And TSCB_Movie.Text <> "" Then
                 Dim temp_Category As String = TSCB_Movie.Text
                 CMS_Movie.Visible = False
                 ' The tree is rebuilt only when the DB update reports success; otherwise the tree
                 ' is left as it was.
-                If Add_SeriesToDB(PRV_TreeSeriesID, PRV_TreeSeriesName, temp_Category) Then
+                If Add_MovieToDB(PRV_TreeMovieID, PRV_TreeMovieName, temp_Category) Then
                     'Remove from tree
-                    Delete_Movie(PRV_TreeSeriesID, True)
+                    Delete_Movie(PRV_TreeMovieID, True)
 
                     'Add to tree
-                    Refresh_MovieDB_Tree(PRV_TreeSeriesID)
+                    Refresh_MovieDB_Tree(PRV_TreeMovieID)
                 End If
 
             End If
@@ -154,7 +154,7 @@ Partial Public Class Form_Main
     '****************************************
     '* -> Downloaded pictures
     '****************************************
-    Private Sub PB_SearchBanner_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PB_SearchPoster.MouseClick
+    Private Sub PB_SearchPoster_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PB_SearchPoster.MouseClick
         'Click on poster to see full image
         Try
 
@@ -173,7 +173,7 @@ Partial Public Class Form_Main
                 CMS_NoImage.Show(Cursor.Position.X - 5, Cursor.Position.Y - 5)
             End If
         Catch ex As Exception
-            Update_LOG("ERROR [PB_SearchBanner_Click] [" & ex.Message & "]")
+            Update_LOG("ERROR [PB_SearchPoster_Click] [" & ex.Message & "]")
         End Try
     End Sub
 
@@ -427,7 +427,7 @@ Partial Public Class Form_Main
     '****************************************
     '*DB Events - Set Location
     '****************************************
-    Private Sub CB_Series_Location_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CB_Movie_Location.KeyUp
+    Private Sub CB_Movie_Location_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CB_Movie_Location.KeyUp
         'New value. Abilitate push button reminder
         PB_Location.Image = PB_Location_M.Image
     End Sub
@@ -478,7 +478,7 @@ Partial Public Class Form_Main
         End Try
     End Sub
 
-    Private Sub CB_Series_Location_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CB_Movie_Location.MouseClick
+    Private Sub CB_Movie_Location_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CB_Movie_Location.MouseClick
         'Abilitate push button reminder
         PB_Location.Image = PB_Location_M.Image
     End Sub

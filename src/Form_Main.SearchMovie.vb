@@ -182,7 +182,7 @@ Partial Public Class Form_Main
     '                OBJ (PictureBox) - CONTROL PANEL
     '                044 12 014
     ' *************************************************************************************************
-    Private Sub Button_ScanDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PB_ScanDir.Click, Label_ScanDir.Click
+    Private Sub PB_ScanDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PB_ScanDir.Click, Label_ScanDir.Click
 
         Dim my_Dir As String
         Dim my_File As String
@@ -325,9 +325,9 @@ ALC_Search:
 
         Catch ex As Exception
 
-            Update_LOG("ERROR [Button_ScanDir_Click] [" & ex.Message & "]")
+            Update_LOG("ERROR [PB_ScanDir_Click] [" & ex.Message & "]")
 
-            GA_Report_ERR("Button_ScanDir_Click [" & ex.Message & "]")
+            GA_Report_ERR("PB_ScanDir_Click [" & ex.Message & "]")
 
             Show_Wait_Panel()
 
@@ -545,7 +545,7 @@ ALC_Search:
                         'RESET SEARCH FILTER
                         If FILTER_Text <> "" Then PB_Search_Movie_Click(Nothing, Nothing)
 
-                        my_Added = Add_SeriesToDB(my_Movie.Movie_ID, _
+                        my_Added = Add_MovieToDB(my_Movie.Movie_ID, _
                                                   my_Movie.Movie_Name, _
                                                   my_Category)
 

@@ -97,7 +97,7 @@ Partial Public Class Form_Main
                     If JSON_File Is Nothing Then
                         my_Msgbox("Error: this movie is no longer available. Probably the ID is changed.", MessageBoxIcon.Error, False)
                         If my_Msgbox("Do you want to delete it and automatically search the new movie data?", MessageBoxIcon.Question, True) = Windows.Forms.DialogResult.Yes Then
-                            PRV_TreeSeriesID = vMovieID
+                            PRV_TreeMovieID = vMovieID
                             If DBXML_Movies.RS_Search("id='" & vMovieID & "'") = True Then
                                 TB_SearchMovie.Text = Read_DSItem(DBXML_Movies.RS_SearchResult(0)("title"))
                                 TSM_Del_Movie_Click(TreeView_TV, Nothing)

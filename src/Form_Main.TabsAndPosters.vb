@@ -76,7 +76,7 @@ Partial Public Class Form_Main
 		End Try
 	End Sub
 
-	Private Sub TB_SearchSeries_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TB_SearchMovie.KeyUp
+	Private Sub TB_SearchMovie_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TB_SearchMovie.KeyUp
 		' Enter searches only when PRV_AlreadySearched is false. Any other key, or Enter with
 		' empty text, clears the flag so the next Enter searches again.
 		If e.KeyCode = Keys.Enter And TB_SearchMovie.Text <> "" Then

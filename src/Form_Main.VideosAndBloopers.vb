@@ -297,7 +297,7 @@ Partial Public Class Form_Main
     '
     ' REMOVE BG color
     '
-    Private Sub remove_ListBox_Highlight(ByRef my_ListView As ListView)
+    Private Sub remove_ListView_Highlight(ByRef my_ListView As ListView)
         Try
             For i As Integer = 0 To my_ListView.Items.Count - 1
                 ' Only gold rows are reset, so other background colours are left alone.
@@ -306,7 +306,7 @@ Partial Public Class Form_Main
                 End If
             Next
         Catch ex As Exception
-            Update_LOG("ERROR [remove_ListBox_Highlight] [" & ex.Message & "]", False, "", False)
+            Update_LOG("ERROR [remove_ListView_Highlight] [" & ex.Message & "]", False, "", False)
         End Try
     End Sub
 
@@ -326,7 +326,7 @@ Partial Public Class Form_Main
             End If
 
             '
-            remove_ListBox_Highlight(ListView_Bloopers)
+            remove_ListView_Highlight(ListView_Bloopers)
 
             TB_Bloopers_Search.Text = TB_Bloopers_Search.Text.Trim
             FILTER_Bloopers_Highlight = False
@@ -614,7 +614,7 @@ Partial Public Class Form_Main
     '
     ' Timer IMDb Stop
     '
-    Private Sub Timer_IMDB_Movie_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer_IMDb_Movie.Tick
+    Private Sub Timer_IMDb_Movie_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer_IMDb_Movie.Tick
         Timer_IMDb_Movie.Enabled = False
         ' The running lookup is asked to stop first. A new lookup for the latest id starts only
         ' once no load is in progress. Until then the timer is re-armed and checks again on the

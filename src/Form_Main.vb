@@ -38,8 +38,8 @@ Partial Public Class Form_Main : Inherits Form
 #Region " Tree View "
 
     Private PRV_TreeCategory As String = ""
-    Private PRV_TreeSeriesID As String = ""
-    Private PRV_TreeSeriesName As String = ""
+    Private PRV_TreeMovieID As String = ""
+    Private PRV_TreeMovieName As String = ""
     Private PRV_TreeRefreshing As Boolean = False
 
 #End Region

@@ -609,7 +609,7 @@ Module Module_MovieDB
             If my_BigScreen Then FORM_FullImage.Tag = "wallpaper"
             FORM_FullImage.Controls.Add(my_PB)
             AddHandler my_PB.MouseClick, AddressOf Full_Image_Click
-            AddHandler FORM_FullImage.KeyDown, AddressOf Full_Image_Keypress
+            AddHandler FORM_FullImage.KeyDown, AddressOf Full_Image_KeyDown
             FORM_FullImage.Show(Form_Main)
         Catch ex As Exception
             Update_LOG("ERROR [ShowFull_Image] [" & my_ImageFile & "] [" & ex.Message & "]", False, "", False)
@@ -649,7 +649,7 @@ Module Module_MovieDB
     End Sub
 
     'user press ESC or ENTER - close the full image
-    Private Sub Full_Image_Keypress(sender As Object, e As KeyEventArgs)
+    Private Sub Full_Image_KeyDown(sender As Object, e As KeyEventArgs)
         Try
             If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Enter Then
                 ' Unlike the mouse handler, this disposes the sender itself. Errors are ignored

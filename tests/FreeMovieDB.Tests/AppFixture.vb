@@ -90,7 +90,7 @@ Public Class AppFixture
     ' Runs the main window's closing handler as a user's close does, then lets the program go on.
     Public Sub CloseProgram()
         Try
-            CallPrivate("Form_TvDB_FormClosing", Main, New FormClosingEventArgs(CloseReason.UserClosing, False))
+            CallPrivate("Form_Main_FormClosing", Main, New FormClosingEventArgs(CloseReason.UserClosing, False))
         Finally
             PRG_Exit = False
         End Try

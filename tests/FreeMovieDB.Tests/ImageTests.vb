@@ -70,8 +70,8 @@ Public Class ImageTests
         App.Main.TB_SearchMovie.Text = "orbit small things"
         App.Click("PB_GetData_Click")
         App.Main.ListView_SearchMovie.Items(0).Selected = True
-        App.Click("ListView_SearchSeries_SelectedIndexChanged")
-        App.CallPrivate("PB_SearchBanner_Click", App.Main.PB_SearchPoster, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+        App.Click("ListView_SearchMovie_Click")
+        App.CallPrivate("PB_SearchPoster_Click", App.Main.PB_SearchPoster, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
         Assert.Same(App.Main.PB_SearchPoster, App.Main.DAT_ImageMenu_Picture)
         Assert.True(App.Main.CMS_FullImage.Visible)
         Assert.False(App.Main.TSM_Set_Wallpaper.Available)

@@ -15,7 +15,7 @@ Public Class JobTests
         Dim my_IDs = App.Main.ListView_SearchMovie.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToList
         Assert.Equal({"501", "502"}, my_IDs.OrderBy(Function(i) i))
         App.Main.ListView_SearchMovie.Items(0).Selected = True
-        App.Click("ListView_SearchSeries_SelectedIndexChanged")
+        App.Click("ListView_SearchMovie_Click")
         Assert.NotEqual("", App.Main.TB_SearchOverview.Text)
         Assert.NotNull(App.Main.PB_SearchPoster.Image)
 
@@ -134,7 +134,7 @@ Public Class JobTests
 
         File.Delete(DB_PATH_Movies & "505.json")
         App.RightClickMovie("505")
-        App.Click("TSM_Upd_Series_Click")
+        App.Click("TSM_Upd_Movie_Click")
         Assert.True(File.Exists(DB_PATH_Movies & "505.json"))
         Assert.Equal("Comedy", App.Main.TreeView_TV.Nodes.Find("505", True).First.Parent.Name)
 
@@ -208,7 +208,7 @@ Public Class JobTests
         App.Main.FolderBrowserDialog_Movie.SelectedPath = my_Dir
         App.AcceptFolder = True
         Try
-            App.Click("Button_ScanDir_Click")
+            App.Click("PB_ScanDir_Click")
         Finally
             App.AcceptFolder = False
         End Try
@@ -305,7 +305,7 @@ Public Class JobTests
         WEB_Proxy_Config.ProxyPort = 9
         Try
             App.RightClickMovie("504")
-            App.Click("TSM_Upd_Series_Click")
+            App.Click("TSM_Upd_Movie_Click")
         Finally
             WEB_Proxy_Config.ProxyPort = my_Port
         End Try
@@ -345,12 +345,12 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub AddSeriesToDB_KeepsWatchedAndLocationAndTreeGroupsByCategory()
+    Public Sub AddMovieToDB_KeepsWatchedAndLocationAndTreeGroupsByCategory()
         App.AddMovie("tinsmith velmar", "505", "Drama")
         DBXML_Movies.RS_Search("id='505'")
         DBXML_Movies.RS_SearchResult(0)("watched") = "Y"
         DBXML_Movies.RS_SearchResult(0)("location") = "Box 1"
-        Assert.True(App.CallPrivate("Add_SeriesToDB", "505", "", "Family"))
+        Assert.True(App.CallPrivate("Add_MovieToDB", "505", "", "Family"))
         DBXML_Movies.RS_Search("id='505'")
         Assert.Equal("Y", DBXML_Movies.RS_SearchResult(0)("watched"))
         Assert.Equal("Box 1", DBXML_Movies.RS_SearchResult(0)("location"))
