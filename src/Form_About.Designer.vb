@@ -27,7 +27,7 @@ Partial Class Form_About
         Me.Label_Icon0 = New System.Windows.Forms.Label
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
-        Me.Label_TheTVDB = New System.Windows.Forms.Label
+        Me.Label_TheMovieDB = New System.Windows.Forms.Label
         Me.Label_ZipLib = New System.Windows.Forms.Label
         Me.Label5 = New System.Windows.Forms.Label
         Me.Label_Icon1 = New System.Windows.Forms.Label
@@ -93,16 +93,16 @@ Partial Class Form_About
         Me.Label2.Text = "Movies data by:"
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
-        'Label_TheTVDB
+        'Label_TheMovieDB
         '
-        Me.Label_TheTVDB.BackColor = System.Drawing.Color.Transparent
-        Me.Label_TheTVDB.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label_TheTVDB.ForeColor = System.Drawing.Color.Black
-        Me.Label_TheTVDB.Location = New System.Drawing.Point(93, 72)
-        Me.Label_TheTVDB.Name = "Label_TheTVDB"
-        Me.Label_TheTVDB.Size = New System.Drawing.Size(468, 18)
-        Me.Label_TheTVDB.TabIndex = 11
-        Me.Label_TheTVDB.Text = "The MovieDB (http://www.themoviedb.org)"
+        Me.Label_TheMovieDB.BackColor = System.Drawing.Color.Transparent
+        Me.Label_TheMovieDB.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.Label_TheMovieDB.ForeColor = System.Drawing.Color.Black
+        Me.Label_TheMovieDB.Location = New System.Drawing.Point(93, 72)
+        Me.Label_TheMovieDB.Name = "Label_TheMovieDB"
+        Me.Label_TheMovieDB.Size = New System.Drawing.Size(468, 18)
+        Me.Label_TheMovieDB.TabIndex = 11
+        Me.Label_TheMovieDB.Text = "The MovieDB (http://www.themoviedb.org)"
         '
         'Label_ZipLib
         '
@@ -159,7 +159,7 @@ Partial Class Form_About
         Me.Controls.Add(Me.Label_Icon1)
         Me.Controls.Add(Me.Label_ZipLib)
         Me.Controls.Add(Me.Label5)
-        Me.Controls.Add(Me.Label_TheTVDB)
+        Me.Controls.Add(Me.Label_TheMovieDB)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.Label_Icon0)
@@ -179,7 +179,7 @@ Partial Class Form_About
     Friend WithEvents Label_Icon0 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents Label_TheTVDB As System.Windows.Forms.Label
+    Friend WithEvents Label_TheMovieDB As System.Windows.Forms.Label
     Friend WithEvents Label_ZipLib As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label_Icon1 As System.Windows.Forms.Label

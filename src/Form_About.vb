@@ -19,7 +19,7 @@ Public Class Form_About
         Open_Page(WEB_Site_URL)
     End Sub
 
-    Private Sub Label_TheTVDB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_TheTVDB.Click
+    Private Sub Label_TheMovieDB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_TheMovieDB.Click
         ' This address is written separately from the label text set in the designer, so change
         ' both together.
         Open_Page("http://www.themoviedb.org")

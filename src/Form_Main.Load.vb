@@ -30,7 +30,6 @@ Partial Public Class Form_Main
         DAT_PathTemp = DAT_Path & "tempData\"
 
         ' Initialize Movies HashTable
-        PRV_DB_VideoHT = New Hashtable
 
         ' Update form title with software name
         Me.Text = PRG_Name

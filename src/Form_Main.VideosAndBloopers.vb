@@ -4,7 +4,6 @@ Partial Public Class Form_Main
 #Region "Private Properties"
 
     ' -- Bloopers
-    Private PRV_DB_VideoHT As Hashtable
     Private PRV_DB_BloopersGallery As ArrayList
 
 #End Region
@@ -12,7 +11,6 @@ Partial Public Class Form_Main
 #Region "Video List Download & Format"
 
     Private Sub Refresh_VideoList()
-        PRV_DB_VideoHT = New Hashtable
         Try
             '
             Dim _Stream_Download As String = ""

@@ -28,10 +28,9 @@ Partial Public Class Form_Main : Inherits Form
 
 #Region " Properties & Fields - Non-Settings "
 
-#Region " TV Database "
+#Region " Movie Database "
 
     Private PRV_DB_Saving As Boolean = False
-    Private PRV_DB_Key As String = ""
 
 #End Region
 
@@ -53,7 +52,6 @@ Partial Public Class Form_Main : Inherits Form
 #Region " Categories, Video & Banners Database Files "
 
     Private PRV_DBFile_Categories As String = ""
-    Private PRV_DBFile_Video As String = ""
     Private PRV_DBFile_Bloopers As String = ""
 
 #End Region
@@ -107,7 +105,7 @@ Partial Public Class Form_Main : Inherits Form
 
     ''' <summary>
     ''' These ToolTips are created as plain fields rather than through the components container,
-    ''' so the components.Dispose call above does not reach them.
+    ''' so the components.Dispose call does not reach them.
     ''' </summary>
     Private PRV_PBRND1_Tooltip As New ToolTip
     Private PRV_PBRND2_Tooltip As New ToolTip

@@ -42,7 +42,7 @@ Module Module_MyFunctions
     Public GA_Max_Threads As Integer = 5
     Public GA_Active_Threads As Integer = 0
 
-    Private LOG_Lock As New Object
+    Private FILE_Lock As New Object
 
     Public Sub Init_PRG_Data(ByVal my_ExePath As String)
         DAT_Path = Path.GetDirectoryName(my_ExePath) & Path.DirectorySeparatorChar
@@ -93,7 +93,7 @@ Module Module_MyFunctions
 
     Public Function Config_Save(ByVal my_Name As String, ByVal my_Value As String, Optional ByVal my_Section As String = "", Optional ByVal my_Remove As Boolean = False, Optional ByVal my_Flag As Boolean = True) As Boolean
         Try
-            SyncLock LOG_Lock
+            SyncLock FILE_Lock
                 Dim my_Config As Dictionary(Of String, String) = Config_Load()
                 If my_Remove Then
                     my_Config.Remove(my_Name)
@@ -111,7 +111,7 @@ Module Module_MyFunctions
 
     Public Sub Update_LOG(ByVal my_Message As String, Optional ByVal my_Show As Boolean = False, Optional ByVal my_Extra As String = "", Optional ByVal my_Flag As Boolean = False)
         Try
-            SyncLock LOG_Lock
+            SyncLock FILE_Lock
                 File.AppendAllText(DAT_Path & "log.txt", Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & my_Message & my_Extra & vbNewLine)
             End SyncLock
         Catch ex As Exception
