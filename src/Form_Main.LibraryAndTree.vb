@@ -170,6 +170,7 @@ Try
 
       Try
         Dim lo_bkFiles As String() = Directory.GetFiles(DAT_Path & "BackupDB\")
+        Array.Sort(lo_bkFiles)
 
         ' Pruning happens before the new archive is written, so the folder ends with li_maxBackups
         ' files. Every file in the folder counts, not only zips. A failed delete is logged and the
@@ -177,6 +178,7 @@ Try
         While lo_bkFiles.Length >= li_maxBackups
           File.Delete(lo_bkFiles(0))
           lo_bkFiles = Directory.GetFiles(DAT_Path & "BackupDB\")
+          Array.Sort(lo_bkFiles)
           Application.DoEvents()
         End While
       Catch ex As Exception

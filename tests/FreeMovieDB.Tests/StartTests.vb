@@ -24,6 +24,29 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub Backup_DeletesTheOldestArchivesFirst()
+        Dim my_Folder As String = App.DataPath & "BackupDB" & Path.DirectorySeparatorChar
+        Dim my_Names As String() = {"20261101", "20261115", "20261130", "20261201", "20261210", "20261214"}
+        For Each my_File As String In Directory.GetFiles(my_Folder)
+            File.Delete(my_File)
+        Next
+        For Each my_Name As String In my_Names
+            File.WriteAllText(my_Folder & "dbMovies_BK_" & my_Name & "_080000.zip", "")
+        Next
+        Config_Save("maxBackups", "5")
+        Try
+            App.CallPrivate("Backup_Database")
+        Finally
+            Config_Save("maxBackups", "")
+        End Try
+        Dim my_Left As String() = Directory.GetFiles(my_Folder).Select(Function(f) Path.GetFileName(f)).ToArray
+        Assert.Equal(5, my_Left.Length)
+        For Each my_Name As String In my_Names
+            Assert.Equal(Array.IndexOf(my_Names, my_Name) >= 2, my_Left.Contains("dbMovies_BK_" & my_Name & "_080000.zip"))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub Closing_SavesViewSizeAndPosition()
         App.Main.TabControl_MovieList.SelectedTab = App.Main.TabPage_ML_Library
         App.CloseProgram()
