@@ -41,8 +41,8 @@ Public Class StartTests
         End Try
         Dim my_Left As String() = Directory.GetFiles(my_Folder).Select(Function(f) Path.GetFileName(f)).ToArray
         Assert.Equal(5, my_Left.Length)
-        For Each my_Name As String In my_Names
-            Assert.Equal(Array.IndexOf(my_Names, my_Name) >= 2, my_Left.Contains("dbMovies_BK_" & my_Name & "_080000.zip"))
+        For i As Integer = 0 To my_Names.Length - 1
+            Assert.Equal(i >= 2, my_Left.Contains("dbMovies_BK_" & my_Names(i) & "_080000.zip"))
         Next
     End Sub
 
